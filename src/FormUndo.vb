@@ -1,0 +1,20 @@
+Public Class FormUndo
+    ''' <summary>
+    ''' Cancelling the close keeps this form alive, so closing only hides it and it can be shown
+    ''' again.
+    ''' </summary>
+    Private Sub FormUndo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        Me.Hide()
+        e.Cancel = True
+    End Sub
+
+    Private Sub FormUndo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    End Sub
+
+    Private Sub Buttonundo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonundo.Click
+        Try
+        Catch ex As Exception
+        End Try
+    End Sub
+
+End Class
