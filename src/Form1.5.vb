@@ -41,7 +41,7 @@ Partial Public Class Form1
                     ' does not carry over to the next one. End caps are not reset here and are set
                     ' only by the path, line and freehand branches.
                     Paint_Pen2.DashStyle = DashStyle.Solid
-                    gt.SmoothingMode = SmoothingMode.HighQuality
+                    gt.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
 
                     ' Text, rotated outlines and arcs add transforms. Resetting before and after
                     ' each item keeps them from adding up.

@@ -29,6 +29,7 @@ Module ModuleGlobal
     Public lastopacity As Single = 100
 
     Public licensecode As String = ""
+    Public preregistered As String = ""
     Public lastrotationangle As Integer = 0
 
     ''' <summary>
@@ -60,7 +61,6 @@ Module ModuleGlobal
 
     Public imgx As Image
     Public img As Bitmap
-    Public TiffDecoder As TiffBitmapDecoder
     Public bitmapStream As FileStream
     Public thumb_w As Integer
     Public thumb_h As Integer
@@ -77,9 +77,6 @@ Module ModuleGlobal
     Public demoversion As Boolean
     Public frmMain As Form1
     Public frmMarkupOptions As FormMarkupOptions
-    Public frmMag As FormMagnif
-    Public mydialog As MyDialogBox
-    Public myinput As MyInputBox
     Public frmtextinput As FormTextInput
     Public frmBarcode As FormBarcode
     Public frmresize As FormResize
@@ -98,6 +95,8 @@ Module ModuleGlobal
     Public frmrotation As FormRotation
     Public frmInput As FormInput
     Public frmHelp As FormHelp
+    Public frmFileOpen As FormFileOpen
+    Public frmFileOpenSimple As FormFileOpenSimple
     Public frmWindowSize As FormWindowSize
     Public MagImg As Bitmap
     Public frmScreen As FormScreenvb

@@ -1,0 +1,56 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's main window once for all tests, on its own STA thread with a message loop,
+''' as the program runs it; tests reach it through Ui.
+''' </summary>
+Module TestApp
+
+    Private main As Form1
+    Private ready As New Threading.ManualResetEvent(False)
+
+    Function MainForm() As Form1
+        SyncLock ready
+            If main Is Nothing Then
+                Dim t As New Threading.Thread(
+                    Sub()
+                        Dim f As New Form1
+                        AddHandler f.Shown, Sub() ready.Set()
+                        main = f
+                        Application.Run(f)
+                    End Sub)
+                t.SetApartmentState(Threading.ApartmentState.STA)
+                t.IsBackground = True
+                t.Start()
+                ready.WaitOne()
+            End If
+        End SyncLock
+        Return main
+    End Function
+
+    Sub Ui(ByVal work As Action)
+        MainForm().Invoke(work)
+    End Sub
+
+    ''' <summary>
+    ''' A 24 bpp bitmap of the given size, white, with the given dpi.
+    ''' </summary>
+    Function WhiteBitmap(ByVal w As Integer, ByVal h As Integer, Optional ByVal dpi As Single = 100) As Bitmap
+        Dim b As New Bitmap(w, h, PixelFormat.Format24bppRgb)
+        Using g As Graphics = Graphics.FromImage(b)
+            g.Clear(Color.White)
+        End Using
+        b.SetResolution(dpi, dpi)
+        Return b
+    End Function
+
+    ''' <summary>
+    ''' A new empty folder for a test's files.
+    ''' </summary>
+    Function TestFolder() As String
+        Dim d As String = Path.Combine(Path.GetTempPath(), "zalberel-test-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+
+End Module
