@@ -196,16 +196,28 @@ Partial Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' True when the open image has edits that no save has kept: edited pages in the multipage
+    ''' temp folder, markups, or commits.
+    ''' </summary>
+    Public Function unsavedchanges() As Boolean
+        If img Is Nothing Then Return False
+        Return Directory.GetFiles(tempfoldermultipage).Length > 0 Or mCount > 0 Or backup_current > 1
+    End Function
+
+    ''' <summary>
+    ''' Asks before unsaved edits are dropped; True when there are none or the user agrees.
+    ''' </summary>
+    Public Function confirmclose() As Boolean
+        If Not unsavedchanges() Then Return True
+        Dim strmsg As String = "Are you sure you want to close the image?  Any changes you made to the image page or pages will be lost and are not recoverable."
+        Return MessageBox.Show(strmsg, "Close File", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes
+    End Function
+
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         Try
-            Dim resultMultiPage() As String = Directory.GetFiles(tempfoldermultipage)
-            If resultMultiPage.GetUpperBound(0) <> -1 Or mCount > 0 Or backup_current > 1 Then
-                Dim strmsg As String = "Are you sure you want to close the image?  Any changes you made to the image page or pages will be lost and are not recoverable."
-                If MessageBox.Show(strmsg, "Close File", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
-                    e.Cancel = True
-                End If
-            End If
+            If Not confirmclose() Then e.Cancel = True
         Catch ex As Exception
             Beep()
         End Try

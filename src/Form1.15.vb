@@ -9,6 +9,10 @@ Partial Public Class Form1
         Throw New NotImplementedException()
     End Sub
 
+    Public Sub starttool(ByVal tool As Integer)
+        Throw New NotImplementedException()
+    End Sub
+
     Public Sub inserttext(ByVal p1 As Point, ByVal p2 As Point)
         Throw New NotImplementedException()
     End Sub
