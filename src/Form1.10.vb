@@ -36,6 +36,8 @@ Partial Public Class Form1
             screenheight = Screen.PrimaryScreen.Bounds.Height
             screenworkingareawidth = Screen.PrimaryScreen.WorkingArea.Width
             screenworkingareaheight = Screen.PrimaryScreen.WorkingArea.Height
+            If Me.Width > screenworkingareawidth Then Me.Width = screenworkingareawidth
+            If Me.Height > screenworkingareaheight Then Me.Height = screenworkingareaheight
             win_width = Me.Width
             win_height = Me.Height
             win_left = Me.Left
@@ -79,6 +81,7 @@ Partial Public Class Form1
     Private Sub readsetup()
 
         Dim xml As String = xmlfolder & "\setup1.xml"
+        ButtonMenuApps.Enabled = False
         If Not File.Exists(xml) Then Exit Sub
 
         Try
@@ -118,8 +121,14 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-
         mainformactive = True
+    End Sub
+
+    ''' <summary>
+    ''' Opens the file named on the command line once the window shows.
+    ''' </summary>
+    Private Sub Form1_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+
         If firstuse = True Then
             firstuse = False
             If switcharg <> "" Then
