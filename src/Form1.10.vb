@@ -63,7 +63,7 @@ Partial Public Class Form1
             createcursors()
 
             Dim args() As String = Environment.GetCommandLineArgs()
-            If args.Length > 1 Then switcharg = args(1)
+            If args.Length > 1 And Reflection.Assembly.GetEntryAssembly() Is Reflection.Assembly.GetExecutingAssembly() Then switcharg = args(1)
 
             resizewindow(0)
             readrecentfiles()

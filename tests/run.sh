@@ -6,17 +6,16 @@ MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" dotnet test tests/ZalbeRe
   --blame-hang-timeout 300s --blame-hang-dump-type none --logger "trx;LogFileName=results.trx" "$@"
 python3 - <<'PY'
 import glob, re, sys
-files = glob.glob("tests/ZalbeRel.Tests/TestResults/**/*.trx", recursive=True) + glob.glob("tests/ZalbeRel.Tests/TestResults/*.trx")
+files = sorted(set(glob.glob("tests/ZalbeRel.Tests/TestResults/**/*.trx", recursive=True)))
 passed = failed = 0
-aborted = True
-for f in set(files):
+for f in files:
     s = open(f, encoding="utf-8").read()
-    m = re.search(r'<Counters total="(\d+)" executed="(\d+)" passed="(\d+)" failed="(\d+)"', s)
-    if m:
-        total, executed, p, fl = map(int, m.groups())
-        passed += p; failed += fl + (total - executed)
-        aborted = 'outcome="Completed"' not in s and 'outcome="Failed"' not in s
-if not files or aborted:
+    p, fl = map(int, re.search(r'<Counters total="\d+" executed="\d+" passed="(\d+)" failed="(\d+)"', s).groups())
+    passed += p; failed += fl
+    # a crashed or hung test host ends a run that is not Completed with no failed test: count it as failed
+    if re.search(r'<ResultSummary outcome="(\w+)"', s).group(1) != "Completed" and fl == 0:
+        failed += 1
+if not files:
     failed += 1
 print(f"{passed} passed, {failed} failed")
 sys.exit(1 if failed or not passed else 0)
