@@ -1,72 +1,706 @@
-'Viewing: open, pages, display size, thumbnails, panning (placeholders until the viewing issue lands)
+'Viewing: open, pages, display size, thumbnails, panning
 Partial Public Class Form1
 
+#Region "Open / close"
+
+    ''' <summary>
+    ''' The Open dialog (last folder), then openfileprelim with the chosen file.
+    ''' </summary>
     Public Sub openfile()
-        Throw New NotImplementedException()
+        Try
+            OpenFileDialog1.Filter = "Image files|*.tif;*.tiff;*.png;*.jpg;*.jpeg;*.bmp;*.gif|Tiff (*.tif, *.tiff)|*.tif;*.tiff|PNG (*.png)|*.png|JPEG (*.jpg, *.jpeg)|*.jpg;*.jpeg|Bitmap (*.bmp)|*.bmp|GIF (*.gif)|*.gif|All files (*.*)|*.*"
+            If lastdir_open <> "" Then OpenFileDialog1.InitialDirectory = lastdir_open
+            OpenFileDialog1.FileName = ""
+            If OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+            lastdir_open = Path.GetDirectoryName(OpenFileDialog1.FileName)
+            openfileprelim(OpenFileDialog1.FileName)
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E300"
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' Asks before unsaved changes are dropped, then opens the file; a missing or unreadable file
+    ''' is reported and the current image stays.
+    ''' </summary>
     Public Sub openfileprelim(ByVal filename As String)
-        Throw New NotImplementedException()
+        Try
+            If Not confirmclose() Then Exit Sub
+            If Not loadfile(filename) Then
+                MessageBox.Show("The file cannot be opened:" & vbCrLf & filename, "Open File", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E301"
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' Closes the current file and opens page 1 of filename; False, with nothing changed, when the
+    ''' file is missing or System.Drawing cannot read it.
+    ''' </summary>
+    Public Function loadfile(ByVal filename As String) As Boolean
+        If filename = "" OrElse Not File.Exists(filename) Then Return False
+        Dim pages As Integer
+        Dim first As Bitmap
+        Try
+            pages = countpages(filename)
+            first = readpage(filename, 1)
+        Catch ex As Exception
+            Return False
+        End Try
+
+        closefile()
+        sourcefile = filename
+        currentfile = filename
+        nrpages = pages
+        currentpage = 1
+        img = first
+        showimage()
+        Me.Text = appname & " - " & Path.GetFileName(filename)
+        ToolStripStatusLabelName.Text = filename
+
+        If excluderecentfiles Then
+            excluderecentfiles = False
+        Else
+            addrecentfile(filename)
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Opens sourcefile without the Open dialog (the screen capture saves its shot there first).
+    ''' </summary>
     Public Sub openfile2()
-        Throw New NotImplementedException()
+        openfileprelim(sourcefile)
     End Sub
 
+    ''' <summary>
+    ''' A white Letter page (A4 when cm is set) at 100 dpi as the current image, without a file.
+    ''' </summary>
     Public Sub createblanksheet()
-        Throw New NotImplementedException()
+        Try
+            If Not confirmclose() Then Exit Sub
+            closefile()
+            If cm = 2.54 Then
+                img = New Bitmap(827, 1169, Imaging.PixelFormat.Format24bppRgb)
+            Else
+                img = New Bitmap(850, 1100, Imaging.PixelFormat.Format24bppRgb)
+            End If
+            img.SetResolution(100, 100)
+            Using g As Graphics = Graphics.FromImage(img)
+                g.Clear(Color.White)
+            End Using
+            sourcefile = ""
+            currentfile = ""
+            nrpages = 1
+            currentpage = 1
+            showimage()
+            Me.Text = appname & " - Blank sheet"
+            ToolStripStatusLabelName.Text = "Blank sheet"
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E302"
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' After a new image: enables what the designer leaves disabled, fills the status strip and
+    ''' renders the page.
+    ''' </summary>
+    Private Sub showimage()
+        sourcebits = Image.GetPixelFormatSize(img.PixelFormat)
+        outputbits = sourcebits
+        iszoom = False
+        lastrotationangle = 0
+        PictureBox2.Enabled = True
+        Panel2.Enabled = True
+        Panel2.Visible = True
+        ButtonMenuInfo.Enabled = True
+        ButtonmenuMarkup.Enabled = True
+        ButtonMenuProcess.Enabled = True
+        ButtonMenuOCR.Enabled = True
+        ButtonAny.Enabled = nrpages > 1
+        PictureBoxThumbnail.Visible = nrpages > 1 And thumbsenabled
+        If nrpages > 1 Then
+            LabelPagesFiles.Text = "Pages"
+        Else
+            LabelPagesFiles.Text = "Files"
+        End If
+        ToolStripStatusLabelPage.Text = "Page " & currentpage & " of " & nrpages
+        resizewindow(0)
+        Panel1.AutoScrollPosition = New Point(0, 0)
+        renderpage()
+    End Sub
+
+    ''' <summary>
+    ''' Drops the image: edited temp pages, markups, backups and thumbnails go; floating windows
+    ''' hide and the buttons are disabled as the designer leaves them.
+    ''' </summary>
     Public Sub closefile()
-        Throw New NotImplementedException()
+        Try
+            For Each f As String In Directory.GetFiles(tempfoldermultipage)
+                File.Delete(f)
+            Next
+            For i As Integer = 0 To 199
+                mvalidate(i) = False
+                If backupfiles(i) IsNot Nothing Then backupfiles(i).Dispose()
+                backupfiles(i) = Nothing
+            Next
+            mCount = 0
+            currentitem = 0
+            backup_current = 0
+            backup_max = 0
+            For i As Integer = 0 To thumbs.GetUpperBound(0)
+                If thumbs(i) Is Nothing Then Exit For
+                thumbs(i).Dispose()
+                thumbs(i) = Nothing
+            Next
+            pages_data = New Single(-1, -1) {}
+
+            Dim old As Image = PictureBox2.Image
+            PictureBox2.Image = Nothing
+            If old IsNot Nothing AndAlso old IsNot img Then old.Dispose()
+            If img IsNot Nothing Then img.Dispose()
+            img = Nothing
+            currentfile = ""
+            nrpages = 0
+            currentpage = 0
+            operationtype = ""
+            filesaved = True
+            iszoom = False
+
+            For Each f As Form In New Form() {frmMarkup, frmMarkupOptions, frmresize, frmAdj, frmConfirmation, frmMessage}
+                If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Hide()
+            Next
+            PanelResize.Visible = False
+            PanelThumbnails.Visible = False
+            thumbnails_on = False
+            Panel2.Visible = False
+            Panel2.Enabled = False
+            PictureBox2.Enabled = False
+            PictureBoxThumbnail.Visible = False
+            ButtonMenuInfo.Enabled = False
+            ButtonmenuMarkup.Enabled = False
+            ButtonMenuProcess.Enabled = False
+            ButtonMenuOCR.Enabled = False
+            ButtonMenuUndo.Enabled = False
+            ButtonMenuRedo.Enabled = False
+            ToolStripStatusLabelName.Text = ""
+            ToolStripStatusLabelPage.Text = ""
+            Me.Text = appname
+            resizewindow(0)
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E303"
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' Opens the next (1) or prior (-1) image file in the folder of the current file; True when one
+    ''' was opened.
+    ''' </summary>
     Public Function NextPrior(ByVal direction As Integer) As Boolean
-        Throw New NotImplementedException()
+        Try
+            If currentfile = "" Then Return False
+            Dim ext() As String = {".tif", ".tiff", ".png", ".jpg", ".jpeg", ".bmp", ".gif"}
+            arrayfiles = Directory.GetFiles(Path.GetDirectoryName(currentfile)).Where(Function(f) ext.Contains(Path.GetExtension(f).ToLower())).OrderBy(Function(f) f, StringComparer.OrdinalIgnoreCase).ToArray()
+            currentnextprior = Array.FindIndex(arrayfiles, Function(f) String.Equals(f, currentfile, StringComparison.OrdinalIgnoreCase)) + direction
+            If currentnextprior < 0 OrElse currentnextprior >= arrayfiles.Length Then
+                Beep()
+                Return False
+            End If
+            If Not confirmclose() Then Return False
+            'an unreadable file is skipped
+            Do While currentnextprior >= 0 And currentnextprior < arrayfiles.Length
+                If loadfile(arrayfiles(currentnextprior)) Then Return True
+                currentnextprior += direction
+            Loop
+            Beep()
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E304"
+        End Try
+        Return False
     End Function
 
+#End Region
+
+#Region "Pages"
+
+    ''' <summary>
+    ''' Number of pages of an image file (1 for formats without pages).
+    ''' </summary>
+    Private Function countpages(ByVal filename As String) As Integer
+        Using fs As FileStream = File.OpenRead(filename)
+            Using im As Image = Image.FromStream(fs)
+                If im.FrameDimensionsList.Contains(FrameDimension.Page.Guid) Then
+                    Return Math.Max(1, im.GetFrameCount(FrameDimension.Page))
+                End If
+                Return 1
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' A copy of page n of the file (resolution kept), so the file is not locked.
+    ''' </summary>
+    Private Function readpage(ByVal filename As String, ByVal page As Integer) As Bitmap
+        Using fs As FileStream = File.OpenRead(filename)
+            Using im As Image = Image.FromStream(fs)
+                If page > 1 Then
+                    oFDimension = FrameDimension.Page
+                    im.SelectActiveFrame(oFDimension, page - 1)
+                End If
+                Dim b As New Bitmap(im)
+                If im.HorizontalResolution > 0 And im.VerticalResolution > 0 Then b.SetResolution(im.HorizontalResolution, im.VerticalResolution)
+                Return b
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Shows page (clamped to 1..nrpages): the edited copy in the multipage temp folder when there
+    ''' is one, else the page of the source file. flag: burn the current markups first.
+    ''' </summary>
     Public Sub openpage(ByVal page As Integer, ByVal flag As Boolean)
-        Throw New NotImplementedException()
+        Try
+            If img Is Nothing Or nrpages < 1 Then Exit Sub
+            page = Math.Max(1, Math.Min(nrpages, page))
+            If flag And mCount > 0 Then savemarkup()
+
+            Dim edited As String = Path.Combine(tempfoldermultipage, "page" & page & ".png")
+            Dim b As Bitmap
+            If File.Exists(edited) Then
+                b = readpage(edited, 1)
+            Else
+                b = readpage(sourcefile, page)
+            End If
+            Dim keep As Point = New Point(-Panel1.AutoScrollPosition.X, -Panel1.AutoScrollPosition.Y)
+            img = b
+            currentpage = page
+            lastrotationangle = 0
+            PanelResize.Visible = False
+            If Buttonscrolllock.Visible Then
+                renderpage()
+                Panel1.AutoScrollPosition = keep
+            Else
+                Panel1.AutoScrollPosition = New Point(0, 0)
+                renderpage()
+            End If
+            ToolStripStatusLabelPage.Text = "Page " & currentpage & " of " & nrpages
+            If PanelThumbnails.Visible Then
+                If currentpage < currentthumb Or currentpage > currentthumb + 4 Then
+                    VScrollBar3.Value = Math.Max(1, Math.Min(currentpage, VScrollBar3.Maximum - VScrollBar3.LargeChange + 1))
+                End If
+                fillthumbs()
+            End If
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E310"
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' Asks for a page number through frmInput and opens it.
+    ''' </summary>
     Public Sub openotherpage()
-        Throw New NotImplementedException()
+        Try
+            If img Is Nothing Or nrpages < 2 Then
+                Beep()
+                Exit Sub
+            End If
+            frmInput.Text = "Go to page"
+            frmInput.Label1.Text = "Enter a page number (1 - " & nrpages & ")."
+            frmInput.Label1.ForeColor = Color.Black
+            frmInput.numeric = True
+            frmInput.TextBox1.Visible = True
+            frmInput.Button2.Visible = True
+            frmInput.Button3.Visible = False
+            frmInput.StartPosition = FormStartPosition.Manual
+            frmInput.Location = ButtonAny.PointToScreen(New Point(ButtonAny.Width, 0))
+            frmInput.ShowDialog()
+            If Val(frmInput.TextBox1.Text) > 0 Then openpage(CInt(Val(frmInput.TextBox1.Text)), True)
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E311"
+        End Try
     End Sub
 
-    Public Function zoom(ByVal stp As Integer) As Boolean
-        Throw New NotImplementedException()
+#End Region
+
+#Region "Display"
+
+    ''' <summary>
+    ''' Builds PictureBox2.Image as a scaled copy of img for displaysize (or the zoom), sets
+    ''' ratiox/ratioy = img size / display size and refreshes. Call it after img changes.
+    ''' </summary>
+    Public Sub renderpage()
+        Try
+            If img Is Nothing Then Exit Sub
+            If Not iszoom Then displayscale = displayscalefor(displaysize)
+            Dim w As Integer = Math.Max(1, CInt(img.Width * displayscale))
+            Dim h As Integer = Math.Max(1, CInt(img.Height * displayscale))
+            Dim b As New Bitmap(w, h, Imaging.PixelFormat.Format24bppRgb)
+            Using g As Graphics = Graphics.FromImage(b)
+                g.Clear(Color.White)
+                If w = img.Width And h = img.Height Then
+                    g.InterpolationMode = InterpolationMode.NearestNeighbor
+                Else
+                    g.InterpolationMode = InterpolationMode.HighQualityBicubic
+                    g.PixelOffsetMode = PixelOffsetMode.HighQuality
+                End If
+                g.DrawImage(img, New Rectangle(0, 0, w, h), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel)
+            End Using
+            Dim old As Image = PictureBox2.Image
+            PictureBox2.Image = b
+            If old IsNot Nothing AndAlso old IsNot img Then old.Dispose()
+            PictureBox2.Size = New Size(w, h)
+            ratiox = img.Width / w
+            ratioy = img.Height / h
+            PictureBox2.Location = New Point(Math.Max(0, (Panel1.ClientSize.Width - w) \ 2) + Panel1.AutoScrollPosition.X, Math.Max(0, (Panel1.ClientSize.Height - h) \ 2) + Panel1.AutoScrollPosition.Y)
+            PictureBox2.Refresh()
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E320"
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Display pixels per image pixel: 1 for actual size, Panel1's width for width, the whole page
+    ''' inside Panel1 for fit.
+    ''' </summary>
+    Private Function displayscalefor(ByVal mode As String) As Single
+        Dim pw As Integer = Math.Max(20, Panel1.ClientSize.Width - 4)
+        Dim ph As Integer = Math.Max(20, Panel1.ClientSize.Height - 4)
+        Select Case mode
+            Case "size_width"
+                Dim s As Single = pw / img.Width
+                'leave room for the vertical scrollbar when the page is taller than the panel
+                If img.Height * s > ph Then s = (pw - SystemInformation.VerticalScrollBarWidth) / img.Width
+                Return s
+            Case "size_fit"
+                Return Math.Min(pw / img.Width, ph / img.Height)
+            Case Else
+                Return 1
+        End Select
     End Function
+
+    ''' <summary>
+    ''' 1 = enlarge one step, 0 = shrink one step, -1 = back to the display size mode.
+    ''' </summary>
+    Public Function zoom(ByVal stp As Integer) As Boolean
+        Try
+            If img Is Nothing Then Return False
+            Select Case stp
+                Case 1
+                    If Math.Max(img.Width, img.Height) * displayscale * 1.25 > 12000 Then Beep() : Return False
+                    displayscale *= 1.25
+                    iszoom = True
+                Case 0
+                    If Math.Max(img.Width, img.Height) * displayscale / 1.25 < 20 Then Beep() : Return False
+                    displayscale /= 1.25
+                    iszoom = True
+                Case Else
+                    iszoom = False
+            End Select
+            hidefloating()
+            renderpage()
+            Return True
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E321"
+        End Try
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' The resize window and grip sit in display pixels, so a new scale hides them.
+    ''' </summary>
+    Private Sub hidefloating()
+        PanelResize.Visible = False
+        If frmresize IsNot Nothing Then frmresize.Hide()
+    End Sub
 
     Public Sub size2width()
-        Throw New NotImplementedException()
+        setdisplaysize("size_width", "Size" & vbCrLf & "width", 22)
     End Sub
 
     Public Sub size2actual()
-        Throw New NotImplementedException()
+        setdisplaysize("size_actual", "Size" & vbCrLf & "actual", 20)
     End Sub
 
     Public Sub size2fit()
-        Throw New NotImplementedException()
+        setdisplaysize("size_fit", "Size " & vbCrLf & "fit", 21)
     End Sub
 
+    Private Sub setdisplaysize(ByVal mode As String, ByVal label As String, ByVal icon As Integer)
+        Try
+            displaysize = mode
+            LabelDisplaysize.Text = label
+            ButtonSize.Image = ImageListMenu.Images(icon)
+            iszoom = False
+            If img Is Nothing Then Exit Sub
+            hidefloating()
+            Panel1.AutoScrollPosition = New Point(0, 0)
+            renderpage()
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E322"
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Turns the shown page by 90/180/270 degrees clockwise (the page as loaded: going to another
+    ''' page shows it unturned). Markups are burnt in first, their coordinates would not follow.
+    ''' </summary>
     Public Sub RotateDisplay(ByVal degrees As Integer)
-        Throw New NotImplementedException()
+        Try
+            If img Is Nothing Then Exit Sub
+            If mCount > 0 Then savemarkup()
+            'a turned copy: the old bitmap may be kept as an undo backup
+            Dim b As Bitmap = img.Clone()
+            Select Case degrees
+                Case 90
+                    b.RotateFlip(RotateFlipType.Rotate90FlipNone)
+                Case 180
+                    b.RotateFlip(RotateFlipType.Rotate180FlipNone)
+                Case 270
+                    b.RotateFlip(RotateFlipType.Rotate270FlipNone)
+            End Select
+            img = b
+            lastrotationangle = (lastrotationangle + degrees) Mod 360
+            hidefloating()
+            renderpage()
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E323"
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' -1 toggles, 0 unlocks, 1 locks: a locked Panel1 keeps its scroll position across pages.
+    ''' </summary>
     Public Sub scrolllock(ByVal mode As Integer)
-        Throw New NotImplementedException()
+        Try
+            Dim lockit As Boolean = If(mode = -1, Not Buttonscrolllock.Visible, mode = 1)
+            Buttonscrolllock.Visible = lockit
+            Pointscrolllock = New Point(-Panel1.AutoScrollPosition.X, -Panel1.AutoScrollPosition.Y)
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E324"
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' -1 toggles, 0 scrollbars, 1 panning: dragging the image scrolls Panel1 (PictureBox2's
+    ''' mouse handlers read panning).
+    ''' </summary>
     Public Sub setpanscroll(ByVal mode As Integer)
-        Throw New NotImplementedException()
+        Try
+            panning = If(mode = -1, Not panning, mode = 1)
+            If panning And operationtype = "" Then
+                PictureBox2.Cursor = Cursors.Hand
+            ElseIf operationtype = "" Then
+                PictureBox2.Cursor = Cursors.Default
+            End If
+            ToolStripStatusLabelxy.Text = If(panning, "Panning", "Scrollbars")
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E325"
+        End Try
     End Sub
 
+#End Region
+
+#Region "Thumbnails"
+
+    ''' <summary>
+    ''' Shows or hides the thumbnail column (five pages at a time) for a document of several pages.
+    ''' </summary>
     Public Sub showthumbnails()
-        Throw New NotImplementedException()
+        Try
+            If PanelThumbnails.Visible Then
+                PanelThumbnails.Visible = False
+                thumbnails_on = False
+                resizewindow(0)
+                renderpage()
+                Exit Sub
+            End If
+            If img Is Nothing Or nrpages < 2 Or Not thumbsenabled Then
+                Beep()
+                Exit Sub
+            End If
+
+            thumb_w = 120
+            thumb_h = 104
+            suspend = False
+            ProgressBar1.Maximum = nrpages
+            ProgressBar1.Value = 0
+            ProgressBar1.Visible = True
+            For p As Integer = 1 To nrpages
+                If thumbs(p) Is Nothing Then thumbs(p) = makethumb(p)
+                ProgressBar1.Value = p
+                Application.DoEvents()
+                If suspend Then Exit For
+            Next
+            ProgressBar1.Visible = False
+
+            Label3.Text = nrpages & " pages"
+            Dim pages() As PictureBox = {Page1, Page2, Page3, Page4, Page5}
+            Dim labels() As Label = {LabelPage1, LabelPage2, LabelPage3, LabelPage4, LabelPage5}
+            For k As Integer = 0 To 4
+                pages(k).SetBounds(8, 24 + k * 110, thumb_w, thumb_h)
+                pages(k).SizeMode = PictureBoxSizeMode.CenterImage
+                labels(k).Location = New Point(8, 24 + k * 110)
+                labels(k).BringToFront()
+            Next
+            marker2.SendToBack()
+            VScrollBar3.SetBounds(136, 24, 16, 5 * 110)
+            VScrollBar3.Minimum = 1
+            VScrollBar3.Maximum = nrpages
+            VScrollBar3.LargeChange = 5
+            VScrollBar3.SmallChange = 1
+            VScrollBar3.Enabled = nrpages > 5
+            VScrollBar3.Value = Math.Max(1, Math.Min(currentpage, nrpages - 4))
+            currentthumb = VScrollBar3.Value
+            fillthumbs()
+
+            PanelThumbnails.Visible = True
+            thumbnails_on = True
+            resizewindow(0)
+            renderpage()
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E330"
+        End Try
     End Sub
 
-    Public Sub readrecentfiles()
-        Throw New NotImplementedException()
+    ''' <summary>
+    ''' Page p shrunk into thumb_w x thumb_h, keeping its proportions.
+    ''' </summary>
+    Private Function makethumb(ByVal p As Integer) As Bitmap
+        Dim edited As String = Path.Combine(tempfoldermultipage, "page" & p & ".png")
+        Using b As Bitmap = If(p = currentpage, CType(img.Clone(), Bitmap), If(File.Exists(edited), readpage(edited, 1), readpage(sourcefile, p)))
+            Dim s As Single = Math.Min(thumb_w / b.Width, thumb_h / b.Height)
+            Dim t As New Bitmap(Math.Max(1, CInt(b.Width * s)), Math.Max(1, CInt(b.Height * s)))
+            Using g As Graphics = Graphics.FromImage(t)
+                g.Clear(Color.White)
+                g.InterpolationMode = InterpolationMode.HighQualityBicubic
+                g.DrawImage(b, 0, 0, t.Width, t.Height)
+            End Using
+            Return t
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Puts pages currentthumb..currentthumb+4 in Page1..Page5 and marks the current page.
+    ''' </summary>
+    Private Sub fillthumbs()
+        Dim pages() As PictureBox = {Page1, Page2, Page3, Page4, Page5}
+        Dim labels() As Label = {LabelPage1, LabelPage2, LabelPage3, LabelPage4, LabelPage5}
+        marker2.Visible = False
+        For k As Integer = 0 To 4
+            Dim p As Integer = currentthumb + k
+            pages(k).Visible = p <= nrpages
+            labels(k).Visible = p <= nrpages
+            If p <= nrpages Then
+                pages(k).Image = thumbs(p)
+                labels(k).Text = p
+                If p = currentpage Then
+                    marker2.SetBounds(pages(k).Left - 4, pages(k).Top - 4, pages(k).Width + 8, pages(k).Height + 8)
+                    marker2.Visible = True
+                End If
+            End If
+        Next
     End Sub
+
+    Private Sub VScrollBar3_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles VScrollBar3.ValueChanged
+        Try
+            currentthumb = VScrollBar3.Value
+            If PanelThumbnails.Visible Then fillthumbs()
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E331"
+        End Try
+    End Sub
+
+    Private Sub Page1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Page1.Click, Page2.Click, Page3.Click, Page4.Click, Page5.Click
+        Dim pages() As PictureBox = {Page1, Page2, Page3, Page4, Page5}
+        openpage(currentthumb + Array.IndexOf(pages, sender), True)
+    End Sub
+
+    Private Sub PictureBoxThumbnail_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBoxThumbnail.Click
+        showthumbnails()
+    End Sub
+
+    ''' <summary>
+    ''' Stops a long page or thumbnail run.
+    ''' </summary>
+    Private Sub ProgressBar1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProgressBar1.Click
+        suspend = True
+    End Sub
+
+#End Region
+
+#Region "Recent files"
+
+    ''' <summary>
+    ''' Reads recentfiles.xml (beside setup1.xml) into arrayrecentfiles.
+    ''' </summary>
+    Public Sub readrecentfiles()
+        Try
+            For i As Integer = 0 To 5
+                arrayrecentfiles(i) = ""
+            Next
+            Dim xml As String = Path.Combine(xmlfolder, "recentfiles.xml")
+            If Not File.Exists(xml) Then Exit Sub
+            Dim doc As New Xml.XmlDocument
+            doc.Load(xml)
+            For i As Integer = 0 To 5
+                Dim n As Xml.XmlNode = doc.DocumentElement("File" & (i + 1))
+                If n IsNot Nothing Then arrayrecentfiles(i) = n.InnerText
+            Next
+            hasrecentfiles = If(arrayrecentfiles(0) = "", "none", "yes")
+            xmlread = True
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E340"
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Puts filename first in the recent files (six at most) and writes recentfiles.xml the way
+    ''' FormSetup writes setup1.xml.
+    ''' </summary>
+    Private Sub addrecentfile(ByVal filename As String)
+        Try
+            Dim list As List(Of String) = arrayrecentfiles.Where(Function(f) f <> "" AndAlso Not String.Equals(f, filename, StringComparison.OrdinalIgnoreCase)).ToList()
+            list.Insert(0, filename)
+            For i As Integer = 0 To 5
+                arrayrecentfiles(i) = If(i < list.Count, list(i), "")
+            Next
+            hasrecentfiles = "yes"
+
+            Dim xmlw As New Xml.XmlTextWriter(Path.Combine(xmlfolder, "recentfiles.xml"), System.Text.Encoding.UTF8)
+            xmlw.WriteStartDocument()
+            xmlw.WriteStartElement("RecentFiles")
+            For i As Integer = 0 To 5
+                xmlw.WriteStartElement("File" & (i + 1))
+                xmlw.WriteString(arrayrecentfiles(i))
+                xmlw.WriteEndElement()
+            Next
+            xmlw.WriteEndElement()
+            xmlw.WriteEndDocument()
+            xmlw.Flush()
+            xmlw.Close()
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E341"
+        End Try
+    End Sub
+
+#End Region
 
 End Class
