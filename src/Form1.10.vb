@@ -143,6 +143,7 @@ Partial Public Class Form1
             win_height = Me.Height
         End If
         resizewindow(0)
+        If displaysize <> "size_actual" And Not iszoom Then renderpage()
 
     End Sub
 

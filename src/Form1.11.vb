@@ -703,4 +703,154 @@ Partial Public Class Form1
 
 #End Region
 
+#Region "Menu buttons and keys"
+
+    ''' <summary>
+    ''' The File window under the button: the full one with an image, the simple one without.
+    ''' </summary>
+    Private Sub ButtonMenuFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonMenuFile.Click
+        Try
+            Dim pt As Point = ButtonMenuFile.PointToScreen(New Point(0, ButtonMenuFile.Height))
+            If img Is Nothing Then
+                frmFileOpenSimple = New FormFileOpenSimple
+                frmFileOpenSimple.Location = pt
+                frmFileOpenSimple.Show()
+            Else
+                frmFileOpen = New FormFileOpen
+                frmFileOpen.Location = pt
+                frmFileOpen.Show()
+            End If
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E342"
+        End Try
+    End Sub
+
+    Private Sub ButtonMenuFile_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonMenuFile.MouseUp
+        If e.Button = Windows.Forms.MouseButtons.Right Then ContextMenuStripFile.Show(ButtonMenuFile, e.Location)
+    End Sub
+
+    Private Sub ButtonMenuFile_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles ButtonMenuFile.Paint
+        Try
+            If ButtonMenuFile.Enabled = True Then
+                If bdr1 = True Then
+                    Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 15, 125, 210), 3)
+                    e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuFile.Width - 3, ButtonMenuFile.Height - 3))
+                Else
+                    Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 3)
+                    e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuFile.Width - 3, ButtonMenuFile.Height - 3))
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' File name, page n of m, pixel size, resolution and bit depth of the shown page.
+    ''' </summary>
+    Public Function imageinfo() As String
+        If img Is Nothing Then Return ""
+        Dim name As String = If(currentfile = "", "(no file)", currentfile)
+        Return name & vbCrLf & "Page " & currentpage & " of " & nrpages & vbCrLf & _
+            img.Width & " x " & img.Height & " pixels, " & CInt(img.HorizontalResolution) & " x " & CInt(img.VerticalResolution) & " dpi" & vbCrLf & _
+            sourcebits & " bits per pixel"
+    End Function
+
+    ''' <summary>
+    ''' Image information in FormMessage (read-only text, OK only).
+    ''' </summary>
+    Private Sub ButtonMenuInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonMenuInfo.Click
+        Try
+            If frmMessage IsNot Nothing AndAlso Not frmMessage.IsDisposed Then frmMessage.Close()
+            frmMessage = New FormMessage
+            frmMessage.Text = "Image information"
+            frmMessage.TextBox1.Text = imageinfo()
+            frmMessage.ButtonNo.Visible = False
+            frmMessage.ButtonYes.Text = "OK"
+            frmMessage.Location = ButtonMenuInfo.PointToScreen(New Point(0, ButtonMenuInfo.Height))
+            frmMessage.Show()
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E343"
+        End Try
+    End Sub
+
+    Private Sub ButtonMenuInfo_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonMenuInfo.MouseDown
+        If e.Button = Windows.Forms.MouseButtons.Right Then ButtonMenuInfo_Click(sender, e)
+    End Sub
+
+    Private Sub ButtonPanning_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonPanning.Click
+        setpanscroll(-1)
+    End Sub
+
+    Private Sub Buttonscrolllock_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Buttonscrolllock.Click
+        scrolllock(-1)
+    End Sub
+
+    ''' <summary>
+    ''' The shortcut keys (KeyPreview is on; the context menus' ShortcutKeys do not fire by themselves).
+    ''' </summary>
+    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        Try
+            e.Handled = True
+            If e.Control And e.Shift And e.KeyCode = Keys.O Then
+                NextPrior(1)
+                Exit Sub
+            End If
+            If e.Control Then
+                Select Case e.KeyCode
+                    Case Keys.O
+                        openfile()
+                    Case Keys.S
+                        savefile()
+                    Case Keys.P
+                        printimage(currentfile, True)
+                    Case Keys.C
+                        CopyToolStripMenuItem_Click(CopyToolStripMenuItem, EventArgs.Empty)
+                    Case Keys.V
+                        PasteToolStripMenuItem_Click(PasteToolStripMenuItem, EventArgs.Empty)
+                    Case Keys.Down
+                        NextPrior(1)
+                    Case Keys.Up
+                        NextPrior(-1)
+                    Case Keys.R
+                        RotateDisplay(90)
+                    Case Keys.L
+                        RotateDisplay(270)
+                    Case Keys.Oemplus, Keys.Add
+                        zoom(1)
+                    Case Keys.OemMinus, Keys.Subtract
+                        zoom(0)
+                    Case Keys.Delete
+                        If currentitem > 0 AndAlso mvalidate(currentitem) Then deletecurrentitem(currentitem, False)
+                    Case Else
+                        e.Handled = False
+                End Select
+                Exit Sub
+            End If
+            Select Case e.KeyCode
+                Case Keys.PageDown
+                    openpage(currentpage + 1, True)
+                Case Keys.PageUp
+                    openpage(currentpage - 1, True)
+                Case Keys.Home
+                    openpage(1, True)
+                Case Keys.End
+                    openpage(nrpages, True)
+                Case Keys.Delete
+                    If currentitem > 0 AndAlso mvalidate(currentitem) Then deletecurrentitem(currentitem, True)
+                Case Keys.Escape
+                    If operationtype <> "markup" Then operationtype = ""
+                    PictureBox2.Cursor = If(panning, Cursors.Hand, Cursors.Default)
+                Case Else
+                    e.Handled = False
+            End Select
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E344"
+        End Try
+    End Sub
+
+#End Region
+
 End Class

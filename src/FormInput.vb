@@ -1,12 +1,55 @@
-'Placeholder until the viewing issue writes the input prompt.
+''' <summary>
+''' Small modal prompt: callers set Label1, numeric and the buttons' visibility, call ShowDialog
+''' and read TextBox1 (empty after Cancel or No) or Tag ("OK", "CANCEL", "NO").
+''' </summary>
 Public Class FormInput
-    Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' True: TextBox1 takes digits only.
+    ''' </summary>
     Public numeric As Boolean = False
-    Friend WithEvents Label1 As New System.Windows.Forms.Label
-    Friend WithEvents TextBox1 As New System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As New System.Windows.Forms.Button
-    Friend WithEvents Button2 As New System.Windows.Forms.Button
-    Friend WithEvents Button3 As New System.Windows.Forms.Button
+
+    Private Sub FormInput_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then
+            TextBox1.Text = ""
+            Me.Tag = ""
+            Me.ActiveControl = TextBox1
+        End If
+    End Sub
+
+    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
+        If numeric And Not Char.IsDigit(e.KeyChar) And Not Char.IsControl(e.KeyChar) Then e.Handled = True
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Tag = "OK"
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Hide()
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        TextBox1.Text = ""
+        Me.Tag = "CANCEL"
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Me.Hide()
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        TextBox1.Text = ""
+        Me.Tag = "NO"
+        Me.DialogResult = Windows.Forms.DialogResult.No
+        Me.Hide()
+    End Sub
+
+    ''' <summary>
+    ''' The prompt is a singleton (frmInput): it hides instead of closing. Closing a modal dialog
+    ''' only hides it already, and must not be cancelled or ShowDialog would not return.
+    ''' </summary>
+    Private Sub FormInput_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If Not Me.Modal Then
+            Me.Hide()
+            e.Cancel = True
+        End If
+    End Sub
 
 End Class

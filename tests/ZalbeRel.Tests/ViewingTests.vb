@@ -112,4 +112,170 @@ Public Class ViewingTests
                       End Sub)
     End Sub
 
+    Private Sub Key(ByVal f As Form1, ByVal k As Keys)
+        f.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {New KeyEventArgs(k)})
+    End Sub
+
+    <Fact>
+    Public Sub TheKeysPageAndRotate()
+        WithXmlFolder(Sub(f, folder)
+                          Assert.True(f.loadfile(MakeTiff(folder, 3)))
+                          Key(f, Keys.End)
+                          Assert.Equal(3, currentpage)
+                          Key(f, Keys.PageUp)
+                          Assert.Equal(2, currentpage)
+                          Key(f, Keys.Home)
+                          Assert.Equal(1, currentpage)
+                          Key(f, Keys.PageDown)
+                          Assert.Equal(2, currentpage)
+                          Key(f, Keys.Control Or Keys.R)
+                          Assert.Equal(80, img.Width)
+                          Assert.Equal(120, img.Height)
+                          Key(f, Keys.Control Or Keys.L)
+                          Assert.Equal(120, img.Width)
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DisplaySizesAndZoomKeepTheRatio()
+        WithXmlFolder(Sub(f, folder)
+                          Assert.True(f.loadfile(MakePng(folder, "big.png", 3000, 2000)))
+                          f.size2actual()
+                          Assert.Equal(3000, f.PictureBox2.Image.Width)
+                          Assert.Equal(1.0F, ratiox)
+                          f.size2fit()
+                          Assert.True(f.PictureBox2.Width <= f.Panel1.ClientSize.Width And f.PictureBox2.Height <= f.Panel1.ClientSize.Height)
+                          Assert.Equal("size_fit", displaysize)
+                          f.size2width()
+                          Assert.InRange(f.PictureBox2.Width, f.Panel1.ClientSize.Width - 30, f.Panel1.ClientSize.Width)
+                          Dim w As Integer = f.PictureBox2.Image.Width
+                          Key(f, Keys.Control Or Keys.Oemplus)
+                          Assert.InRange(f.PictureBox2.Image.Width, CInt(w * 1.25) - 1, CInt(w * 1.25) + 1)
+                          f.zoom(-1)
+                          Assert.Equal(w, f.PictureBox2.Image.Width)
+                          Assert.Equal(img.Width / f.PictureBox2.Image.Width, ratiox, 4)
+                          Assert.Equal(img.Height / f.PictureBox2.Image.Height, ratioy, 4)
+                          f.size2actual()
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RecentFilesSurviveAReloadUnlessExcluded()
+        WithXmlFolder(Sub(f, folder)
+                          Dim a As String = MakePng(folder, "a.png", 40, 30)
+                          Dim b As String = MakePng(folder, "b.png", 40, 30)
+                          Array.Clear(arrayrecentfiles, 0, 6)
+                          Assert.True(f.loadfile(a))
+                          Assert.True(f.loadfile(b))
+                          Assert.True(f.loadfile(a))
+                          excluderecentfiles = True
+                          Assert.True(f.loadfile(MakePng(folder, "shot.png", 40, 30)))
+                          Assert.False(excluderecentfiles)
+                          arrayrecentfiles(0) = ""
+                          f.readrecentfiles()
+                          Assert.Equal(a, arrayrecentfiles(0))
+                          Assert.Equal(b, arrayrecentfiles(1))
+                          Assert.Equal("", arrayrecentfiles(2))
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NextAndPriorFileInTheFolder()
+        WithXmlFolder(Sub(f, folder)
+                          Dim a As String = MakePng(folder, "a.png", 40, 30)
+                          Dim b As String = MakePng(folder, "b.png", 50, 30)
+                          IO.File.WriteAllText(Path.Combine(folder, "c.txt"), "")
+                          Assert.True(f.loadfile(a))
+                          Assert.True(f.NextPrior(1))
+                          Assert.Equal(b, currentfile)
+                          Assert.False(f.NextPrior(1))
+                          Assert.Equal(b, currentfile)
+                          Key(f, Keys.Control Or Keys.Up)
+                          Assert.Equal(a, currentfile)
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ThumbnailsShowFivePagesAndOpenTheClickedOne()
+        WithXmlFolder(Sub(f, folder)
+                          Assert.True(f.loadfile(MakeTiff(folder, 7)))
+                          Assert.True(f.PictureBoxThumbnail.Visible)
+                          f.showthumbnails()
+                          Assert.True(f.PanelThumbnails.Visible)
+                          Assert.True(f.Panel1.Left >= f.PanelThumbnails.Right)
+                          Assert.Equal("1", f.LabelPage1.Text)
+                          Assert.NotNull(f.Page5.Image)
+                          f.VScrollBar3.Value = 3
+                          Assert.Equal("7", f.LabelPage5.Text)
+                          f.Page2.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Page2, New Object() {EventArgs.Empty})
+                          Assert.Equal(4, currentpage)
+                          Assert.True(f.marker2.Visible)
+                          Assert.Equal(f.Page2.Top - 4, f.marker2.Top)
+                          f.showthumbnails()
+                          Assert.False(f.PanelThumbnails.Visible)
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FileButtonInfoBlankSheetAndCopyFileName()
+        WithXmlFolder(Sub(f, folder)
+                          f.closefile()
+                          f.ButtonMenuFile.PerformClick()
+                          Assert.True(frmFileOpenSimple.Visible)
+                          frmFileOpenSimple.Close()
+                          Dim a As String = MakePng(folder, "a.png", 40, 30)
+                          Assert.True(f.loadfile(a))
+                          f.ButtonMenuFile.PerformClick()
+                          Assert.True(frmFileOpen.Visible)
+                          frmFileOpen.Close()
+                          f.CopyFileNameToClipboardToolStripMenuItem.PerformClick()
+                          Assert.Equal(a, Clipboard.GetText())
+                          f.createblanksheet()
+                          Assert.Equal("", currentfile)
+                          Assert.Equal(1, nrpages)
+                          f.ButtonMenuInfo.PerformClick()
+                          Assert.Equal("Page 1 of 1", frmMessage.TextBox1.Lines(1))
+                          Assert.Equal("850 x 1100 pixels, 100 x 100 dpi", frmMessage.TextBox1.Lines(2))
+                          frmMessage.Close()
+                          Assert.Equal(Color.White.ToArgb(), img.GetPixel(10, 10).ToArgb())
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PanningAndScrollLockToggle()
+        WithXmlFolder(Sub(f, folder)
+                          Dim was As Boolean = panning
+                          f.ButtonPanning.PerformClick()
+                          Assert.NotEqual(was, panning)
+                          f.setpanscroll(-1)
+                          Assert.Equal(was, panning)
+                          Assert.True(f.loadfile(MakeTiff(folder, 3)))
+                          f.size2actual()
+                          f.Panel1.AutoScrollPosition = New Point(0, 0)
+                          f.scrolllock(-1)
+                          Assert.True(f.Buttonscrolllock.Visible)
+                          f.Buttonscrolllock.PerformClick()
+                          Assert.False(f.Buttonscrolllock.Visible)
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheInputPromptTakesDigitsOnlyWhenNumericAndStartsEmpty()
+        Ui(Sub()
+               frmInput.TextBox1.Text = "old"
+               frmInput.numeric = True
+               frmInput.Show()
+               Assert.Equal("", frmInput.TextBox1.Text)
+               Dim press As New KeyPressEventArgs("a"c)
+               frmInput.TextBox1.GetType().GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmInput.TextBox1, New Object() {press})
+               Assert.True(press.Handled)
+               frmInput.TextBox1.Text = "12"
+               frmInput.Button1.PerformClick()
+               Assert.False(frmInput.Visible)
+               Assert.Equal("12", frmInput.TextBox1.Text)
+               Assert.Equal("OK", frmInput.Tag)
+               frmInput.numeric = False
+           End Sub)
+    End Sub
+
 End Class
