@@ -342,7 +342,8 @@ Partial Public Class Form1
             If Not iszoom Then displayscale = displayscalefor(displaysize)
             Dim w As Integer = Math.Max(1, CInt(img.Width * displayscale))
             Dim h As Integer = Math.Max(1, CInt(img.Height * displayscale))
-            Dim b As New Bitmap(w, h, Imaging.PixelFormat.Format24bppRgb)
+            '32 bpp: libgdiplus does not draw a 24 bpp bitmap on an X11 window
+            Dim b As New Bitmap(w, h, Imaging.PixelFormat.Format32bppArgb)
             Using g As Graphics = Graphics.FromImage(b)
                 g.Clear(Color.White)
                 If w = img.Width And h = img.Height Then
@@ -354,12 +355,11 @@ Partial Public Class Form1
                 g.DrawImage(img, New Rectangle(0, 0, w, h), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel)
             End Using
             Dim old As Image = PictureBox2.Image
+            PictureBox2.SetBounds(Math.Max(0, (Panel1.ClientSize.Width - w) \ 2) + Panel1.AutoScrollPosition.X, Math.Max(0, (Panel1.ClientSize.Height - h) \ 2) + Panel1.AutoScrollPosition.Y, w, h)
             PictureBox2.Image = b
             If old IsNot Nothing AndAlso old IsNot img Then old.Dispose()
-            PictureBox2.Size = New Size(w, h)
             ratiox = img.Width / w
             ratioy = img.Height / h
-            PictureBox2.Location = New Point(Math.Max(0, (Panel1.ClientSize.Width - w) \ 2) + Panel1.AutoScrollPosition.X, Math.Max(0, (Panel1.ClientSize.Height - h) \ 2) + Panel1.AutoScrollPosition.Y)
             PictureBox2.Refresh()
         Catch ex As Exception
             Beep()
