@@ -89,6 +89,7 @@ Partial Public Class Form1
                 img = New Bitmap(850, 1100, Imaging.PixelFormat.Format24bppRgb)
             End If
             img.SetResolution(100, 100)
+            pagebits = 24
             Using g As Graphics = Graphics.FromImage(img)
                 g.Clear(Color.White)
             End Using
@@ -110,7 +111,7 @@ Partial Public Class Form1
     ''' renders the page.
     ''' </summary>
     Private Sub showimage()
-        sourcebits = Image.GetPixelFormatSize(img.PixelFormat)
+        sourcebits = pagebits
         outputbits = sourcebits
         iszoom = False
         lastrotationangle = 0
@@ -244,6 +245,11 @@ Partial Public Class Form1
     End Function
 
     ''' <summary>
+    ''' Bit depth of the page readpage read last (its copy is 32 bpp).
+    ''' </summary>
+    Dim pagebits As Integer = 24
+
+    ''' <summary>
     ''' A copy of page n of the file (resolution kept), so the file is not locked.
     ''' </summary>
     Private Function readpage(ByVal filename As String, ByVal page As Integer) As Bitmap
@@ -253,6 +259,7 @@ Partial Public Class Form1
                     oFDimension = FrameDimension.Page
                     im.SelectActiveFrame(oFDimension, page - 1)
                 End If
+                pagebits = Image.GetPixelFormatSize(im.PixelFormat)
                 Dim b As New Bitmap(im)
                 If im.HorizontalResolution > 0 And im.VerticalResolution > 0 Then b.SetResolution(im.HorizontalResolution, im.VerticalResolution)
                 Return b
@@ -279,6 +286,7 @@ Partial Public Class Form1
             End If
             Dim keep As Point = New Point(-Panel1.AutoScrollPosition.X, -Panel1.AutoScrollPosition.Y)
             img = b
+            sourcebits = pagebits
             currentpage = page
             lastrotationangle = 0
             PanelResize.Visible = False

@@ -133,6 +133,10 @@ Public Class ViewingTests
                           Assert.Equal(120, img.Height)
                           Key(f, Keys.Control Or Keys.L)
                           Assert.Equal(120, img.Width)
+                          Key(f, Keys.Control Or Keys.C)
+                          Assert.Equal("crop", operationtype)
+                          Key(f, Keys.Escape)
+                          Assert.Equal("", operationtype)
                       End Sub)
     End Sub
 
