@@ -153,7 +153,7 @@ Partial Public Class Form1
             currentitem = 0
             backup_current = 0
             backup_max = 0
-            For i As Integer = 0 To thumbs.GetUpperBound(0)
+            For i As Integer = 1 To thumbs.GetUpperBound(0)
                 If thumbs(i) Is Nothing Then Exit For
                 thumbs(i).Dispose()
                 thumbs(i) = Nothing
@@ -284,7 +284,7 @@ Partial Public Class Form1
             Else
                 b = readpage(sourcefile, page)
             End If
-            Dim keep As Point = New Point(-Panel1.AutoScrollPosition.X, -Panel1.AutoScrollPosition.Y)
+            If Buttonscrolllock.Visible Then Pointscrolllock = New Point(-Panel1.AutoScrollPosition.X, -Panel1.AutoScrollPosition.Y)
             img = b
             sourcebits = pagebits
             currentpage = page
@@ -292,7 +292,7 @@ Partial Public Class Form1
             PanelResize.Visible = False
             If Buttonscrolllock.Visible Then
                 renderpage()
-                Panel1.AutoScrollPosition = keep
+                Panel1.AutoScrollPosition = Pointscrolllock
             Else
                 Panel1.AutoScrollPosition = New Point(0, 0)
                 renderpage()
@@ -548,7 +548,8 @@ Partial Public Class Form1
             ProgressBar1.Value = 0
             ProgressBar1.Visible = True
             For p As Integer = 1 To nrpages
-                If thumbs(p) Is Nothing Then thumbs(p) = makethumb(p)
+                'the current page may have been edited since its thumbnail was made
+                If thumbs(p) Is Nothing Or p = currentpage Then thumbs(p) = makethumb(p)
                 ProgressBar1.Value = p
                 Application.DoEvents()
                 If suspend Then Exit For

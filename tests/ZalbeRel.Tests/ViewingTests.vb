@@ -246,20 +246,24 @@ Public Class ViewingTests
     End Sub
 
     <Fact>
-    Public Sub PanningAndScrollLockToggle()
+    Public Sub PanningAndScrollLockKeepsThePositionAcrossPages()
         WithXmlFolder(Sub(f, folder)
                           Dim was As Boolean = panning
                           f.ButtonPanning.PerformClick()
                           Assert.NotEqual(was, panning)
                           f.setpanscroll(-1)
                           Assert.Equal(was, panning)
-                          Assert.True(f.loadfile(MakeTiff(folder, 3)))
+                          Assert.True(f.loadfile(MakePng(folder, "big.png", 3000, 2000)))
                           f.size2actual()
-                          f.Panel1.AutoScrollPosition = New Point(0, 0)
+                          f.Panel1.AutoScrollPosition = New Point(500, 300)
                           f.scrolllock(-1)
                           Assert.True(f.Buttonscrolllock.Visible)
+                          f.openpage(1, True)
+                          Assert.Equal(New Point(-500, -300), f.Panel1.AutoScrollPosition)
                           f.Buttonscrolllock.PerformClick()
                           Assert.False(f.Buttonscrolllock.Visible)
+                          f.openpage(1, True)
+                          Assert.Equal(New Point(0, 0), f.Panel1.AutoScrollPosition)
                       End Sub)
     End Sub
 
