@@ -26,6 +26,8 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub openfileprelim(ByVal filename As String)
         Try
+            'an empty recent-file slot
+            If filename = "" Then Exit Sub
             If Not confirmclose() Then Exit Sub
             If Not loadfile(filename) Then
                 MessageBox.Show("The file cannot be opened:" & vbCrLf & filename, "Open File", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -279,6 +281,8 @@ Partial Public Class Form1
 
             Dim edited As String = Path.Combine(tempfoldermultipage, "page" & page & ".png")
             Dim b As Bitmap
+            'a blank sheet has no source to reload
+            If sourcefile = "" And Not File.Exists(edited) Then Exit Sub
             If File.Exists(edited) Then
                 b = readpage(edited, 1)
             Else
