@@ -144,7 +144,6 @@ Partial Public Class Form1
         End If
         resizewindow(0)
         If displaysize <> "size_actual" And Not iszoom Then renderpage()
-        If displaysize <> "size_actual" And Not iszoom Then renderpage()
 
     End Sub
 
