@@ -197,12 +197,12 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' True when the open image has edits that no save has kept: edited pages in the multipage
-    ''' temp folder, markups, or commits.
+    ''' True when the open image has edits that no save has kept: markups, or edited pages in the
+    ''' multipage temp folder since the last save.
     ''' </summary>
     Public Function unsavedchanges() As Boolean
         If img Is Nothing Then Return False
-        Return Directory.GetFiles(tempfoldermultipage).Length > 0 Or mCount > 0 Or backup_current > 1
+        Return (Directory.GetFiles(tempfoldermultipage).Length > 0 And Not filesaved) Or mCount > 0
     End Function
 
     ''' <summary>

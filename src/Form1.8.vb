@@ -783,16 +783,7 @@ Partial Public Class Form1
     Private Sub CloseToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CloseToolStripMenuItem.Click
         ' If the temp folder is missing, GetFiles throws and the file stays open with only a beep.
         Try
-            Dim resultMultiPage() As String = Directory.GetFiles(tempfoldermultipage)
-            ' GetUpperBound(0) is -1 only for an empty array. So the prompt appears when the
-            ' multipage temp folder holds any file, when markups exist, or when backup_current
-            ' exceeds 1.
-            If resultMultiPage.GetUpperBound(0) <> -1 Or mCount > 0 Or backup_current > 1 Then
-                Dim strmsg As String = "Are you sure you want to close the image?  Any changes you made to the image page or pages will be lost and are not recoverable."
-                If MessageBox.Show(strmsg, "Close File", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
-                    Exit Sub
-                End If
-            End If
+            If Not frmMain.confirmclose() Then Exit Sub
 
             frmMain.closefile()
         Catch ex As Exception

@@ -145,18 +145,8 @@ Public Class FormFileOpen
 
     Private Sub ButtonCloseFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCloseFile.Click
         Try
-            'check if any pages open to close
-            Dim FileArray() As String = System.IO.Directory.GetFiles(tempfoldermultipage)
-            ' GetUpperBound(0) is -1 for an empty folder. The prompt appears only if temp pages
-            ' exist, mCount is above zero or backup_current is above one. Otherwise the file
-            ' closes without asking.
-            If FileArray.GetUpperBound(0) <> -1 Or mCount > 0 Or backup_current > 1 Then
-                Dim msg As String = "Are you sure you want to close the image?  Any changes you made to the image page or pages will be lost and are not recoverable."
-                If MessageBox.Show(msg, "Close File", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
-                    ' Answering No leaves both the file and this panel open.
-                    Exit Sub 'user chooses not to close
-                End If
-            End If
+            'check if any unsaved edits would be dropped; answering No leaves both the file and this panel open
+            If Not frmMain.confirmclose() Then Exit Sub 'user chooses not to close
             frmMain.closefile()
             Me.Close()
         Catch ex As Exception
