@@ -63,11 +63,7 @@ Partial Public Class Form1
         Directory.CreateDirectory(tempfoldermultipage)
         savepng(img, Path.Combine(tempfoldermultipage, "page" & currentpage & ".png"))
         filesaved = False
-        Try
-            'issue3's renderpage (late bound until that branch is merged)
-            CallByName(Me, "renderpage", CallType.Method)
-        Catch ex As MissingMemberException
-        End Try
+        renderpage()
     End Sub
 
     ''' <summary>
@@ -308,30 +304,23 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' A copy of page n (1-based): img for the current page, else its edited copy in the
-    ''' multipage temp folder, else the page of currentfile.
+    ''' multipage temp folder, else the page of sourcefile.
     ''' </summary>
     Private Function pageimage(ByVal n As Integer) As Bitmap
         If n = currentpage Or nrpages <= 1 Then Return CType(img.Clone(), Bitmap)
         Dim edited As String = Path.Combine(tempfoldermultipage, "page" & n & ".png")
-        If File.Exists(edited) Then Return loadframes(edited)(0)
-        Return loadframes(currentfile, n - 1)(0)
+        If File.Exists(edited) Then Return readpage(edited, 1)
+        Return readpage(sourcefile, n)
     End Function
 
     ''' <summary>
-    ''' The pages of an image file (or only page index, 0-based) as bitmaps with their resolution;
-    ''' the file is read into memory so it stays free to be overwritten.
+    ''' All pages of an image file as bitmaps with their resolution.
     ''' </summary>
-    Private Function loadframes(ByVal filename As String, Optional ByVal index As Integer = -1) As List(Of Bitmap)
+    Private Function loadframes(ByVal filename As String) As List(Of Bitmap)
         Dim frames As New List(Of Bitmap)
         Using src As Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(filename)))
-            Dim n As Integer = 1
-            If src.RawFormat.Equals(ImageFormat.Tiff) Then n = src.GetFrameCount(FrameDimension.Page)
-            For i As Integer = 0 To n - 1
-                If index >= 0 And index <> i Then Continue For
-                If n > 1 Then src.SelectActiveFrame(FrameDimension.Page, i)
-                Dim b As New Bitmap(src)
-                b.SetResolution(src.HorizontalResolution, src.VerticalResolution)
-                frames.Add(b)
+            For i As Integer = 1 To src.GetFrameCount(FrameDimension.Page)
+                frames.Add(readpage(filename, i))
             Next
         End Using
         Return frames

@@ -10,26 +10,14 @@ Public Class SaveTests
         currentpage = page
         nrpages = pages
         currentfile = file
+        sourcefile = file
     End Sub
 
     ''' <summary>
     ''' Leaves the program idle with no image, markups, undo states or page files.
     ''' </summary>
     Private Sub ClearPage(ByVal f As Form1)
-        img = Nothing
-        mCount = 0
-        For i As Integer = 0 To backupfiles.GetUpperBound(0)
-            backupfiles(i) = Nothing
-        Next
-        backup_current = 0
-        backup_max = 0
-        filesaved = True
-        nrpages = 0
-        currentpage = 0
-        currentfile = ""
-        For Each p As String In Directory.GetFiles(tempfoldermultipage)
-            File.Delete(p)
-        Next
+        f.closefile()
         f.ButtonMenuUndo.Enabled = False
         f.ButtonMenuRedo.Enabled = False
         f.ToolStripStatusLabelError.Text = ""
