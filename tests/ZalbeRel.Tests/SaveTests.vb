@@ -80,6 +80,35 @@ Public Class SaveTests
            End Sub)
     End Sub
 
+    ''' <summary>
+    ''' An undo of an edit on another page goes back to that page and reverts it there.
+    ''' </summary>
+    <Fact>
+    Public Sub UndoRevertsTheEditOnItsOwnPage()
+        Dim f As Form1 = MainForm()
+        Dim src As String = Path.Combine(TestFolder(), "two.tif")
+        Ui(Sub()
+               SetPage(f, WhiteBitmap(40, 30), 1, 2)
+               f.writepages(src, New List(Of Integer) From {1, 1}, False, False)
+               SetPage(f, WhiteBitmap(40, 30), 1, 2, src)
+               f.create_temp()
+               gt.Clear(Color.Red)
+               f.savetemppage()
+               f.openpage(2, True)
+               Assert.Equal(Color.White.ToArgb(), img.GetPixel(5, 5).ToArgb())
+
+               f.undo()
+               Assert.Equal(1, currentpage)
+               Assert.Equal(Color.White.ToArgb(), img.GetPixel(5, 5).ToArgb())
+               Assert.Equal(Color.White.ToArgb(), PageFile(1).ToArgb())
+               f.redo()
+               Assert.Equal(Color.Red.ToArgb(), img.GetPixel(5, 5).ToArgb())
+               Assert.Equal(Color.Red.ToArgb(), PageFile(1).ToArgb())
+               Assert.Equal("", f.ToolStripStatusLabelError.Text)
+               ClearPage(f)
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub ACommitAfterRenderTransparentKeepsTheAlpha()
         Dim f As Form1 = MainForm()
