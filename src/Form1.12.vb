@@ -129,13 +129,13 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Save (File menu, Ctrl+S, the File window): asks which pages, the target and, for an
-    ''' existing file, append or overwrite; then writepages. A cancelled dialog changes nothing.
+    ''' existing file, append or overwrite; then burns in pending markups and writepages. A
+    ''' cancelled dialog changes nothing.
     ''' </summary>
     Public Sub savefile()
 
         Try
             If img Is Nothing Then Exit Sub
-            If mCount > 0 Then savemarkup()
 
             Dim pages As New List(Of Integer)
             If nrpages > 1 Then
@@ -190,6 +190,7 @@ Partial Public Class Form1
             End If
 
             lastdir_save = Path.GetDirectoryName(target)
+            If mCount > 0 Then savemarkup()
             writepages(target, pages, append, front)
 
         Catch ex As Exception
@@ -415,7 +416,6 @@ Partial Public Class Form1
 
         Try
             If img Is Nothing Then Exit Sub
-            If mCount > 0 Then savemarkup()
             filename_print = filename
             Dim last As Integer = Math.Max(1, nrpages)
             PrintDocument1.DocumentName = Path.GetFileName(filename)
@@ -429,6 +429,7 @@ Partial Public Class Form1
                 PrintDialog1.AllowSomePages = last > 1
                 If PrintDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
             End If
+            If mCount > 0 Then savemarkup()
             printedpages = 0
             PrintDocument1.Print()
         Catch ex As Exception

@@ -114,8 +114,10 @@ Public Class SaveTests
         Dim f As Form1 = MainForm()
         Ui(Sub()
                SetPage(f, WhiteBitmap(40, 30, 150))
-               Assert.Equal(0, RenderTransparent(Color.White, 0))
-               Assert.Null(gt)
+               'temp and gt as RenderTransparent leaves them (it ends with a MessageBox, so not called here)
+               temp = New Bitmap(40, 30, PixelFormat.Format32bppArgb)
+               temp.SetResolution(150, 150)
+               gt = Nothing
                f.savetemppage()
                Assert.Equal(PixelFormat.Format32bppArgb, img.PixelFormat)
                Assert.Equal(0, img.GetPixel(5, 5).A)
