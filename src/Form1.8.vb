@@ -26,7 +26,6 @@ Partial Public Class Form1
             browser.Start()
             ' Close releases only the Process component; the browser keeps running.
             browser.Close()
-            Me.Close()
         Catch ex As Exception
             Beep()
 

@@ -129,6 +129,18 @@ Public Class FormFileOpen
 
     End Sub
 
+    Private Sub ButtonApps_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonApps.Click
+        frmFileOpen.Hide()
+        frmMain.showbeside(frmapps, frmMain.ButtonMenuApps)
+        Me.Close()
+    End Sub
+
+    Private Sub ButtonPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPDF.Click
+        frmFileOpen.Hide()
+        frmMain.showad()
+        Me.Close()
+    End Sub
+
     Private Sub ButtonClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClose.Click
         Me.Close()
     End Sub
