@@ -21,10 +21,11 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub showbeside(ByVal f As Form, ByVal button As Control)
         Try
+            'Placed after Show: the first Show scales the window to the font
             Dim p As Point = button.PointToScreen(New Point(0, button.Height))
+            f.Show()
             f.Left = Math.Max(0, Math.Min(p.X, Screen.PrimaryScreen.WorkingArea.Right - f.Width))
             f.Top = p.Y
-            f.Show()
             f.Activate()
         Catch ex As Exception
             Beep()
@@ -67,8 +68,8 @@ Partial Public Class Form1
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         Try
             frmHelp = New FormHelp
-            frmHelp.Location = ButtonMenuHelp.PointToScreen(New Point(0, ButtonMenuHelp.Height))
-            frmHelp.ShowDialog()
+            frmHelp.StartPosition = FormStartPosition.CenterParent
+            frmHelp.ShowDialog(Me)
         Catch ex As Exception
             Beep()
             ToolStripStatusLabelError.Text = "E902"
@@ -95,14 +96,7 @@ Partial Public Class Form1
     ''' key or code exists, so it stays the trial.
     ''' </summary>
     Public Sub regmenu()
-        Try
-            Dim frmdemo As New FormDemo
-            frmdemo.Location = ButtonDemo.PointToScreen(New Point(ButtonDemo.Width - frmdemo.Width, ButtonDemo.Height))
-            frmdemo.Show()
-        Catch ex As Exception
-            Beep()
-            ToolStripStatusLabelError.Text = "E903"
-        End Try
+        showbeside(New FormDemo, ButtonDemo)
     End Sub
 
     Private Sub ButtonMenuOCR_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonMenuOCR.Click
