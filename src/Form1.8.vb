@@ -19,8 +19,7 @@ Partial Public Class Form1
 
     Private Sub ToolStripMenuItemfaq_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemFaq.Click
         Try
-            ' The URL opens through the shell in the default browser. Any failure beeps and leaves
-            ' the form open.
+            ' The URL opens through the shell in the default browser. Any failure beeps.
             Dim browser = New Process()
             browser.StartInfo.FileName = "http://www.vendor.example/faq/viewer.html"
             browser.Start()
