@@ -52,7 +52,7 @@ Public Class FormApps
         LabelInfo.Text = ""
         ListBoxApps.Items.Clear()
         ListBoxApps.Items.AddRange(applist().ToArray())
-        If ListBoxApps.Items.Count > 0 Then ListBoxApps.SelectedIndex = 0
+        If ListBoxApps.Items.Count > 0 Then ListBoxApps.SelectedIndex = 0 Else LabelInfo.Text = "No linked applications: set them in Setup."
     End Sub
 
     Private Sub ButtonStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStart.Click, ListBoxApps.DoubleClick

@@ -127,9 +127,10 @@ Public Class SetupHelpTests
                Assert.Equal("", licensecode)
                Assert.True(f.ButtonDemo.Visible)
 
+               Dim ocr As Boolean = f.ButtonMenuOCR.Enabled
                f.ButtonMenuOCR.Enabled = True
                f.ButtonMenuOCR.PerformClick()
-               f.ButtonMenuOCR.Enabled = False
+               f.ButtonMenuOCR.Enabled = ocr
                Dim adwindow As ad = Application.OpenForms.OfType(Of ad)().Single()
                Assert.Contains("OCR", adwindow.Label5.Text)
                adwindow.Close()
