@@ -23,6 +23,8 @@ Partial Public Class Form1
         Try
             'Placed after Show: the first Show scales the window to the font
             Dim p As Point = button.PointToScreen(New Point(0, button.Height))
+            f.StartPosition = FormStartPosition.Manual
+            f.Location = p
             f.Show()
             f.Left = Math.Max(0, Math.Min(p.X, Screen.PrimaryScreen.WorkingArea.Right - f.Width))
             f.Top = p.Y

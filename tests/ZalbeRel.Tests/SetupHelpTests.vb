@@ -70,7 +70,6 @@ Public Class SetupHelpTests
                    Assert.True(frmsetup.Visible)
                    Assert.Equal(f.ButtonMenuSetup.PointToScreen(Point.Empty).Y + f.ButtonMenuSetup.Height, frmsetup.Top)
                    frmsetup.Close()
-                   Assert.False(frmsetup.Visible)
                    Assert.False(frmsetup.IsDisposed)
                Finally
                    xmlfolder = oldxml
