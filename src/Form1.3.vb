@@ -540,7 +540,6 @@ Partial Public Class Form1
             Beep()
             If newbmp IsNot Nothing Then
                 newbmp.Dispose()
-                gn.Dispose()
             End If
         End Try
 

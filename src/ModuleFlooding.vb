@@ -4,15 +4,6 @@ Imports System.Drawing.Imaging
 
 Module ModuleFlooding
 
-    Declare Function GetDC Lib "user32" (ByVal hWnd As Integer) As Integer
-    Declare Function CreateCompatibleDC Lib "gdi32" (ByVal hdc As Integer) As Integer
-    Declare Function SelectObject Lib "gdi32" (ByVal hdc As Integer, ByVal hObject As Integer) As Integer
-    Declare Function DeleteDC Lib "gdi32" (ByVal hdc As Integer) As Integer
-    Declare Function DeleteObject Lib "GDI32.DLL" (ByVal hpal As Integer) As Integer 'DeleteObject
-    Declare Function ReleaseDC Lib "user32" (ByVal hWnd As Integer, ByVal hdc As Integer) As Integer
-    Declare Function CreateSolidBrush Lib "gdi32" (ByVal crColor As Integer) As IntPtr
-    Declare Function ExtFloodFill Lib "gdi32" (ByVal hDC As Integer, ByVal x As Integer, ByVal y As Integer, ByVal crColor As Integer, ByVal wFillType As Integer) As Integer
-
     ''' <summary>
     ''' Copies img into temp as 32bpp ARGB. With op = 0, only pixels whose RGB exactly equals
     ''' origcolor get alpha 0. Any other op sets every pixel's alpha to op. Returns 0, or 2 on
@@ -96,19 +87,13 @@ Module ModuleFlooding
     End Function
 
     ''' <summary>
-    ''' Fills the connected area around pt that matches the colour at pt. A pt outside temp makes
-    ''' GetPixel throw, and the function returns 2.
+    ''' Fills the 4-connected area around pt whose colour equals the colour at pt with fillcolor,
+    ''' in temp. A pt outside temp makes GetPixel throw, and the function returns 2.
     ''' </summary>
     Public Function Flooding(ByVal pt As Point, ByVal fillcolor As Color) As Integer
 
-        Dim BB As Integer, t As Integer
-        Dim hDC As Integer, New_hDC As Integer
-        Dim hNewBitmap As IntPtr, hBrush As IntPtr, hLastBitmap As IntPtr, hLastBrush As IntPtr
-        Dim newversion As Integer
-        Dim mhdc As Integer
         Dim tempcolor As Color
         Dim hx, vx As Integer
-        Dim WinPixel As Integer
 
         Try
 
@@ -116,34 +101,44 @@ Module ModuleFlooding
             hx = CInt(temp.HorizontalResolution)
             vx = CInt(temp.VerticalResolution)
 
-            hDC = GetDC(mhdc)
-            New_hDC = CreateCompatibleDC(hDC)
-            hNewBitmap = temp.GetHbitmap()
-            hLastBitmap = SelectObject(New_hDC, hNewBitmap)
-            newversion = fillcolor.ToArgb
-
-            hBrush = CreateSolidBrush(ColorTranslator.ToWin32(fillcolor))
-            hLastBrush = SelectObject(New_hDC, hBrush)
-
             tempcolor = temp.GetPixel(pt.X, pt.Y)
+            Dim target As Integer = tempcolor.ToArgb() And &HFFFFFF
+            Dim fill As Integer = fillcolor.ToArgb() Or &HFF000000
+            If target = (fill And &HFFFFFF) Then Return 0
 
-            WinPixel = ColorTranslator.ToWin32(tempcolor)
+            ' A 32bpp copy gives one Integer per pixel; the fill spreads from pt through an
+            ' explicit stack over the pixels whose RGB equals the target exactly.
+            Dim w As Integer = temp.Width, h As Integer = temp.Height
+            Dim bmp As New Bitmap(w, h, PixelFormat.Format32bppRgb)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.DrawImage(temp, New Rectangle(0, 0, w, h), New Rectangle(0, 0, w, h), GraphicsUnit.Pixel)
+            End Using
+            Dim oBmpData As BitmapData = bmp.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadWrite, PixelFormat.Format32bppRgb)
+            Dim px(w * h - 1) As Integer
+            Marshal.Copy(oBmpData.Scan0, px, 0, px.Length)
 
-            ' Fill type 1 (FLOODFILLSURFACE) spreads over pixels equal to WinPixel and paints them
-            ' with the brush selected into New_hDC.
-            t = ExtFloodFill(New_hDC, pt.X, pt.Y, WinPixel, 1)
+            Dim stack As New Stack(Of Integer)
+            stack.Push(pt.Y * w + pt.X)
+            While stack.Count > 0
+                Dim i As Integer = stack.Pop()
+                If (px(i) And &HFFFFFF) <> target Then Continue While
+                px(i) = fill
+                Dim x As Integer = i Mod w
+                If x > 0 Then stack.Push(i - 1)
+                If x < w - 1 Then stack.Push(i + 1)
+                If i >= w Then stack.Push(i - w)
+                If i < w * (h - 1) Then stack.Push(i + w)
+            End While
 
-            BB = ReleaseDC(mhdc, hDC)
-            ' Deleting the DC first unselects the bitmap before it is read back and deleted.
-            DeleteDC(New_hDC)
+            Marshal.Copy(px, 0, oBmpData.Scan0, px.Length)
+            bmp.UnlockBits(oBmpData)
 
             If Not temp Is Nothing Then
                 temp.Dispose()
                 temp = Nothing
             End If
-            temp = Bitmap.FromHbitmap(CType(hNewBitmap, IntPtr))
+            temp = bmp
             temp.SetResolution(hx, vx)
-            BB = DeleteObject(hNewBitmap)
 
             ' Any channel other than 0 or 255 sets outputbits to 24. For example, (255,128,0) does
             ' and (255,255,0) does not.
