@@ -201,7 +201,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Rotation panel: turns the page itself (Rotate90FlipNone clockwise, Rotate270FlipNone
-    ''' counterclockwise, Rotate180FlipNone upside-down).
+    ''' counterclockwise, Rotate180FlipNone upside-down). The pixels are moved one by one, since
+    ''' libgdiplus' RotateFlip corrupts a bitmap that has been drawn on.
     ''' </summary>
     Public Sub rotatepage(ByVal turn As RotateFlipType)
 
@@ -210,9 +211,35 @@ Partial Public Class Form1
             create_temp()
             gt.Dispose()
             gt = Nothing
-            Dim resx As Single = temp.HorizontalResolution, resy As Single = temp.VerticalResolution
-            temp.RotateFlip(turn)
-            If turn <> RotateFlipType.Rotate180FlipNone Then temp.SetResolution(resy, resx)
+            Dim stride As Integer
+            Dim b() As Byte = readtemp(stride)
+            Dim w As Integer = temp.Width, h As Integer = temp.Height
+            Dim quarter As Boolean = turn <> RotateFlipType.Rotate180FlipNone
+            Dim bmp As New Bitmap(If(quarter, h, w), If(quarter, w, h), PixelFormat.Format24bppRgb)
+            If quarter Then
+                bmp.SetResolution(temp.VerticalResolution, temp.HorizontalResolution)
+            Else
+                bmp.SetResolution(temp.HorizontalResolution, temp.VerticalResolution)
+            End If
+            Dim d As BitmapData = bmp.LockBits(New Rectangle(0, 0, bmp.Width, bmp.Height), ImageLockMode.WriteOnly, PixelFormat.Format24bppRgb)
+            Dim n(d.Stride * bmp.Height - 1) As Byte
+            For y As Integer = 0 To h - 1
+                For x As Integer = 0 To w - 1
+                    Dim nx, ny As Integer
+                    If turn = RotateFlipType.Rotate90FlipNone Then
+                        nx = h - 1 - y : ny = x
+                    ElseIf turn = RotateFlipType.Rotate270FlipNone Then
+                        nx = y : ny = w - 1 - x
+                    Else
+                        nx = w - 1 - x : ny = h - 1 - y
+                    End If
+                    Array.Copy(b, y * stride + x * 3, n, ny * d.Stride + nx * 3, 3)
+                Next
+            Next
+            Runtime.InteropServices.Marshal.Copy(n, 0, d.Scan0, n.Length)
+            bmp.UnlockBits(d)
+            temp.Dispose()
+            temp = bmp
             committemp()
         Catch ex As Exception
             Beep()
@@ -278,10 +305,10 @@ Partial Public Class Form1
             temp.Dispose()
             temp = bmp
             If outputbits = 1 Then convert2mono()
-            committemp()
             operationtype = ""
             PictureBox2.Cursor = Cursors.Default
             frmMarkup.Hide()
+            committemp()
         Catch ex As Exception
             Beep()
             ToolStripStatusLabelError.Text = "E508"
@@ -347,9 +374,9 @@ Partial Public Class Form1
                 gt.FillRegion(Brushes.White, outside)
                 outside.Dispose()
             End If
-            committemp()
             operationtype = ""
             PictureBox2.Cursor = Cursors.Default
+            committemp()
         Catch ex As Exception
             Beep()
             ToolStripStatusLabelError.Text = "E510"
@@ -382,26 +409,27 @@ Partial Public Class Form1
                     frmMarkup.showcolor()
                     frmMarkup.Show()
                     pixeltool = ""
+                    PictureBox2.Cursor = Cursors.Default
                 Case "flood"
+                    pixeltool = ""
+                    PictureBox2.Cursor = Cursors.Default
                     If mCount > 0 Then savemarkup()
                     create_temp()
                     If Flooding(p, ColorFlooding) = 0 Then committemp()
-                    pixeltool = ""
                 Case "redeye"
                     If redeyecorner.IsEmpty Then
                         redeyecorner = p
                         Exit Sub
                     End If
-                    If mCount > 0 Then savemarkup()
-                    create_temp()
-                    If redeye(New Point(Math.Min(p.X, redeyecorner.X), Math.Min(p.Y, redeyecorner.Y)),
-                              New Point(Math.Max(p.X, redeyecorner.X), Math.Max(p.Y, redeyecorner.Y))) Then committemp()
+                    Dim c1 As Point = redeyecorner
                     redeyecorner = Point.Empty
                     pixeltool = ""
-                Case Else
-                    Exit Sub
+                    PictureBox2.Cursor = Cursors.Default
+                    If mCount > 0 Then savemarkup()
+                    create_temp()
+                    If redeye(New Point(Math.Min(p.X, c1.X), Math.Min(p.Y, c1.Y)),
+                              New Point(Math.Max(p.X, c1.X), Math.Max(p.Y, c1.Y))) Then committemp()
             End Select
-            PictureBox2.Cursor = Cursors.Default
         Catch ex As Exception
             Beep()
             ToolStripStatusLabelError.Text = "E511"
