@@ -455,4 +455,58 @@ Partial Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' Utils panel, Restore page: the current page as the file holds it, its markups dropped;
+    ''' committed, so undo reaches the edited page again.
+    ''' </summary>
+    Public Sub restorepage()
+
+        Try
+            If img Is Nothing Or sourcefile = "" Then Exit Sub
+            For i As Integer = 1 To mCount
+                mvalidate(i) = False
+            Next
+            mCount = 0
+            If temp IsNot Nothing Then temp.Dispose()
+            temp = readpage(sourcefile, currentpage)
+            gt = Nothing
+            outputbits = sourcebits
+            committemp()
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E513"
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Utils panel, Restore file: every page as the file holds it; the edited pages, markups and
+    ''' undo steps go.
+    ''' </summary>
+    Public Sub restorefile()
+
+        Try
+            If img Is Nothing Or sourcefile = "" Then Exit Sub
+            For Each f As String In Directory.GetFiles(tempfoldermultipage)
+                File.Delete(f)
+            Next
+            For i As Integer = 0 To 199
+                mvalidate(i) = False
+                If backupfiles(i) IsNot Nothing Then backupfiles(i).Dispose()
+                backupfiles(i) = Nothing
+            Next
+            mCount = 0
+            backup_current = 0
+            backup_max = 0
+            ButtonMenuUndo.Enabled = False
+            ButtonMenuRedo.Enabled = False
+            outputbits = sourcebits
+            openpage(currentpage, False)
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E514"
+        End Try
+
+    End Sub
+
 End Class

@@ -12,6 +12,7 @@ Partial Public Class FormMarkup
     Private Sub processpanel()
 
         PanelOptions.Visible = False
+        Me.Text = StrConv(operationtype, VbStrConv.ProperCase)
         For Each p As Panel In New Panel() {PanelRotation, PanelDeskew, PanelResolution, PanelOther, PanelUtils}
             p.Visible = (CStr(p.Tag) = operationtype)
         Next
@@ -140,6 +141,14 @@ Partial Public Class FormMarkup
         frmMain.pixeltool = "redeye"
         frmMain.PictureBox2.Cursor = Cursors.Cross
         LabelOther.Text = "Click the top left, then the bottom right of the eye."
+    End Sub
+
+    Private Sub ButtonRestorePage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonRestorePage.Click
+        frmMain.restorepage()
+    End Sub
+
+    Private Sub ButtonRestoreFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonRestoreFile.Click
+        frmMain.restorefile()
     End Sub
 
 End Class

@@ -275,4 +275,28 @@ Public Class ProcessingTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub RestorePageBringsBackThePageAsTheFileHoldsIt()
+        Ui(Sub()
+               Dim folder As String = TestFolder()
+               Dim file As String = Path.Combine(folder, "page.png")
+               Using b As Bitmap = Filled(30, 20, Color.Blue)
+                   b.Save(file, ImageFormat.Png)
+               End Using
+               Dim f As Form1 = OpenPage(Filled(30, 20, Color.Red))
+               sourcefile = file
+               currentpage = 1
+               nrpages = 1
+               OpenPanel("utils")
+               Assert.True(frmMarkup.PanelUtils.Visible)
+               frmMarkup.ButtonRestorePage.PerformClick()
+               Assert.Equal(Color.Blue.ToArgb, Page().GetPixel(5, 5).ToArgb)
+               sourcefile = ""
+               nrpages = 0
+               currentpage = 0
+               ClosePage(f)
+               Directory.Delete(folder, True)
+           End Sub)
+    End Sub
+
 End Class
