@@ -25,6 +25,13 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Cancel in ContextMenuStripPixels also ends the colour pick.
+    ''' </summary>
+    Private Sub CancelPick_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelToolStripMenuItem.Click
+        pixeltool = ""
+    End Sub
+
+    ''' <summary>
     ''' The 24 bpp bytes of temp (rows of stride bytes, B G R order).
     ''' </summary>
     Private Function readtemp(ByRef stride As Integer) As Byte()
