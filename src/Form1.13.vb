@@ -7,6 +7,10 @@ Partial Public Class Form1
     ''' </summary>
     Public pixeltool As String = ""
     Dim redeyecorner As Point = Point.Empty
+    ''' <summary>
+    ''' The markups a restore dropped before they were burnt in; Retrieve inserts brings them back.
+    ''' </summary>
+    Dim insertsdropped As Integer = 0
 
     Private Sub ButtonMenuProcess_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonMenuProcess.Click
 
@@ -470,10 +474,7 @@ Partial Public Class Form1
 
         Try
             If img Is Nothing Or sourcefile = "" Then Exit Sub
-            For i As Integer = 1 To mCount
-                mvalidate(i) = False
-            Next
-            mCount = 0
+            dropinserts()
             If temp IsNot Nothing Then temp.Dispose()
             temp = readpage(sourcefile, currentpage)
             gt = Nothing
@@ -497,12 +498,11 @@ Partial Public Class Form1
             For Each f As String In Directory.GetFiles(tempfoldermultipage)
                 File.Delete(f)
             Next
+            dropinserts()
             For i As Integer = 0 To 199
-                mvalidate(i) = False
                 If backupfiles(i) IsNot Nothing Then backupfiles(i).Dispose()
                 backupfiles(i) = Nothing
             Next
-            mCount = 0
             backup_current = 0
             backup_max = 0
             ButtonMenuUndo.Enabled = False
@@ -512,6 +512,39 @@ Partial Public Class Form1
         Catch ex As Exception
             Beep()
             ToolStripStatusLabelError.Text = "E514"
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Hides the markups not yet burnt in; their slots stay for retrieveinserts.
+    ''' </summary>
+    Private Sub dropinserts()
+        If mCount > 0 Then insertsdropped = mCount
+        For i As Integer = 1 To mCount
+            mvalidate(i) = False
+        Next
+        mCount = 0
+        currentitem = 0
+    End Sub
+
+    ''' <summary>
+    ''' Utils panel, Retrieve inserts: the markups the last restore dropped show again as items.
+    ''' </summary>
+    Public Sub retrieveinserts()
+
+        Try
+            If img Is Nothing Or insertsdropped = 0 Or mCount > 0 Then Exit Sub
+            For i As Integer = 1 To insertsdropped
+                mvalidate(i) = mOptions(i) <> "" And mPaths(i) IsNot Nothing
+            Next
+            mCount = insertsdropped
+            insertsdropped = 0
+            filesaved = False
+            PictureBox2.Refresh()
+        Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E515"
         End Try
 
     End Sub

@@ -151,4 +151,8 @@ Partial Public Class FormMarkup
         frmMain.restorefile()
     End Sub
 
+    Private Sub ButtonRetrieveInserts_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonRetrieveInserts.Click
+        frmMain.retrieveinserts()
+    End Sub
+
 End Class

@@ -276,7 +276,7 @@ Public Class ProcessingTests
     End Sub
 
     <Fact>
-    Public Sub RestorePageBringsBackThePageAsTheFileHoldsIt()
+    Public Sub RestorePageBringsBackThePageAsTheFileHoldsItAndRetrieveTheInserts()
         Ui(Sub()
                Dim folder As String = TestFolder()
                Dim file As String = Path.Combine(folder, "page.png")
@@ -284,6 +284,11 @@ Public Class ProcessingTests
                    b.Save(file, ImageFormat.Png)
                End Using
                Dim f As Form1 = OpenPage(Filled(30, 20, Color.Red))
+               f.mCount_increase()
+               mOptions(1) = "redact"
+               mPaths(1) = New Drawing2D.GraphicsPath()
+               mPaths(1).AddRectangle(New Rectangle(2, 2, 5, 5))
+               mvalidate(1) = True
                sourcefile = file
                currentpage = 1
                nrpages = 1
@@ -291,6 +296,15 @@ Public Class ProcessingTests
                Assert.True(frmMarkup.PanelUtils.Visible)
                frmMarkup.ButtonRestorePage.PerformClick()
                Assert.Equal(Color.Blue.ToArgb, Page().GetPixel(5, 5).ToArgb)
+
+               ' the dropped markup comes back with Retrieve inserts
+               Assert.Equal(0, mCount)
+               Assert.False(mvalidate(1))
+               frmMarkup.ButtonRetrieveInserts.PerformClick()
+               Assert.Equal(1, mCount)
+               Assert.True(mvalidate(1))
+               mCount = 0
+               mvalidate(1) = False
                sourcefile = ""
                nrpages = 0
                currentpage = 0
