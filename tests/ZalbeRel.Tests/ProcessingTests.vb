@@ -12,6 +12,8 @@ Public Class ProcessingTests
         mCount = 0
         outputbits = 24
         img = bmp
+        currentpage = 1
+        nrpages = 1
         f.PictureBox2.Image = New Bitmap(img)
         f.PictureBox2.Size = img.Size
         Return f
@@ -24,8 +26,7 @@ Public Class ProcessingTests
         frmMarkup.Hide()
         frmMarkupOptions.Hide()
         f.PictureBox2.Cursor = Cursors.Default
-        f.PictureBox2.Image = Nothing
-        img = Nothing
+        f.closefile()
         f.ToolStripStatusLabelError.Text = ""
     End Sub
 
@@ -33,7 +34,7 @@ Public Class ProcessingTests
     ''' The page after the operation (the committed pixels).
     ''' </summary>
     Private Shared Function Page() As Bitmap
-        Return temp
+        Return img
     End Function
 
     Private Shared Function Filled(ByVal w As Integer, ByVal h As Integer, ByVal c As Color) As Bitmap
@@ -141,6 +142,7 @@ Public Class ProcessingTests
                Assert.True(frmMarkup.PanelDeskew.Visible)
                Assert.Equal(Cursors.Cross, f.PictureBox2.Cursor)
                frmMarkup.ButtonDeskewAuto.PerformClick()
+               Assert.Contains("3.0", frmMarkup.LabelDeskew.Text)
                Assert.True(Math.Abs(New gmseDeskew(Page()).GetSkewAngle(False)) < 0.5)
 
                ' manual: a line drawn along a bar at 3 degrees
@@ -290,8 +292,6 @@ Public Class ProcessingTests
                mPaths(1).AddRectangle(New Rectangle(2, 2, 5, 5))
                mvalidate(1) = True
                sourcefile = file
-               currentpage = 1
-               nrpages = 1
                OpenPanel("utils")
                Assert.True(frmMarkup.PanelUtils.Visible)
                frmMarkup.ButtonRestorePage.PerformClick()
@@ -306,8 +306,6 @@ Public Class ProcessingTests
                mCount = 0
                mvalidate(1) = False
                sourcefile = ""
-               nrpages = 0
-               currentpage = 0
                ClosePage(f)
                Directory.Delete(folder, True)
            End Sub)
