@@ -24,6 +24,7 @@ Partial Public Class FormMarkup
                 TextBoxResolutionV.Text = CInt(img.VerticalResolution).ToString()
             Case "other"
                 frmMain.pixeltool = ""
+                frmMain.PictureBox2.Cursor = Cursors.Default
                 showcolor()
         End Select
 
