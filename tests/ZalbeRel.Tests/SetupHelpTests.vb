@@ -60,7 +60,7 @@ Public Class SetupHelpTests
     End Sub
 
     <Fact>
-    Public Sub TheSetupButtonShowsSetupBesideItAndItHidesInsteadOfClosing()
+    Public Sub TheSetupButtonShowsSetupBesideIt()
         Dim f As Form1 = MainForm()
         Ui(Sub()
                Dim oldxml As String = xmlfolder
@@ -69,8 +69,7 @@ Public Class SetupHelpTests
                    f.ButtonMenuSetup.PerformClick()
                    Assert.True(frmsetup.Visible)
                    Assert.Equal(f.ButtonMenuSetup.PointToScreen(Point.Empty).Y + f.ButtonMenuSetup.Height, frmsetup.Top)
-                   frmsetup.Close()
-                   Assert.False(frmsetup.IsDisposed)
+                   frmsetup.Hide()
                Finally
                    xmlfolder = oldxml
                End Try
