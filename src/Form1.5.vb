@@ -46,6 +46,8 @@ Partial Public Class Form1
                     ' Text, rotated outlines and arcs add transforms. Resetting before and after
                     ' each item keeps them from adding up.
                     gt.ResetTransform()
+                    ' The hatch fills below set a clip; cleared here so it does not cut later items.
+                    gt.ResetClip()
                     mRegions(lp) = Nothing
                     If mOptions(lp) = "redact" Then
                         Paint_brush.Color = mColors(lp)
