@@ -98,10 +98,9 @@ Partial Public Class Form1
                 Dim dx As Integer = CInt((e.X - startpoint.X) * ratiox) - mDragOffset.X
                 Dim dy As Integer = CInt((e.Y - startpoint.Y) * ratioy) - mDragOffset.Y
                 If dx <> 0 Or dy <> 0 Then
+                    activeframe = True
                     movemarkups(currentitem, dx, dy, 0, 0)
                     mDragOffset.Offset(dx, dy)
-                    activeframe = True
-                    PictureBox2.Refresh()
                 End If
             ElseIf operationtype = "" Then
                 Dim mp As Point = Control.MousePosition
