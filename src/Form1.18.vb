@@ -244,8 +244,10 @@ Partial Public Class Form1
         End If
         If linepath.PointCount > 0 Then gpb.DrawPath(pnLine, linepath)
         If Not frmConfirmation.Visible Then
-            frmConfirmation.Left = Control.MousePosition.X + 40
-            frmConfirmation.Top = Control.MousePosition.Y + 40
+            ' Out of the way of the next clicks: at the right of the window, below the markup window.
+            frmConfirmation.Left = Me.Left + Me.Width - frmConfirmation.Width - 30
+            frmConfirmation.Top = Me.Top + 120
+            If frmMarkup.Visible Then frmConfirmation.Top = frmMarkup.Bottom + 8
             frmConfirmation.Show()
         End If
     End Sub
@@ -274,5 +276,16 @@ Partial Public Class Form1
         frmMarkup.RadioButtonOptions12.Checked = True
         PictureBox2.Refresh()
     End Sub
+
+    ''' <summary>
+    ''' A cursor from a bitmap, through an icon stream: Mono makes a cursor from a stream but not
+    ''' from the handle of GetHicon (X11 BadCursor, then a crash).
+    ''' </summary>
+    Private Function bitmapcursor(ByVal b As Bitmap) As Cursor
+        Dim ms As New MemoryStream
+        Icon.FromHandle(b.GetHicon).Save(ms)
+        ms.Position = 0
+        Return New Cursor(ms)
+    End Function
 
 End Class

@@ -192,23 +192,23 @@ Partial Public Class Form1
             Dim tempcursor As New Bitmap(ImageListCursors.Images(0))
             ' White pixels become the transparent part of the cursor.
             tempcursor.MakeTransparent(Color.White)
-            cursor_pick = New Cursor(tempcursor.GetHicon)
+            cursor_pick = bitmapcursor(tempcursor)
 
             Dim tempcursor2 As New Bitmap(ImageListCursors.Images(1))
             tempcursor2.MakeTransparent(Color.White)
-            cursor_flood = New Cursor(tempcursor2.GetHicon)
+            cursor_flood = bitmapcursor(tempcursor2)
 
             Dim tempcursor3 As New Bitmap(ImageListCursors.Images(2))
             tempcursor3.MakeTransparent(Color.White)
-            cursor_pencil = New Cursor(tempcursor3.GetHicon)
+            cursor_pencil = bitmapcursor(tempcursor3)
 
             Dim tempcursor4 As New Bitmap(ImageListCursors.Images(4))
             tempcursor4.MakeTransparent(Color.White)
-            cursor_path = New Cursor(tempcursor4.GetHicon)
+            cursor_path = bitmapcursor(tempcursor4)
 
             Dim tempcursor5 As New Bitmap(ImageListCursors.Images(6))
             tempcursor5.MakeTransparent(Color.White)
-            cursor_eraser = New Cursor(tempcursor5.GetHicon)
+            cursor_eraser = bitmapcursor(tempcursor5)
 
             Application.DoEvents()
 

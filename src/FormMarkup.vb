@@ -82,6 +82,7 @@ Public Class FormMarkup
                 cur = cursor_path
                 helpmessage = "Click the points of the path," & vbCrLf & "then confirm."
                 linepath = New Drawing2D.GraphicsPath
+                frmConfirmation.Hide()
             ElseIf sender Is RadioButtonOptions6 Then
                 cur = Cursors.IBeam
                 col = ColorText
