@@ -55,7 +55,8 @@ Partial Public Class Form1
                         ' A highlight whose bounds round to zero width or height makes this
                         ' constructor throw; the outer handler then stops the whole paint with
                         ' E130, so later items are not drawn.
-                        Dim bmp1 As New Bitmap(rr1.Width, rr1.Height, PixelFormat.Format24bppRgb)
+                        ' 32 bpp, since Mono's MakeTransparent below turns no pixel of a 24 bpp copy clear.
+                        Dim bmp1 As New Bitmap(rr1.Width, rr1.Height, PixelFormat.Format32bppArgb)
                         Dim g1 As Graphics = Graphics.FromImage(bmp1)
                         g1.Clear(Color.White)
                         ' Copies the page area under the highlight pixel for pixel, so bmp1 lines

@@ -59,7 +59,8 @@ Partial Public Class Form1
                     ElseIf mOptions(lp) = "highlight" Or mArray(lp, 6) = 7 Then
                         Paint_brush.Color = Color.FromArgb(128, mColors(lp))
                         Dim boundsF As RectangleF = mPaths(lp).GetBounds()
-                        Dim tmpbit1 As New Bitmap(boundsF.Width, boundsF.Height, PixelFormat.Format24bppRgb)
+                        ' 32 bpp, since Mono's MakeTransparent below turns no pixel of a 24 bpp copy clear.
+                        Dim tmpbit1 As New Bitmap(boundsF.Width, boundsF.Height, PixelFormat.Format32bppArgb)
                         Dim gtmp As Graphics = Graphics.FromImage(tmpbit1)
                         gtmp.Clear(Color.White)
                         gtmp.DrawImage(img, New Rectangle(0, 0, boundsF.Width, boundsF.Height), boundsF, GraphicsUnit.Pixel)

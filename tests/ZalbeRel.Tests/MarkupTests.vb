@@ -97,6 +97,13 @@ Public Class MarkupTests
                Assert.Equal("highlight", mOptions(1))
                Assert.Equal(ColorHighlight, mColors(1))
                Assert.Equal(New RectangleF(20, 20, 160, 20), mPaths(1).GetBounds())
+               ' on white the fill is opaque and the ink stays on top of it
+               Using g As Graphics = Graphics.FromImage(img)
+                   g.FillRectangle(Brushes.Black, 50, 25, 10, 10)
+               End Using
+               f.savemarkup()
+               Assert.Equal(ColorHighlight.ToArgb(), temp.GetPixel(100, 30).ToArgb())
+               Assert.Equal(Color.Black.ToArgb(), temp.GetPixel(55, 30).ToArgb())
                ClosePage(f)
            End Sub)
     End Sub
