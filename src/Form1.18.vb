@@ -49,14 +49,21 @@ Partial Public Class Form1
 
             If (operationtype = "markup" And frmMarkup.RadioButtonOptions12.Checked) Or operationtype = "" Then
                 ' A click on an item selects it and starts dragging it; elsewhere mHit hides the item editor.
+                ' The drag state is set first: mHit's DoEvents may already run the release
+                ' (a quick click), which then opens the editor and ends the drag.
                 Dim n As Integer = 0
+                mMove = True
+                DragAction = True
+                mDragOffset = New Point(0, 0)
                 If mCount > 0 Then n = mHit(CInt(e.X * ratiox), CInt(e.Y * ratioy))
+                If n = 0 Then mMove = False
                 If n > 0 Then
-                    currentitem = n
-                    activeframe = True
-                    mMove = True
-                    mDragOffset = New Point(0, 0)
-                    PictureBox2.Refresh()
+                    If DragAction Then
+                        currentitem = n
+                        activeframe = True
+                        PictureBox2.Refresh()
+                    End If
+                    Exit Sub
                 ElseIf operationtype = "" And panning Then
                     dragstart = Control.MousePosition
                     lastdrag = New Point(-Panel1.AutoScrollPosition.X, -Panel1.AutoScrollPosition.Y)
@@ -64,7 +71,7 @@ Partial Public Class Form1
                 ElseIf mCount > 0 Then
                     PictureBox2.Refresh()
                 End If
-                DragAction = mMove Or (operationtype = "" And panning)
+                DragAction = operationtype = "" And panning
                 Exit Sub
             End If
 
