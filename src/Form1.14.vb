@@ -126,8 +126,8 @@ Partial Public Class Form1
     Private Sub PanelResize_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelResize.Paint
         Using pn As New Pen(Color.Gray, 2)
             e.Graphics.DrawRectangle(pn, 1, 1, PanelResize.Width - 2, PanelResize.Height - 2)
-            pn.StartCap = LineCap.ArrowAnchor
-            pn.EndCap = LineCap.ArrowAnchor
+            pn.CustomStartCap = New AdjustableArrowCap(3, 3)
+            pn.CustomEndCap = New AdjustableArrowCap(3, 3)
             e.Graphics.DrawLine(pn, 8, PanelResize.Height \ 2, PanelResize.Width - 8, PanelResize.Height \ 2)
         End Using
     End Sub
