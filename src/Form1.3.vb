@@ -443,6 +443,10 @@ Partial Public Class Form1
 
         frmresize.Top = screenpoint
 
+        ' Image kinds get the drag grip beside them.
+        panelresizeplace(currentitem)
+        PanelResize.Visible = mOptions(currentitem) = "image" Or mOptions(currentitem) = "barcode" Or mOptions(currentitem) = "curved text"
+
         frmresize.Show()
 
         PictureBox2.Refresh()

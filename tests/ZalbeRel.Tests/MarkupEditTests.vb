@@ -146,6 +146,11 @@ Public Class MarkupEditTests
                    f.ToolStripStatusLabelError.Text = ""
                    f.deletecurrentitem(n, False)   'a second delete of the same slot does nothing
                    Assert.Equal("", f.ToolStripStatusLabelError.Text)
+                   'Ctrl+Delete on the main window removes the selected item without asking
+                   currentitem = keep
+                   f.openResizeForm()
+                   f.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {New KeyEventArgs(Keys.Delete Or Keys.Control)})
+                   Assert.False(mvalidate(keep))
                Finally
                    closepage(f)
                End Try
@@ -159,9 +164,10 @@ Public Class MarkupEditTests
                openpage(f)
                Dim n As Integer = additem("image", rectpath(100, 100, 200, 100))
                mImage(n) = WhiteBitmap(40, 20)
-               f.PanelResize.Visible = True
-               Dim left0 As Integer = f.PanelResize.Left
+               f.openResizeForm()
                Try
+                   Assert.True(f.PanelResize.Visible)
+                   Assert.Equal(f.PictureBox2.Left + 151, f.PanelResize.Left)   '(100 + 200 + 2) / 2
                    raise(f.PanelResize, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 5, 0))
                    raise(f.PanelResize, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 60, 5, 0))  '+50 display px
                    raise(f.PanelResize, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 10, 5, 0))
