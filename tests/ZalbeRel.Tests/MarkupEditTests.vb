@@ -179,6 +179,34 @@ Public Class MarkupEditTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub DraggingASelectedImageMovesItAndItsGrip()
+        Dim f As Form1 = MainForm()
+        Ui(Sub()
+               openpage(f)
+               Dim n As Integer = additem("image", rectpath(100, 100, 200, 100))
+               mImage(n) = WhiteBitmap(40, 20)
+               currentitem = 0
+               f.PictureBox2.Refresh()
+               Try
+                   mouse(f, "Down", 100, 75)
+                   mouse(f, "Move", 115, 85)
+                   mouse(f, "Move", 130, 95)
+                   mouse(f, "Up", 130, 95)
+                   Assert.Equal(New RectangleF(160, 140, 200, 100), mPaths(n).GetBounds())
+                   Assert.True(frmresize.Visible)
+                   Assert.True(f.PanelResize.Visible)
+                   Assert.Equal(f.PictureBox2.Left + 181, f.PanelResize.Left)   '(160 + 200 + 2) / 2
+               Finally
+                   closepage(f)
+               End Try
+           End Sub)
+    End Sub
+
+    Private Sub mouse(ByVal f As Form1, ByVal what As String, ByVal x As Integer, ByVal y As Integer)
+        callprivate(f, "PictureBox2_Mouse" & what, f.PictureBox2, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+    End Sub
+
     Private Sub raise(ByVal c As Control, ByVal name As String, ByVal e As MouseEventArgs)
         GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {e})
     End Sub
