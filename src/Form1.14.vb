@@ -119,11 +119,15 @@ Partial Public Class Form1
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The drag ends as an item drag does: FormResize and the grip are placed beside the new size.
+    ''' </summary>
     Private Sub PanelResize_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PanelResize.MouseUp
         Try
-            panelresizeplace(currentitem)
-            PictureBox2.Refresh()
+            If e.Button = MouseButtons.Left Then openResizeForm()
         Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E653"
         End Try
     End Sub
 
