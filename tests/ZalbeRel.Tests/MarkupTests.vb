@@ -193,6 +193,21 @@ Public Class MarkupTests
     End Sub
 
     <Fact>
+    Public Sub DraggingASelectedItemMovesIt()
+        Dim f As Form1 = MainForm()
+        Ui(Sub()
+               OpenPage(f)
+               frmMarkup.RadioButtonOptions1.Checked = True
+               Drag(f, 10, 10, 60, 40)
+               f.PictureBox2.Refresh()
+               Drag(f, 30, 20, 40, 25)
+               Assert.Equal(New RectangleF(40, 30, 100, 60), mPaths(1).GetBounds())
+               Assert.True(frmresize.Visible)
+               ClosePage(f)
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MHitFindsValidItemsAndAlternatesBetweenTwoOverlapping()
         Dim f As Form1 = MainForm()
         Ui(Sub()
