@@ -885,6 +885,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ContextMenuStripCopy_Opening(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStripCopy.Opening
-
+        Try
+            CopyToolStripMenuItem.Enabled = img IsNot Nothing
+            PasteToolStripMenuItem.Enabled = Clipboard.ContainsImage()
+        Catch ex As Exception
+            PasteToolStripMenuItem.Enabled = False
+        End Try
     End Sub
 End Class

@@ -29,13 +29,15 @@ Partial Public Class Form1
             frmCopyPaste.ButtonCopy.Focus()
         End If
 
-        If Clipboard.GetDataObject().GetDataPresent(DataFormats.Bitmap) = True Then
+        If Clipboard.ContainsImage() = True Then
             frmCopyPaste.GroupBoxPaste.Enabled = True
             frmCopyPaste.LabelPaste.Enabled = True
             frmCopyPaste.TextBoxResolution.Enabled = True
             frmCopyPaste.LabelResolution.Enabled = True
 
 
+            ' Mono cannot read an image that another program put on the X clipboard.
+            Try
             Dim bm As Bitmap = Clipboard.GetImage
 
             ' A matching width is taken to mean the clipboard still holds the last copy, so its
@@ -48,6 +50,8 @@ Partial Public Class Form1
             ' Only the width was needed, so the bitmap is released at once.
             bm.Dispose()
             bm = Nothing
+            Catch ex As Exception
+            End Try
 
             Try
                 ' If img is Nothing, reading its resolution throws and is caught, so the label and

@@ -18,6 +18,8 @@ Public Class FormCrop
     End Sub
     Private Sub FormCrop_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
+            ' OK on the crop frame's companion crops what lies under the frame.
+            If CStr(Me.Tag) <> "" And frminvisible.Visible Then frmMain.cropframe(CStr(Me.Tag))
             If frminvisible.Visible Then frminvisible.Close()
         Catch ex As Exception
         End Try

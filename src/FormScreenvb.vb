@@ -83,7 +83,7 @@ Public Class FormScreenvb
 			Application.DoEvents()
 			Try
 				' Each capture overwrites the same file name.
-				Dim newfilename As String = tempfolder & "\screenshot.png"
+				Dim newfilename As String = Path.Combine(tempfolder, "screenshot.png")
 				screenshot.Save(newfilename, System.Drawing.Imaging.ImageFormat.Png)
 				Application.DoEvents()
 				sourcefile = newfilename
@@ -111,7 +111,7 @@ Public Class FormScreenvb
 
 	Private Sub ButtonRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRestore.Click
 		Try
-			Dim newfilename As String = tempfolder & "\screenshot.png"
+			Dim newfilename As String = Path.Combine(tempfolder, "screenshot.png")
 			screenshot.Save(newfilename, System.Drawing.Imaging.ImageFormat.Png)
 			Application.DoEvents()
 			sourcefile = newfilename
