@@ -105,6 +105,8 @@ Partial Public Class Form1
             sourcefile = newfilename
             excluderecentfiles = True
             openfile2()
+            'libgdiplus writes no resolution into the file
+            img.SetResolution(resolutionlastcopy, resolutionlastcopy)
         Catch ex As Exception
             Beep()
             ToolStripStatusLabelError.Text = "E806"
