@@ -30,7 +30,7 @@ Public Class FormInvisibleCrop
         Try
             ' FormCrop with its adjustment pad (right of its designed client area) beside the frame.
             frmCrop = New FormCrop
-            frmCrop.ClientSize = New Size(450, frmCrop.ClientSize.Height)
+            frmCrop.ClientSize = New Size(frmCrop.PictureBox1.Right + 10, frmCrop.ClientSize.Height)
             frmCrop.TopMost = True
             Dim area As Rectangle = Screen.PrimaryScreen.WorkingArea
             frmCrop.Left = Math.Max(0, Math.Min(Me.Right + 10, area.Right - frmCrop.Width))
