@@ -16,6 +16,7 @@ Partial Public Class Form1
             ' The capture becomes the open image, so unsaved edits are asked about first.
             If Not confirmclose() Then Exit Sub
             frmScreen = New FormScreenvb
+            frmScreen.Location = ButtonMenuScreenshot.PointToScreen(New Point(0, ButtonMenuScreenshot.Height))
             frmScreen.Show()
         Catch ex As Exception
             Beep()

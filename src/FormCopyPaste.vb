@@ -32,6 +32,7 @@ Public Class FormCopyPaste
                 Exit Sub
             End If
             frmWindowSize = New FormWindowSize
+            frmWindowSize.Location = Me.Location
             frmWindowSize.ShowDialog()
         Else
             Me.Tag = "copy"
