@@ -13,8 +13,6 @@ Partial Public Class Form1
 
     Private Sub ButtonMenuScreenshot_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMenuScreenshot.Click
         Try
-            ' The capture becomes the open image, so unsaved edits are asked about first.
-            If Not confirmclose() Then Exit Sub
             frmScreen = New FormScreenvb
             frmScreen.Location = ButtonMenuScreenshot.PointToScreen(New Point(0, ButtonMenuScreenshot.Height))
             frmScreen.Show()
@@ -82,7 +80,6 @@ Partial Public Class Form1
                 ToolStripStatusLabelError.Text = "E804"
                 Exit Sub
             End If
-            If Not confirmclose() Then Exit Sub
             pasteimage(New Bitmap(Clipboard.GetImage()))
         Catch ex As Exception
             'Mono cannot read an image that another program put on the X clipboard
@@ -107,7 +104,7 @@ Partial Public Class Form1
             excluderecentfiles = True
             openfile2()
             'libgdiplus writes no resolution into the file
-            img.SetResolution(resolutionlastcopy, resolutionlastcopy)
+            If currentfile = newfilename Then img.SetResolution(resolutionlastcopy, resolutionlastcopy)
         Catch ex As Exception
             Beep()
             ToolStripStatusLabelError.Text = "E806"

@@ -189,12 +189,46 @@ Public Class CopyPasteTests
     End Sub
 
     <Fact>
-    Public Sub TheScreenshotButtonOpensTheScreenCapture()
+    Public Sub APastedImageOpensAtTheLastCopyResolutionOutsideTheRecentFiles()
         Dim f As Form1 = MainForm()
         Ui(Sub()
-               f.ButtonMenuScreenshot.PerformClick()
-               Assert.True(frmScreen.Visible)
-               frmScreen.Close()
+               Dim old As String = xmlfolder
+               xmlfolder = TestFolder()
+               Try
+                   f.closefile()
+                   resolutionlastcopy = 120
+                   f.pasteimage(WhiteBitmap(80, 60, 96))
+                   Assert.Equal(New Size(80, 60), img.Size)
+                   Assert.Equal(120, CInt(img.HorizontalResolution))
+                   Assert.DoesNotContain(currentfile, arrayrecentfiles)
+               Finally
+                   f.closefile()
+                   xmlfolder = old
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheScreenCaptureOpensTheShotReadyToCrop()
+        Dim f As Form1 = MainForm()
+        Ui(Sub()
+               Dim old As String = xmlfolder
+               xmlfolder = TestFolder()
+               Try
+                   f.closefile()
+                   f.ButtonMenuScreenshot.PerformClick()
+                   Assert.True(frmScreen.Visible)
+                   frmScreen.ButtonOK.PerformClick()
+                   Assert.Equal(Screen.PrimaryScreen.Bounds.Size, img.Size)
+                   Assert.Equal("screenshot.png", Path.GetFileName(currentfile))
+                   Assert.Equal("crop", operationtype)
+                   Assert.Equal(Cursors.Cross, f.PictureBox2.Cursor)
+                   Assert.DoesNotContain(currentfile, arrayrecentfiles)
+               Finally
+                   f.closefile()
+                   operationtype = ""
+                   xmlfolder = old
+               End Try
            End Sub)
     End Sub
 
