@@ -168,7 +168,9 @@ Public Class CopyPasteTests
 
                ' scrolled 40 display px to the right
                f.PictureBox2.Left = -40
-               f.copyvisible()
+               Dim cp As New FormCopyPaste
+               cp.Show()
+               cp.ButtonCopyVisible.PerformClick()
                Assert.Equal(Math.Min(f.Panel1.ClientSize.Width, 60) * 2, widthlastcopy)
                CloseTestPage(f)
            End Sub)
