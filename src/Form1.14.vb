@@ -69,13 +69,6 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Delete asks before removing the selected item, Ctrl+Delete removes it at once (as in FormResize).
-    ''' </summary>
-    Private Sub Form1_KeyDownDelete(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If e.KeyCode = Keys.Delete And frmresize.Visible Then deletecurrentitem(currentitem, Not e.Control)
-    End Sub
-
-    ''' <summary>
     ''' Puts the grip 2 px right of item index, at its middle height (as FormResize's rotate does).
     ''' </summary>
     Private Sub panelresizeplace(ByVal index As Integer)
