@@ -10,6 +10,13 @@ Public Class FormAdjustment
     ''' </summary>
     Public pointindex As Integer = -1
 
+    Public Sub New()
+        InitializeComponent()
+        ' With its handle made at start, a Close before the first Show (FormFileOpen_Load does one)
+        ' goes through FormClosing and hides, instead of disposing the never-shown window.
+        CreateHandle()
+    End Sub
+
     Private Sub FormAdjustment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.BackColor = wincolor
     End Sub

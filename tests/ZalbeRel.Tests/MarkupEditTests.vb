@@ -91,6 +91,10 @@ Public Class MarkupEditTests
                    frmAdj.Close()
                    Assert.False(frmAdj.IsDisposed)
                    Assert.False(frmAdj.Visible)
+                   'a Close before its first Show (as FormFileOpen_Load does) hides it too
+                   Dim fresh As New FormAdjustment
+                   fresh.Close()
+                   Assert.False(fresh.IsDisposed)
                Finally
                    closepage(f)
                End Try
