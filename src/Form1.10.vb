@@ -19,6 +19,8 @@ Partial Public Class Form1
             frmAdj = New FormAdjustment
             frmInput = New FormInput
             frmsetup = New FormSetup
+            'FormFileOpen closes frmsetup: with its window made, Close only hides it
+            Dim setuphandle As IntPtr = frmsetup.Handle
             frmBarcode = New FormBarcode
             frmConfirmation = New FormConfirmation
             frmapps = New FormApps
