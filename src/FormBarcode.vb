@@ -27,6 +27,11 @@ Public Class FormBarcode  ' V. 8.12.05.0006
         End If
     End Sub
 
+    Private Sub FormBarcode_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        Me.Hide()
+        e.Cancel = True
+    End Sub
+
     Private Sub ButtonStamp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStamp.Click
         If (frmBarcode.TextBox1.Text.Trim = "") Then
             frmBarcode.TextBox1.Focus()

@@ -13,10 +13,18 @@ Public Class FormCurbedText
         ' CInt rounds halves to even, so 2.5 becomes 2 and 3.5 becomes 4.
         Dim x As Integer = CInt(rec.X)
         Dim y As Integer = CInt(rec.Y)
-        Dim radius As Integer = CInt(mArray(currentitem, 4))
+        Dim radius As Integer = CInt(mArray(currentitem, 9))
         Dim movevec As New Point(0, 0)
+        ' A new item (Form1.insertcurvedtext) is the invalid placeholder until it is made
+        Dim isnew As Boolean = Not mvalidate(currentitem)
 
         Call completecurvedtext(x, y, radius, movevec)
+        If isnew And mvalidate(mCount) Then
+            currentitem = mCount
+            newinsert = mCount
+            frmMarkup.RadioButtonOptions12.Checked = True
+            frmMain.PictureBox2.Refresh()
+        End If
     End Sub
 
     Private Sub ButtonTextRecall_Click(ByVal sender As System.Object, _

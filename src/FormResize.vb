@@ -577,7 +577,7 @@ Public Class FormResize
                 ' current top-left corner.
                 frmcurb.TextBoxLocation.Text = Format(myLocation, "0.00")
                 Dim rctn As RectangleF = mPaths(currentitem).GetBounds
-                completecurvedtext(rctn.X, rctn.Y, mArray(currentitem, 4), New Point(0, 0))
+                completecurvedtext(rctn.X, rctn.Y, mArray(currentitem, 9), New Point(0, 0))
             Else
                 op = "width"
                 ButtonThicknessPlus.Enabled = True
@@ -604,7 +604,7 @@ Public Class FormResize
                 If myLocation > 180 Then myLocation -= 360
                 frmcurb.TextBoxLocation.Text = Format(myLocation, "0.00")
                 Dim rctn As RectangleF = mPaths(currentitem).GetBounds
-                completecurvedtext(rctn.X, rctn.Y, mArray(currentitem, 4), New Point(0, 0))
+                completecurvedtext(rctn.X, rctn.Y, mArray(currentitem, 9), New Point(0, 0))
             Else
                 op = "width"
                 ' Lines have no upper width limit; other items stop at 10.
@@ -984,7 +984,7 @@ Public Class FormResize
                     frmcurb.CheckBoxCounterclock.Checked = True
                 End If
                 Dim rctn As RectangleF = mPaths(currentitem).GetBounds
-                completecurvedtext(rctn.X, rctn.Y, mArray(currentitem, 4), New Point(0, 0))
+                completecurvedtext(rctn.X, rctn.Y, mArray(currentitem, 9), New Point(0, 0))
                 frmMain.PictureBox2.Refresh()
             ElseIf mOptions(currentitem) = "image" Then
                 ' mArray(currentitem, 18) tracks whether the bitmap is currently mirrored, since
@@ -1142,7 +1142,7 @@ Public Class FormResize
             If mOptions(currentitem) = "curved text" Then
                 frmcurb.TextBoxDiameter.Text = cm * 5
                 myRect = mPaths(currentitem).GetBounds
-                completecurvedtext(myRect.X, myRect.Y, mArray(currentitem, 4), New Point(0, 0))
+                completecurvedtext(myRect.X, myRect.Y, mArray(currentitem, 9), New Point(0, 0))
             Else
                 ButtonBendMinus.Enabled = True
                 ButtonBendPlus.Enabled = True
@@ -1174,7 +1174,7 @@ Public Class FormResize
                     End If
                     frmcurb.TextBoxDiameter.Text /= 1.05
                     myRect = mPaths(currentitem).GetBounds
-                    completecurvedtext(myRect.X, myRect.Y, mArray(currentitem, 4), New Point(0, 0))
+                    completecurvedtext(myRect.X, myRect.Y, mArray(currentitem, 9), New Point(0, 0))
                     ButtonBendPlus.Enabled = True
                     ButtonBendMinus.Enabled = True
                 Else
@@ -1214,7 +1214,7 @@ Public Class FormResize
                     ' Each click widens the diameter by a factor of 1.05, with no upper limit.
                     frmcurb.TextBoxDiameter.Text *= 1.05
                     myRect = mPaths(currentitem).GetBounds
-                    completecurvedtext(myRect.X, myRect.Y, mArray(currentitem, 4), New Point(0, 0))
+                    completecurvedtext(myRect.X, myRect.Y, mArray(currentitem, 9), New Point(0, 0))
                 Else
                     pt1 = mPaths(currentitem).PathPoints(0)
                     pt2 = mPaths(currentitem).GetLastPoint()

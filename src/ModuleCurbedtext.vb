@@ -393,8 +393,8 @@ Module ModuleCurbedtext
                 ''''''direction
                 mArray(mCount, 12) = CInt(frmcurb.CheckBoxCounterclock.Checked)
 
-                ''''rotation
-                mArray(mCount, 4) = tr
+                ''''rotation (column 4 is the opacity)
+                mArray(mCount, 9) = tr
                 mArray(mCount, 8) = 1 'barcodefontsize
 
                 mvalidate(mCount) = True
