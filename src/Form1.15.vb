@@ -17,7 +17,6 @@ Partial Public Class Form1
             End If
             textrecall2 = frmBarcode.TextBox1.Text
             insertoption = "barcode"
-            PictureBox2.Cursor = Cursors.Cross
             frmMarkup.Label1.Text = vbCrLf & "Click on the insert point."
         Catch ex As Exception
             Beep() : ToolStripStatusLabelError.Text = "E700"
@@ -70,7 +69,6 @@ Partial Public Class Form1
             End If
             insertimage.SetResolution(res, res)
             insertoption = kind
-            PictureBox2.Cursor = Cursors.Cross
             frmMarkup.Label1.Text = vbCrLf & "Click on the insert point."
         Catch ex As Exception
             Beep() : ToolStripStatusLabelError.Text = "E701"
@@ -79,15 +77,13 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Called by FormMarkup when tool 6 (text), 8 (image), 9 (barcode/stamp) or 10 (curved text)
-    ''' gets checked: opens the tool's window or readies the mouse step.
+    ''' gets checked: opens the tool's window or readies the mouse step (10 needs nothing).
     ''' </summary>
     Public Sub starttool(ByVal tool As Integer)
         Try
-            PictureBox2.Cursor = Cursors.Cross
             Dim pt As New Point(frmMarkup.Left + frmMarkup.Width + 16, frmMarkup.Top + 100)
             Select Case tool
                 Case 6
-                    frmMarkup.Label1.Text = vbCrLf & "Enter text, click on insert point, or draw angle line."
                     If frmtextinput IsNot Nothing AndAlso frmtextinput.Visible Then
                         frmtextinput.BringToFront()
                     Else
@@ -98,7 +94,6 @@ Partial Public Class Form1
                     End If
                 Case 8
                     ' A click pastes the clipboard image, a dragged rectangle copies that part of the page
-                    frmMarkup.Label1.Text = vbCrLf & "Drag a rectangle to copy and move, or click to paste."
                     insertoption = "image"
                     If insertimage IsNot Nothing Then insertimage.Dispose()
                     insertimage = Nothing
@@ -107,14 +102,11 @@ Partial Public Class Form1
                     Catch ex As Exception
                     End Try
                 Case 9
-                    frmMarkup.Label1.Text = vbCrLf & "Make a barcode, stamp or watermark, then click on the insert point."
                     If insertimage IsNot Nothing Then insertimage.Dispose()
                     insertimage = Nothing
                     frmBarcode.Location = pt
                     frmBarcode.TopMost = True
                     frmBarcode.Show()
-                Case 10
-                    frmMarkup.Label1.Text = vbCrLf & "Draw a line at the angle of the curve's chord."
             End Select
         Catch ex As Exception
             Beep() : ToolStripStatusLabelError.Text = "E702"
@@ -153,7 +145,7 @@ Partial Public Class Form1
                 gp.Transform(m)
                 r.Offset(CInt(gp.GetBounds.X), CInt(gp.GetBounds.Y))
             End If
-            newitem("text", r)
+            openslot("text", r)
             mText(mCount) = txt
             mFonts(mCount) = New Font(f.Name, f.Size * ratio, f.Style)
             mColors(mCount) = ColorText
@@ -179,7 +171,7 @@ Partial Public Class Form1
         Try
             Dim angle As Integer = CInt(Math.Atan2(p2.Y - p1.Y, p2.X - p1.X) * 180 / Math.PI)
             ' A placeholder slot, made valid by completecurvedtext; column 9 is the rotation
-            newitem("curved text", New Rectangle(Math.Min(p1.X, p2.X), Math.Min(p1.Y, p2.Y), 1, 1))
+            openslot("curved text", New Rectangle(Math.Min(p1.X, p2.X), Math.Min(p1.Y, p2.Y), 1, 1))
             mArray(mCount, 9) = angle
             currentitem = mCount
             frmcurb = New FormCurbedText
@@ -226,7 +218,7 @@ Partial Public Class Form1
             End If
             Dim w As Integer = CInt(insertimage.Width / insertimage.HorizontalResolution * img.HorizontalResolution)
             Dim h As Integer = CInt(insertimage.Height / insertimage.VerticalResolution * img.VerticalResolution)
-            newitem(If(insertoption = "barcode", "barcode", "image"), New Rectangle(p.X - w \ 2, p.Y - h \ 2, w, h))
+            openslot(If(insertoption = "barcode", "barcode", "image"), New Rectangle(p.X - w \ 2, p.Y - h \ 2, w, h))
             mImage(mCount) = insertimage.Clone()
             mText(mCount) = If(insertoption = "image", "", textrecall2)
             mColors(mCount) = If(insertoption = "barcode" Or img.PixelFormat = PixelFormat.Format1bppIndexed, Color.Black, Color.Gray)
@@ -248,7 +240,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Opens slot mCount + 1 for a new item of this kind with the rectangle r as its path.
     ''' </summary>
-    Private Sub newitem(ByVal kind As String, ByVal r As Rectangle)
+    Private Sub openslot(ByVal kind As String, ByVal r As Rectangle)
         mCount_increase()
         mOptions(mCount) = kind
         mPaths(mCount) = New GraphicsPath
