@@ -81,14 +81,13 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub starttool(ByVal tool As Integer)
         Try
-            Dim pt As New Point(frmMarkup.Left + frmMarkup.Width + 16, frmMarkup.Top + 100)
             Select Case tool
                 Case 6
                     If frmtextinput IsNot Nothing AndAlso frmtextinput.Visible Then
                         frmtextinput.BringToFront()
                     Else
                         frmtextinput = New FormTextInput
-                        frmtextinput.Location = pt
+                        frmtextinput.Location = besidemarkup(frmtextinput)
                         frmtextinput.TopMost = True
                         frmtextinput.Show()
                     End If
@@ -104,7 +103,7 @@ Partial Public Class Form1
                 Case 9
                     If insertimage IsNot Nothing Then insertimage.Dispose()
                     insertimage = Nothing
-                    frmBarcode.Location = pt
+                    frmBarcode.Location = besidemarkup(frmBarcode)
                     frmBarcode.TopMost = True
                     frmBarcode.Show()
             End Select
@@ -178,7 +177,8 @@ Partial Public Class Form1
             frmcurb.Textbox1.Text = textrecall3
             frmcurb.TextBoxLocation.Text = Format(angle, "0.00")
             frmcurb.ButtonTextOK.Visible = True
-            frmcurb.Location = New Point(frmMarkup.Left + frmMarkup.Width + 16, frmMarkup.Top + 100)
+            frmcurb.ButtonTextOK.BringToFront()
+            frmcurb.Location = besidemarkup(frmcurb)
             frmcurb.Show()
         Catch ex As Exception
             Beep() : ToolStripStatusLabelError.Text = "E704"
@@ -236,6 +236,15 @@ Partial Public Class Form1
             Beep() : ToolStripStatusLabelError.Text = "E706"
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Where a tool's window opens: right of the markup window, or left of it when the screen ends.
+    ''' </summary>
+    Private Function besidemarkup(ByVal f As Form) As Point
+        Dim x As Integer = frmMarkup.Left + frmMarkup.Width + 16
+        If x + f.Width > screenwidth Then x = frmMarkup.Left - f.Width - 16
+        Return New Point(x, frmMarkup.Top + 100)
+    End Function
 
     ''' <summary>
     ''' Opens slot mCount + 1 for a new item of this kind with the rectangle r as its path.
