@@ -26,7 +26,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Renders frmBarcode's text into insertimage as a framed red stamp, or as a grey watermark
     ''' ("watermark" solid, "watermarkoutline" outlined) as wide as 60 % of the page (90 % when
-    ''' WMSize), italic when WMStyle, half (a quarter when WMOpacity) opaque; white is
+    ''' WMSize), bold (bold italic when WMStyle), half (a quarter when WMOpacity) opaque; white is
     ''' transparent. The next click places it as an image item.
     ''' </summary>
     Public Sub createstamp(ByVal kind As String)
@@ -42,9 +42,9 @@ Partial Public Class Form1
                 path.AddString(txt, fam, FontStyle.Bold, res / 3, New Point(0, 0), StringFormat.GenericDefault)
             Else
                 path.AddString(txt, fam, If(WMStyle, FontStyle.Bold Or FontStyle.Italic, FontStyle.Bold), res, New Point(0, 0), StringFormat.GenericDefault)
-                Dim b0 As RectangleF = path.GetBounds
+                Dim k As Single = img.Width * If(WMSize, 0.9, 0.6) / path.GetBounds.Width
                 Dim m As New Matrix
-                m.Scale(img.Width * If(WMSize, 0.9, 0.6) / b0.Width, img.Width * If(WMSize, 0.9, 0.6) / b0.Width)
+                m.Scale(k, k)
                 path.Transform(m)
             End If
             Dim b As RectangleF = path.GetBounds

@@ -20,8 +20,6 @@ Public Class FormCurbedText
 
         Call completecurvedtext(x, y, radius, movevec)
         If isnew And mvalidate(mCount) Then
-            currentitem = mCount
-            newinsert = mCount
             frmMarkup.RadioButtonOptions12.Checked = True
             frmMain.PictureBox2.Refresh()
         End If
