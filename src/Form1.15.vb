@@ -262,7 +262,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Makes the new item at mCount valid and current, ends the redo chain and resets the tool.
     ''' </summary>
-    Private Sub finishitem()
+    Friend Sub finishitem()
         mvalidate(mCount) = True
         currentitem = mCount
         newinsert = mCount

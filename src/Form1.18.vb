@@ -276,12 +276,7 @@ Partial Public Class Form1
             mArray(mCount, 3) = shapetype
             frmresize.rendershapes()
         End If
-        newinsert = mCount
-        backup_max = backup_current
-        ButtonMenuUndo.Enabled = True
-        ButtonMenuRedo.Enabled = False
-        frmMarkup.RadioButtonOptions12.Checked = True
-        PictureBox2.Refresh()
+        finishitem()
     End Sub
 
     ''' <summary>
