@@ -48,7 +48,8 @@ Partial Public Class Form1
             End If
 
             If (operationtype = "markup" And frmMarkup.RadioButtonOptions12.Checked) Or operationtype = "" Then
-                ' A click on an item selects it and starts dragging it; elsewhere mHit hides the item editor.
+                ' A click on an item selects it and starts dragging it; elsewhere mHit hides the item editor
+                ' and the image grip goes too.
                 ' The drag state is set first: mHit's DoEvents may already run the release
                 ' (a quick click), which then opens the editor and ends the drag.
                 Dim n As Integer = 0
@@ -56,7 +57,10 @@ Partial Public Class Form1
                 DragAction = True
                 mDragOffset = New Point(0, 0)
                 If mCount > 0 Then n = mHit(CInt(e.X * ratiox), CInt(e.Y * ratioy))
-                If n = 0 Then mMove = False
+                If n = 0 Then
+                    mMove = False
+                    PanelResize.Visible = False
+                End If
                 If n > 0 Then
                     If DragAction Then
                         currentitem = n
