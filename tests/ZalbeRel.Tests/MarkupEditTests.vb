@@ -44,10 +44,6 @@ Public Class MarkupEditTests
         operationtype = ""
     End Sub
 
-    Private Sub callprivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
-        target.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
-    End Sub
-
     <Fact>
     Public Sub FormResizeButtonsResizeAnOutline()
         Dim f As Form1 = MainForm()
@@ -79,7 +75,7 @@ Public Class MarkupEditTests
                Dim n As Integer = additem("line", p)
                f.openResizeForm()
                Try
-                   callprivate(frmresize, "ButtonMove_Click", Nothing, EventArgs.Empty)
+                   CallPrivate(frmresize, "ButtonMove_Click", Nothing, EventArgs.Empty)
                    Assert.True(frmAdj.Visible)
                    Assert.False(frmAdj.ButtonFind.Visible)
                    Assert.InRange(frmAdj.GroupBox2.Top, 0, frmAdj.ClientSize.Height - frmAdj.GroupBox2.Height)
@@ -153,7 +149,7 @@ Public Class MarkupEditTests
                    'Ctrl+Delete on the main window removes the selected item without asking
                    currentitem = keep
                    f.openResizeForm()
-                   f.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {New KeyEventArgs(Keys.Delete Or Keys.Control)})
+                   CallPrivate(f, "OnKeyDown", New KeyEventArgs(Keys.Delete Or Keys.Control))
                    Assert.False(mvalidate(keep))
                Finally
                    closepage(f)
@@ -172,9 +168,9 @@ Public Class MarkupEditTests
                Try
                    Assert.True(f.PanelResize.Visible)
                    Assert.Equal(f.PictureBox2.Left + 151, f.PanelResize.Left)   '(100 + 200 + 2) / 2
-                   raise(f.PanelResize, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 5, 0))
-                   raise(f.PanelResize, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 60, 5, 0))  '+50 display px
-                   raise(f.PanelResize, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 10, 5, 0))
+                   CallPrivate(f.PanelResize, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 5, 0))
+                   CallPrivate(f.PanelResize, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 60, 5, 0))  '+50 display px
+                   CallPrivate(f.PanelResize, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 10, 5, 0))
                    Assert.Equal(New RectangleF(100, 100, 300, 150), mPaths(n).GetBounds())
                    Assert.Equal(f.PictureBox2.Left + 201, f.PanelResize.Left)   '(100 + 300 + 2) / 2
                Finally
@@ -193,10 +189,10 @@ Public Class MarkupEditTests
                currentitem = 0
                f.PictureBox2.Refresh()
                Try
-                   mouse(f, "Down", 100, 75)
-                   mouse(f, "Move", 115, 85)
-                   mouse(f, "Move", 130, 95)
-                   mouse(f, "Up", 130, 95)
+                   Mouse(f, "Down", 100, 75)
+                   Mouse(f, "Move", 115, 85)
+                   Mouse(f, "Move", 130, 95)
+                   Mouse(f, "Up", 130, 95)
                    Assert.Equal(New RectangleF(160, 140, 200, 100), mPaths(n).GetBounds())
                    Assert.True(frmresize.Visible)
                    Assert.True(f.PanelResize.Visible)
@@ -205,14 +201,6 @@ Public Class MarkupEditTests
                    closepage(f)
                End Try
            End Sub)
-    End Sub
-
-    Private Sub mouse(ByVal f As Form1, ByVal what As String, ByVal x As Integer, ByVal y As Integer)
-        callprivate(f, "PictureBox2_Mouse" & what, f.PictureBox2, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
-    End Sub
-
-    Private Sub raise(ByVal c As Control, ByVal name As String, ByVal e As MouseEventArgs)
-        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {e})
     End Sub
 
     <Fact>

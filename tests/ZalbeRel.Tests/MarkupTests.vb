@@ -4,11 +4,6 @@
 ''' </summary>
 Public Class MarkupTests
 
-    Private Shared Sub Mouse(ByVal f As Form1, ByVal what As String, ByVal x As Integer, ByVal y As Integer)
-        Dim m As Reflection.MethodInfo = GetType(Form1).GetMethod("PictureBox2_Mouse" & what, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        m.Invoke(f, New Object() {f.PictureBox2, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
-    End Sub
-
     Private Shared Sub Drag(ByVal f As Form1, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
         Mouse(f, "Down", x1, y1)
         Mouse(f, "Move", (x1 + x2) \ 2, (y1 + y2) \ 2)
@@ -116,7 +111,7 @@ Public Class MarkupTests
                frmMarkup.RadioButtonOptions3.Checked = True
                Assert.True(frmShapes.Visible)
                ' the ellipse band of the shape strip
-               GetType(FormShapes).GetMethod("PictureBox1_MouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmShapes, New Object() {frmShapes.PictureBox1, New MouseEventArgs(MouseButtons.Left, 1, 10, 50, 0)})
+               CallPrivate(frmShapes, "PictureBox1_MouseUp", frmShapes.PictureBox1, New MouseEventArgs(MouseButtons.Left, 1, 10, 50, 0))
                Assert.Equal(1, shapetype)
                Drag(f, 10, 10, 60, 40)
                Assert.Equal("outline", mOptions(1))

@@ -251,12 +251,11 @@ Public Class SaveTests
                f.printimage(currentfile, False)
                Assert.Equal("E406", f.ToolStripStatusLabelError.Text)
 
-               Dim handler = GetType(Form1).GetMethod("PrintDocument1_PrintPage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                For Each expected As Color In {Color.Black, Color.Blue}
                    Using sheet As Bitmap = WhiteBitmap(200, 300)
                        Using g As Graphics = Graphics.FromImage(sheet)
                            Dim e As New Printing.PrintPageEventArgs(g, New Rectangle(20, 20, 160, 260), New Rectangle(0, 0, 200, 300), New Printing.PageSettings())
-                           handler.Invoke(f, New Object() {f.PrintDocument1, e})
+                           CallPrivate(f, "PrintDocument1_PrintPage", f.PrintDocument1, e)
                            Assert.Equal(expected = Color.Black, e.HasMorePages)
                        End Using
                        'a 40 x 30 page fills the 160 margin width: 160 x 120 from (20, 20)

@@ -29,7 +29,7 @@ Public Class SetupHelpTests
                    Assert.True(File.Exists(Path.Combine(xmlfolder, "setup1.xml")))
 
                    AppA = "" : AppC = "" : f.ButtonMenuApps.Enabled = False
-                   GetType(Form1).GetMethod("readsetup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+                   CallPrivate(f, "readsetup")
                    Assert.True(f.ButtonMenuApps.Enabled)
                    Assert.Equal(New String() {app, Path.Combine(xmlfolder, "none.exe")}, frmapps.applist().ToArray())
 

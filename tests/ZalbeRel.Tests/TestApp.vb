@@ -33,6 +33,20 @@ Module TestApp
     End Sub
 
     ''' <summary>
+    ''' Calls a Private or Protected member, such as an event handler or OnKeyDown, as the event would.
+    ''' </summary>
+    Sub CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
+        target.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
+    End Sub
+
+    ''' <summary>
+    ''' Sends PictureBox2 a left-button mouse event ("Down", "Move", "Up") at display pixel x, y.
+    ''' </summary>
+    Sub Mouse(ByVal f As Form1, ByVal what As String, ByVal x As Integer, ByVal y As Integer)
+        CallPrivate(f, "PictureBox2_Mouse" & what, f.PictureBox2, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+    End Sub
+
+    ''' <summary>
     ''' A 24 bpp bitmap of the given size, white, with the given dpi.
     ''' </summary>
     Function WhiteBitmap(ByVal w As Integer, ByVal h As Integer, Optional ByVal dpi As Single = 100) As Bitmap

@@ -113,7 +113,7 @@ Public Class ViewingTests
     End Sub
 
     Private Sub Key(ByVal f As Form1, ByVal k As Keys)
-        f.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {New KeyEventArgs(k)})
+        CallPrivate(f, "OnKeyDown", New KeyEventArgs(k))
     End Sub
 
     <Fact>
@@ -211,7 +211,7 @@ Public Class ViewingTests
                           Assert.NotNull(f.Page5.Image)
                           f.VScrollBar3.Value = 3
                           Assert.Equal("7", f.LabelPage5.Text)
-                          f.Page2.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Page2, New Object() {EventArgs.Empty})
+                          CallPrivate(f.Page2, "OnClick", EventArgs.Empty)
                           Assert.Equal(4, currentpage)
                           Assert.True(f.marker2.Visible)
                           Assert.Equal(f.Page2.Top - 4, f.marker2.Top)
@@ -275,7 +275,7 @@ Public Class ViewingTests
                frmInput.Show()
                Assert.Equal("", frmInput.TextBox1.Text)
                Dim press As New KeyPressEventArgs("a"c)
-               frmInput.TextBox1.GetType().GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmInput.TextBox1, New Object() {press})
+               CallPrivate(frmInput.TextBox1, "OnKeyPress", press)
                Assert.True(press.Handled)
                frmInput.TextBox1.Text = "12"
                frmInput.Button1.PerformClick()
