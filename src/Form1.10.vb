@@ -141,10 +141,6 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Form1_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
-        mainformactive = False
-    End Sub
-
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 
         If Me.WindowState = FormWindowState.Minimized Then Exit Sub
@@ -199,7 +195,6 @@ Partial Public Class Form1
                 leftedge = Panel2.Right
             End If
             Panel1.SetBounds(leftedge + 2, header, Me.ClientSize.Width - leftedge - 2, areaheight)
-            lastwindowsize = Me.Size
 
         Catch ex As Exception
             Beep()
