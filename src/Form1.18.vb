@@ -19,6 +19,7 @@ Partial Public Class Form1
             If img Is Nothing Then Exit Sub
             frmMarkupOptions.Hide()
             operationtype = "markup"
+            If gpb IsNot Nothing Then gpb.Dispose()
             gpb = PictureBox2.CreateGraphics
             frmMarkup.initiateoptionspanel()
 
