@@ -2,22 +2,39 @@
 
 ''' <summary>
 ''' Runs the program's main window once for all tests, on its own STA thread with a message loop,
-''' as the program runs it; tests reach it through Ui.
+''' as the program runs it; tests hand their work to that thread through Ui. A timer of the window's
+''' thread takes the work from a queue, so no other thread calls into the X11 driver (Mono's
+''' Control.Invoke across threads can hang).
 ''' </summary>
 Module TestApp
 
     Private main As Form1
     Private ready As New Threading.ManualResetEvent(False)
+    Private queue As New Concurrent.ConcurrentQueue(Of Action)
 
     Function MainForm() As Form1
         SyncLock ready
             If main Is Nothing Then
                 Dim t As New Threading.Thread(
                     Sub()
-                        Dim f As New Form1
-                        AddHandler f.Shown, Sub() ready.Set()
-                        main = f
-                        Application.Run(f)
+                        main = New Form1
+                        'the work waits for the window to show (or a second, should Shown not come)
+                        Dim shown As Boolean = False
+                        Dim ticks As Integer = 0
+                        AddHandler main.Shown, Sub() shown = True
+                        Dim pump As New Timer With {.Interval = 5}
+                        AddHandler pump.Tick,
+                            Sub()
+                                ticks += 1
+                                If Not shown And ticks < 200 Then Exit Sub
+                                ready.Set()
+                                Dim work As Action = Nothing
+                                Do While queue.TryDequeue(work)
+                                    work()
+                                Loop
+                            End Sub
+                        pump.Start()
+                        Application.Run(main)
                     End Sub)
                 t.SetApartmentState(Threading.ApartmentState.STA)
                 t.IsBackground = True
@@ -29,7 +46,19 @@ Module TestApp
     End Function
 
     Sub Ui(ByVal work As Action)
-        MainForm().Invoke(work)
+        MainForm()
+        Dim done As New Threading.ManualResetEvent(False)
+        Dim failure As Exception = Nothing
+        queue.Enqueue(Sub()
+                          Try
+                              work()
+                          Catch ex As Exception
+                              failure = ex
+                          End Try
+                          done.Set()
+                      End Sub)
+        done.WaitOne()
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
     ''' <summary>
