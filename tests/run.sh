@@ -1,9 +1,18 @@
 #!/usr/bin/env bash
 # Builds the program and its tests, runs them under Mono and Xvfb, and prints "N passed, N failed".
 cd "$(dirname "$0")/.."
+# Mono's X11 driver or libgdiplus hangs the test host now and then (about one run in twenty here,
+# at no fixed test): a run that hangs or crashes is run once more, and says so.
+for attempt in 1 2; do
 rm -rf tests/ZalbeRel.Tests/TestResults
 MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" dotnet test tests/ZalbeRel.Tests \
-  --blame-hang-timeout 300s --blame-hang-dump-type none --logger "trx;LogFileName=results.trx" "$@"
+  --blame-hang-timeout 90s --blame-hang-dump-type none --logger "trx;LogFileName=results.trx" "$@"
+python3 -c '
+import re, sys
+s = open("tests/ZalbeRel.Tests/TestResults/results.trx", encoding="utf-8").read()
+sys.exit(0 if re.search(r"<ResultSummary outcome=.(\w+)", s).group(1) != "Completed" and re.search(r" failed=.(\d+)", s).group(1) == "0" else 1)' 2>/dev/null || break
+[ $attempt = 1 ] && echo "The test host hung or crashed: running the tests once more."
+done
 python3 - <<'PY'
 import glob, re, sys
 files = sorted(set(glob.glob("tests/ZalbeRel.Tests/TestResults/**/*.trx", recursive=True)))
