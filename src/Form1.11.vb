@@ -76,6 +76,11 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub openfile2()
         openfileprelim(sourcefile)
+        'declined or unreadable: the open image keeps its source and the next file its recent-file entry
+        If sourcefile <> currentfile Then
+            sourcefile = currentfile
+            excluderecentfiles = False
+        End If
     End Sub
 
     ''' <summary>
@@ -95,8 +100,10 @@ Partial Public Class Form1
             Using g As Graphics = Graphics.FromImage(img)
                 g.Clear(Color.White)
             End Using
-            sourcefile = ""
-            currentfile = ""
+            'the sheet's temp file gives the copy-file-name and restore jobs a file, as the screen capture does
+            currentfile = Path.Combine(tempfolder, "blanksheet.png")
+            savepng(img, currentfile)
+            sourcefile = currentfile
             nrpages = 1
             currentpage = 1
             showimage()
@@ -263,7 +270,8 @@ Partial Public Class Form1
                 End If
                 pagebits = Image.GetPixelFormatSize(im.PixelFormat)
                 Dim b As New Bitmap(im)
-                If im.HorizontalResolution > 0 And im.VerticalResolution > 0 Then b.SetResolution(im.HorizontalResolution, im.VerticalResolution)
+                'a file without a stored resolution gets the 96 dpi that Windows reports for it
+                If im.HorizontalResolution > 0 And im.VerticalResolution > 0 Then b.SetResolution(im.HorizontalResolution, im.VerticalResolution) Else b.SetResolution(96, 96)
                 Return b
             End Using
         End Using

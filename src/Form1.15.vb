@@ -175,6 +175,8 @@ Partial Public Class Form1
             currentitem = mCount
             frmcurb = New FormCurbedText
             frmcurb.Textbox1.Text = textrecall3
+            'the colour that the Markup window's swatch shows and picks (Colorlines) for this tool
+            frmcurb.Textbox1.ForeColor = Colorlines
             frmcurb.TextBoxLocation.Text = Format(angle, "0.00")
             frmcurb.ButtonTextOK.Visible = True
             frmcurb.ButtonTextOK.BringToFront()

@@ -226,9 +226,15 @@ Partial Public Class Form1
                 copytoclipboard(bm)
                 Exit Sub
             End If
+            'PNG and TIFF through the program's own writers, which keep the crop's resolution
             Dim fmt As ImageFormat = ImageFormat.Png
             Select Case Path.GetExtension(target).ToLower
-                Case ".tif", ".tiff" : fmt = ImageFormat.Tiff
+                Case ".png"
+                    savepng(bm, target)
+                    Exit Sub
+                Case ".tif", ".tiff"
+                    writetiff(target, New List(Of Bitmap) From {bm})
+                    Exit Sub
                 Case ".jpg", ".jpeg" : fmt = ImageFormat.Jpeg
                 Case ".bmp" : fmt = ImageFormat.Bmp
                 Case ".gif" : fmt = ImageFormat.Gif

@@ -5,7 +5,7 @@
 Public Class FormInput
 
     ''' <summary>
-    ''' True: TextBox1 takes digits only.
+    ''' True: TextBox1 takes digits and the decimal point (Val's).
     ''' </summary>
     Public numeric As Boolean = False
 
@@ -18,7 +18,7 @@ Public Class FormInput
     End Sub
 
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If numeric And Not Char.IsDigit(e.KeyChar) And Not Char.IsControl(e.KeyChar) Then e.Handled = True
+        If numeric And Not Char.IsDigit(e.KeyChar) And Not Char.IsControl(e.KeyChar) And e.KeyChar <> "."c Then e.Handled = True
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

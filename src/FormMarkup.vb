@@ -98,7 +98,6 @@ Public Class FormMarkup
                 helpmessage = "Click where the barcode" & vbCrLf & "or stamp goes."
                 tool = 9
             ElseIf sender Is RadioButtonOptions10 Then
-                col = ColorText
                 helpmessage = "Draw the chord line" & vbCrLf & "of the curved text."
                 tool = 10
             End If

@@ -58,6 +58,7 @@ Public Class CopyPasteTests
                f.sendcrop(c, Path.Combine(d, "crop.png"))
                Dim b As Bitmap = ReadBack(Path.Combine(d, "crop.png"))
                Assert.Equal(New Size(60, 40), b.Size)
+               Assert.Equal(150, CInt(b.HorizontalResolution))
                Assert.Equal(Color.Red.ToArgb, b.GetPixel(0, 0).ToArgb)
                Assert.Equal(Color.Red.ToArgb, b.GetPixel(59, 39).ToArgb)
 
@@ -65,6 +66,7 @@ Public Class CopyPasteTests
                f.sendcrop(f.cropimage(New Rectangle(20, 10, 60, 40)), Path.Combine(d, "centred.tif"))
                b = ReadBack(Path.Combine(d, "centred.tif"))
                Assert.Equal(New Size(200, 100), b.Size)
+               Assert.Equal(150, CInt(b.VerticalResolution))
                Assert.Equal(Color.Red.ToArgb, b.GetPixel(70, 30).ToArgb)
                Assert.Equal(Color.Red.ToArgb, b.GetPixel(129, 69).ToArgb)
                Assert.Equal(Color.White.ToArgb, b.GetPixel(69, 29).ToArgb)
@@ -203,6 +205,33 @@ Public Class CopyPasteTests
                    Assert.Equal(New Size(80, 60), img.Size)
                    Assert.Equal(120, CInt(img.HorizontalResolution))
                    Assert.DoesNotContain(currentfile, arrayrecentfiles)
+               Finally
+                   f.closefile()
+                   xmlfolder = old
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub APasteDeclinedAtTheCloseQuestionLeavesTheOpenImageAndItsSource()
+        Dim f As Form1 = MainForm()
+        Dim d As String = TestFolder()
+        Ui(Sub()
+               Dim old As String = xmlfolder
+               xmlfolder = d
+               Try
+                   Dim a As String = Path.Combine(d, "a.png")
+                   WhiteBitmap(40, 30).Save(a, ImageFormat.Png)
+                   Assert.True(f.loadfile(a))
+                   'an edited page not yet saved
+                   WhiteBitmap(40, 30).Save(Path.Combine(tempfoldermultipage, "page1.png"), ImageFormat.Png)
+                   filesaved = False
+                   AnswerNextMessage(DialogResult.No)
+                   f.pasteimage(WhiteBitmap(80, 60))
+                   Assert.Equal(a, currentfile)
+                   Assert.Equal(a, sourcefile)
+                   Assert.Equal(40, img.Width)
+                   Assert.False(excluderecentfiles)
                Finally
                    f.closefile()
                    xmlfolder = old

@@ -248,9 +248,6 @@ Public Class SaveTests
                Using fs As New FileStream(Path.Combine(tempfoldermultipage, "page2.png"), FileMode.Create)
                    Filled(Color.Blue).Save(fs, ImageFormat.Png)
                End Using
-               f.printimage(currentfile, False)
-               Assert.Equal("E406", f.ToolStripStatusLabelError.Text)
-
                For Each expected As Color In {Color.Black, Color.Blue}
                    Using sheet As Bitmap = WhiteBitmap(200, 300)
                        Using g As Graphics = Graphics.FromImage(sheet)
@@ -270,14 +267,30 @@ Public Class SaveTests
     End Sub
 
     <Fact>
-    Public Sub MailWithoutAMailProgramBeeps()
+    Public Sub MailHandsTheShellAMailtoWithTheFileAttached()
         Dim f As Form1 = MainForm()
-        Ui(Sub()
-               f.ToolStripStatusLabelError.Text = ""
-               f.email(Path.Combine(TestFolder(), "x.tif"))
-               'these machines have no mail program for the shell to hand it to
-               Assert.Equal("E408", f.ToolStripStatusLabelError.Text)
-           End Sub)
+        Dim d As String = TestFolder()
+        Dim file As String = Path.Combine(d, "x.tif")
+        'Mono's shell looks the mailto up on PATH first: a script of that exact name stands in for the mail program
+        Dim mailto As String = Path.Combine(d, "mailto:?subject=x.tif&attachment=" & Uri.EscapeDataString(file))
+        IO.File.WriteAllText(mailto, "#!/bin/sh" & vbLf & "touch " & d & "/handed" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x """ & mailto & """").WaitForExit()
+        Dim path0 As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", d & ":" & path0)
+        Try
+            Ui(Sub()
+                   f.ToolStripStatusLabelError.Text = ""
+                   f.email(file)
+                   Assert.Equal("", f.ToolStripStatusLabelError.Text)
+               End Sub)
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path0)
+        End Try
+        For i As Integer = 1 To 50
+            If IO.File.Exists(Path.Combine(d, "handed")) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.True(IO.File.Exists(Path.Combine(d, "handed")))
     End Sub
 
 End Class

@@ -76,6 +76,23 @@ Module TestApp
     End Sub
 
     ''' <summary>
+    ''' Answers the next MessageBox that the UI thread shows with result.
+    ''' </summary>
+    Sub AnswerNextMessage(ByVal result As DialogResult)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each box As Form In Application.OpenForms
+                                   If box.GetType().Name.Contains("MessageBox") Then
+                                       t.Dispose()
+                                       box.DialogResult = result
+                                       Exit Sub
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    ''' <summary>
     ''' A 24 bpp bitmap of the given size, white, with the given dpi.
     ''' </summary>
     Function WhiteBitmap(ByVal w As Integer, ByVal h As Integer, Optional ByVal dpi As Single = 100) As Bitmap

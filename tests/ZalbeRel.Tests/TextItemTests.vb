@@ -99,15 +99,21 @@ Public Class TextItemTests
         Dim f As Form1 = MainForm()
         Ui(Sub()
                openpage(f, 1200, 1200, 100)
-               f.starttool(10)
+               ' the swatch shows and picks Colorlines for this tool, and the new text takes it
+               Dim was As Color = Colorlines
+               Colorlines = Color.Red
+               frmMarkup.RadioButtonOptions10.Checked = True
+               Assert.Equal(Color.Red, frmMarkup.LabelOptionsColor.BackColor)
                f.insertcurvedtext(New Point(300, 500), New Point(700, 500))
+               Colorlines = was
+               frmMarkup.RadioButtonOptions12.Checked = True
                Assert.True(frmcurb.Visible)
                Assert.True(frmcurb.ButtonTextOK.Visible)
                frmcurb.Textbox1.Text = "CURVED"
-               frmcurb.Textbox1.ForeColor = Color.Black
                frmcurb.ButtonTextOK.PerformClick()
                Assert.Equal(1, mCount)
                Assert.Equal("curved text", mOptions(1))
+               Assert.Equal(Color.Red.ToArgb(), mColors(1).ToArgb())
                Assert.True(mvalidate(1))
                Assert.False(frmcurb.Visible)
                Assert.Equal(New PointF(300, 500), mPaths(1).GetBounds.Location)
@@ -117,14 +123,14 @@ Public Class TextItemTests
                Assert.Equal(0.0F, mArray(1, 4))
                Dim r As RectangleF = mPaths(1).GetBounds
                Dim b As Bitmap = burnin(f)
-               Dim darkest As Integer = 765
+               Dim reddest As Integer = 765
                For x As Integer = r.X To r.Right - 1
                    For y As Integer = r.Y To r.Bottom - 1
                        Dim c As Color = b.GetPixel(x, y)
-                       darkest = Math.Min(darkest, CInt(c.R) + c.G + c.B)
+                       reddest = Math.Min(reddest, 255 - CInt(c.R) + c.G + c.B)
                    Next
                Next
-               Assert.True(darkest < 60, "darkest " & darkest)
+               Assert.True(reddest < 60, "reddest " & reddest)
                closepage(f)
            End Sub)
     End Sub

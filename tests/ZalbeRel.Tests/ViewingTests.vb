@@ -75,6 +75,8 @@ Public Class ViewingTests
                           f.openpage(3, True)
                           Assert.Equal(3, currentpage)
                           Assert.Equal(130, img.Width)
+                          'the file stores no resolution: 96 dpi, as Windows reports it
+                          Assert.Equal(New SizeF(96, 96), New SizeF(img.HorizontalResolution, img.VerticalResolution))
                           Assert.Equal(img.Width / f.PictureBox2.Image.Width, ratiox, 3)
                       End Sub)
     End Sub
@@ -235,7 +237,9 @@ Public Class ViewingTests
                           f.CopyFileNameToClipboardToolStripMenuItem.PerformClick()
                           Assert.Equal(a, Clipboard.GetText())
                           f.createblanksheet()
-                          Assert.Equal("", currentfile)
+                          f.CopyFileNameToClipboardToolStripMenuItem.PerformClick()
+                          Assert.Equal(currentfile, Clipboard.GetText())
+                          Assert.True(IO.File.Exists(currentfile))
                           Assert.Equal(1, nrpages)
                           f.ButtonMenuInfo.PerformClick()
                           Assert.Equal("Page 1 of 1", frmMessage.TextBox1.Lines(1))
@@ -268,7 +272,7 @@ Public Class ViewingTests
     End Sub
 
     <Fact>
-    Public Sub TheInputPromptTakesDigitsOnlyWhenNumericAndStartsEmpty()
+    Public Sub TheInputPromptTakesDigitsAndThePointOnlyWhenNumericAndStartsEmpty()
         Ui(Sub()
                frmInput.TextBox1.Text = "old"
                frmInput.numeric = True
@@ -277,6 +281,9 @@ Public Class ViewingTests
                Dim press As New KeyPressEventArgs("a"c)
                CallPrivate(frmInput.TextBox1, "OnKeyPress", press)
                Assert.True(press.Handled)
+               press = New KeyPressEventArgs("."c)
+               CallPrivate(frmInput.TextBox1, "OnKeyPress", press)
+               Assert.False(press.Handled)
                frmInput.TextBox1.Text = "12"
                frmInput.Button1.PerformClick()
                Assert.False(frmInput.Visible)
