@@ -5,7 +5,7 @@
 Public Class FormInput
 
     ''' <summary>
-    ''' True: TextBox1 takes digits and the decimal point (Val's).
+    ''' True: TextBox1 takes digits and the decimal point that Val reads.
     ''' </summary>
     Public numeric As Boolean = False
 
