@@ -427,8 +427,9 @@ Partial Public Class Form1
         ' 2550 wide shown at 850 gives ratiox 3. A right edge at 1500 then becomes 500, and with
         ' the picture box at screen x 100 Left is 650.
         frmresize.Left = CType(screenloc.X + (GP.X + GP.Width) / ratiox + 50, Integer)
-        ' Aims 100 px above the item's top. For example, GP.Y 900 with ratioy 3 gives 200.
-        screenpoint = CType(GP.Y / ratioy - 100, Integer)
+        ' Aims 100 px above the item's top on screen. For example, GP.Y 900 with ratioy 3 and the
+        ' picture box at screen y 100 gives 300.
+        screenpoint = CType(screenloc.Y + GP.Y / ratioy - 100, Integer)
 
         ' Keeps the panel's bottom within screenheight.
         If screenpoint + frmresize.Height > screenheight Then
@@ -461,6 +462,7 @@ Partial Public Class Form1
 
         Dim r, g, b, tolerance As Single
         Dim bordercolor() As Single
+        Dim gr As Graphics
         Try
 
             ' Nothing is touched unless the dialog is accepted, so cancelling leaves the page and
@@ -482,7 +484,6 @@ Partial Public Class Form1
 
                 Dim cmpts As Single()()
                 Dim cm As ColorMatrix
-                Dim gr As Graphics
                 Dim ia As ImageAttributes
 
                 ' Rows 0 to 2 send the luminance of each pixel to all three output channels,
@@ -516,12 +517,12 @@ Partial Public Class Form1
                 ' Carries the scan DPI over, since a new Bitmap has its own default resolution.
                 newbmp.SetResolution(temp.HorizontalResolution, temp.VerticalResolution)
 
-                ' The old page and the Graphics bound to it are released before temp is replaced.
-                If temp IsNot Nothing Then temp.Dispose()
-                If gt IsNot Nothing Then gt.Dispose()
-
-                ' temp gets a copy, because newbmp is disposed below.
+                ' temp gets a copy, because newbmp is disposed below. The old page and the
+                ' Graphics bound to it are released once the copy is made.
+                Dim oldtemp As Bitmap = temp
                 temp = CType(newbmp.Clone, Bitmap)
+                If oldtemp IsNot Nothing Then oldtemp.Dispose()
+                If gt IsNot Nothing Then gt.Dispose()
 
                 ' gt is rebuilt on the new temp, since the previous one drew onto the disposed
                 ' bitmap.
@@ -540,11 +541,13 @@ Partial Public Class Form1
                 End If
             End If
         Catch ex As Exception
-            ' Any failure only beeps. No message is shown.
+            ' Any failure beeps and shows E132.
             Beep()
+            ToolStripStatusLabelError.Text = "E132"
             If newbmp IsNot Nothing Then
                 newbmp.Dispose()
             End If
+            If gr IsNot Nothing Then gr.Dispose()
         End Try
 
     End Sub

@@ -38,6 +38,7 @@ Partial Public Class Form1
                     ' Cleared so an option that matches no branch below leaves no hit region.
                     ' Items that fail mvalidate skip this and keep the region from an earlier
                     ' paint.
+                    If mRegions(i) IsNot Nothing Then mRegions(i).Dispose()
                     mRegions(i) = Nothing
                     If mOptions(i) = "redact" Then
                         e.Graphics.ScaleTransform(1 / ratiox, 1 / ratioy)
@@ -235,6 +236,7 @@ Partial Public Class Form1
                                     brush = New HatchBrush(b, mColors(i), Color.White)
                                 End If
                                 e.Graphics.FillPath(brush, mPaths(i))
+                                brush.Dispose()
                                 If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), mColors(i)) Else Paint_Pen2.Color = mColors(i)
                                 ' The border is one pixel thinner than mArray(i, 5) and is drawn
                                 ' only when that value is above 1: 3 gives a 2-pixel border, 1
@@ -344,6 +346,7 @@ Partial Public Class Form1
                                 brush = New HatchBrush(b, mColors(i), Color.White)
                             End If
                             e.Graphics.FillPath(brush, mPaths(i))
+                            brush.Dispose()
                             If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), mColors(i)) Else Paint_Pen2.Color = mColors(i)
                             Paint_Pen2.Width = (mArray(i, 5) - 1) * ratiox
                             If mArray(i, 5) > 1 Then e.Graphics.DrawPath(Paint_Pen2, mPaths(i))
@@ -418,7 +421,7 @@ Partial Public Class Form1
                             ' Radius from chord and bulge. With ratiox 1, a 100-pixel chord and a
                             ' bulge of 20 give (50 · 50 + 20 · 20) / 40, about 72, and the sweep
                             ' computed below comes to about 88 degrees.
-                            Dim radius As Integer = (((fault / 2) * (fault / 2)) + (pie * mArray(i, 13))) / (pie * 2)
+                            Dim radius As Integer = (((fault / 2) * (fault / 2)) + (pie * pie)) / (pie * 2)
                             Dim diam As Single = radius * 2
                             Dim arc As Integer = Math.Acos((radius - pie) / radius) * 180 / Math.PI * 2
                             ' Starts half a sweep before the direction perpendicular to the chord,
@@ -511,6 +514,7 @@ Partial Public Class Form1
                                 brush = New HatchBrush(b, mColors(i), Color.White)
                             End If
                             e.Graphics.FillPath(brush, mPaths(i))
+                            brush.Dispose()
                             If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), mColors(i)) Else Paint_Pen2.Color = mColors(i)
                             Paint_Pen2.Width = (mArray(i, 5) - 1) * ratiox
                             If mArray(i, 5) > 1 Then e.Graphics.DrawPath(Paint_Pen2, mPaths(i))
@@ -586,11 +590,11 @@ Partial Public Class Form1
                                 vertical = True
                             Case 360
                                 If mArray(i, 16) = 0 Then
-                                    rr3.X = rr1.X - rr1.Width
+                                    rr3.X = rr1.X
                                 ElseIf mArray(i, 16) = 1 Then
                                     rr3.X = rr1.X - rr1.Width / 2
                                 ElseIf mArray(i, 16) = 2 Then
-                                    rr3.X = rr1.Y - rr1.Width
+                                    rr3.X = rr1.X - rr1.Width
                                 End If
                                 rr3.Y = rr1.Y
                                 rr3.Width = rr1.Width

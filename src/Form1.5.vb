@@ -252,10 +252,11 @@ Partial Public Class Form1
                                             gt.DrawLine(cPen, New Point(i, 0), New Point(i, img.Height))
                                         Next i
                                     Case 6
-                                        For i As Integer = 0 To Math.Max(img.Height, img.Width) Step 5 * ratiox
+                                        For i As Integer = 0 To img.Height + img.Width Step 5 * ratiox
                                             gt.DrawLine(cPen, New Point(0, i), New Point(i, 0))
                                         Next i
                                 End Select
+                                cPen.Dispose()
 
 
                                 If mArray(lp, 4) > 0 Then
@@ -383,10 +384,11 @@ Partial Public Class Form1
                                         gt.DrawLine(cPen, New Point(i, 0), New Point(i, img.Height))
                                     Next i
                                 Case 6
-                                    For i As Integer = 0 To Math.Max(img.Height, img.Width) Step 5 * ratiox
+                                    For i As Integer = 0 To img.Height + img.Width Step 5 * ratiox
                                         gt.DrawLine(cPen, New Point(0, i), New Point(i, 0))
                                     Next i
                             End Select
+                            cPen.Dispose()
 
                             Paint_Pen2.Width = 1 * ratiox
 
@@ -484,7 +486,7 @@ Partial Public Class Form1
                             ' The arc radius comes from the chord and the bulge. For example, with
                             ' ratiox 1, a chord of 80 and a bulge of 20 give s = (40*40 + 20*20) /
                             ' 40 = 50. The arc therefore sits in a 100 by 100 square.
-                            Dim s As Integer = ((aml / 2 * (aml / 2) + rad * mArray(lp, 13)) / (rad * 2))
+                            Dim s As Integer = ((aml / 2 * (aml / 2) + rad * rad) / (rad * 2))
 
                             Dim width As Single = s * 2
                             ' The sweep is twice the half angle the chord subtends at the centre.
@@ -508,6 +510,7 @@ Partial Public Class Form1
 
 
                             gt.DrawPath(Paint_Pen2, gpath)
+                            gpath.Dispose()
                         Else
                             gt.DrawPath(Paint_Pen2, mPaths(lp))
                         End If
@@ -601,10 +604,11 @@ Partial Public Class Form1
                                         gt.DrawLine(cPen, New Point(i, 0), New Point(i, img.Height))
                                     Next i
                                 Case 6
-                                    For i As Integer = 0 To Math.Max(img.Height, img.Width) Step 5 * ratiox
+                                    For i As Integer = 0 To img.Height + img.Width Step 5 * ratiox
                                         gt.DrawLine(cPen, New Point(0, i), New Point(i, 0))
                                     Next i
                             End Select
+                            cPen.Dispose()
 
                             Paint_Pen2.Width = 1 * ratiox
 
@@ -794,13 +798,15 @@ Partial Public Class Form1
 
                 End If
             Next lp
-            ' An exception in any item ends the loop and skips savetemppage with no message, so
-            ' nothing is saved.
+            ' An exception in any item ends the loop and skips savetemppage, so nothing is saved;
+            ' it beeps and shows E131.
             PanelResize.Visible = False
 
             savetemppage()
 
         Catch ex As Exception
+            Beep()
+            ToolStripStatusLabelError.Text = "E131"
         End Try
     End Sub
 #End Region

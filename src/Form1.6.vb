@@ -168,7 +168,10 @@ Partial Public Class Form1
                 Dim formatCenter As New StringFormat
                 formatCenter.Alignment = StringAlignment.Center
                 gii.DrawString(txtNoAsterix, FontStrap1, FillBrush1, insertimage.Width / 2, insertimage.Height - txtHtPix - ypos, formatCenter)
+                formatCenter.Dispose()
             End If
+            FontStrap1.Dispose()
+            FillBrush1.Dispose()
 
             ' Set after drawing; it changes only the stored DPI, not the pixel size.
             insertimage.SetResolution(300, 300)
@@ -457,8 +460,12 @@ Partial Public Class Form1
                 Rectanglecolor = Color.FromArgb(255, 0, 0)
             End If
 
-            e.Graphics.FillRectangle(New SolidBrush(Rectanglecolor), New Rectangle(startx, starty, frmMarkup.PanelOptions.Width - 7, 46))
+            Dim RectangleBrush As New SolidBrush(Rectanglecolor)
+            e.Graphics.FillRectangle(RectangleBrush, New Rectangle(startx, starty, frmMarkup.PanelOptions.Width - 7, 46))
             e.Graphics.DrawString(helpmessage, FontVersion, Brushes.White, startx + ((frmMarkup.PanelOptions.Width - 7) / 2), starty + 2, SFCenter)
+            RectangleBrush.Dispose()
+            FontVersion.Dispose()
+            SFCenter.Dispose()
 
         Catch ex As Exception
             Beep()

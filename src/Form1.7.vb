@@ -27,9 +27,11 @@ Partial Public Class Form1
                     ' the edge. For a 24-pixel button the line runs from x=1 to x=22, so the
                     ' stroke covers columns 0 to 23.
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuScreenshot.Width - 3, ButtonMenuScreenshot.Height - 3))
+                    pn.Dispose()
                 Else
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuScreenshot.Width - 3, ButtonMenuScreenshot.Height - 3))
+                    pn.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -41,9 +43,11 @@ Partial Public Class Form1
                 If bdr1 = True Then
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 15, 125, 210), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuCopy.Width - 3, ButtonMenuCopy.Height - 3))
+                    pn.Dispose()
                 Else
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuCopy.Width - 3, ButtonMenuCopy.Height - 3))
+                    pn.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -55,9 +59,11 @@ Partial Public Class Form1
                 If bdr1 = True Then
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 15, 125, 210), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuOCR.Width - 3, ButtonMenuOCR.Height - 3))
+                    pn.Dispose()
                 Else
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuOCR.Width - 3, ButtonMenuOCR.Height - 3))
+                    pn.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -69,9 +75,11 @@ Partial Public Class Form1
                 If bdr1 = True Then
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 15, 125, 210), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuHelp.Width - 3, ButtonMenuHelp.Height - 3))
+                    pn.Dispose()
                 Else
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuHelp.Width - 3, ButtonMenuHelp.Height - 3))
+                    pn.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -84,9 +92,11 @@ Partial Public Class Form1
                 If bdr1 = True Then
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 15, 125, 210), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuSetup.Width - 3, ButtonMenuSetup.Height - 3))
+                    pn.Dispose()
                 Else
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuSetup.Width - 3, ButtonMenuSetup.Height - 3))
+                    pn.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -99,9 +109,11 @@ Partial Public Class Form1
                 If bdr1 = True Then
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 15, 125, 210), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuApps.Width - 3, ButtonMenuApps.Height - 3))
+                    pn.Dispose()
                 Else
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuApps.Width - 3, ButtonMenuApps.Height - 3))
+                    pn.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -113,9 +125,11 @@ Partial Public Class Form1
                 If bdr1 = True Then
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 15, 125, 210), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuInfo.Width - 3, ButtonMenuInfo.Height - 3))
+                    pn.Dispose()
                 Else
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 12, 95, 161), 3)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuInfo.Width - 3, ButtonMenuInfo.Height - 3))
+                    pn.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -589,9 +603,11 @@ Partial Public Class Form1
                     ' button. For a 24-pixel button it runs between x=1 and x=22.
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 200, 200, 200), 2)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonmenuMarkup.Width - 3, ButtonmenuMarkup.Height - 3))
+                    pn.Dispose()
                 Else
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 255, 255, 255), 2)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonmenuMarkup.Width - 3, ButtonmenuMarkup.Height - 3))
+                    pn.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -612,9 +628,11 @@ Partial Public Class Form1
                 If bdr1 = True Then
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 200, 200, 200), 2)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuProcess.Width - 3, ButtonMenuProcess.Height - 3))
+                    pn.Dispose()
                 Else
                     Dim pn As New Pen(System.Drawing.Color.FromArgb(255, 255, 255, 255), 2)
                     e.Graphics.DrawRectangle(pn, New Rectangle(1, 1, ButtonMenuProcess.Width - 3, ButtonMenuProcess.Height - 3))
+                    pn.Dispose()
                 End If
             End If
         Catch ex As Exception

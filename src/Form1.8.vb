@@ -513,7 +513,8 @@ Partial Public Class Form1
                 Next
 
             Next
-
+            reg_ellipse.Dispose()
+            jPath.Dispose()
 
             Return True
 

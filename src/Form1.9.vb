@@ -87,10 +87,14 @@ Partial Public Class Form1
                 Dim rr As New Rectangle(6, 6, 200, 25)
                 Dim rrcolor As Color = Color.FromArgb(128, Color.Green)
                 Dim g As Graphics = PictureBox2.CreateGraphics()
-                g.FillRectangle(New SolidBrush(rrcolor), rr)
+                Dim rrbrush As New SolidBrush(rrcolor)
+                g.FillRectangle(rrbrush, rr)
                 ' X is 6 + 100 = 106, the middle of the 200-wide box, which the centred alignment
                 ' needs.
-                g.DrawString(text, New Font("Arial", 10, FontStyle.Bold), Brushes.White, rr.X + 100, rr.Y + 4, sf)
+                Dim rrfont As New Font("Arial", 10, FontStyle.Bold)
+                g.DrawString(text, rrfont, Brushes.White, rr.X + 100, rr.Y + 4, sf)
+                rrfont.Dispose()
+                rrbrush.Dispose()
                 g.Dispose()
             Catch ex As Exception
             End Try
@@ -138,6 +142,7 @@ Partial Public Class Form1
                 End If
             End If 'paste
         End If
+        frmCopyPaste.Dispose()
     End Sub
 
     Private Sub PasteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasteToolStripMenuItem.Click

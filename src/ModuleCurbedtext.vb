@@ -149,6 +149,9 @@ Module ModuleCurbedtext
             Next
 
             gr1.ResetTransform()
+            gr1.Dispose()
+            brush_font.Dispose()
+            font.Dispose()
 
 
             Dim spaceleft_x_start As Integer = 0
@@ -229,6 +232,7 @@ Module ModuleCurbedtext
             Dim rectDest As Rectangle = New Rectangle(0, 0, bmclip.Width, bmclip.Height)
 
             gr1.DrawImage(bmpcurbedtext, rectDest, rectSource, GraphicsUnit.Pixel)
+            gr1.Dispose()
 
             If Not curvedcounterclock Then
                 ' Moves the start back by half the arc so the text is centred on the chosen
@@ -246,7 +250,9 @@ Module ModuleCurbedtext
                 If Not result2a Then Return False
 
             Else
+                bmpcurbedtext.Dispose()
                 bmpcurbedtext = DirectCast(bmclip.Clone, Bitmap)
+                bmclip.Dispose()
             End If
 
             bmpcurbedtext.MakeTransparent(placeholderclr)
@@ -346,7 +352,7 @@ Module ModuleCurbedtext
             frmMain.PictureBox2.Cursor = Cursors.Default
 
             Dim result1 As Boolean = create_curbedtext()   'use the text and create curbed text on new small bitmap
-            If Not result1 Then Exit Sub
+            If Not result1 Then Beep() : frmMain.ToolStripStatusLabelError.Text = "E119" : Exit Sub
 
             ' A new slot is added only when both coordinates are 0. Otherwise the slot at mCount
             ' is overwritten and placed at locx, locy.
@@ -420,8 +426,10 @@ Module ModuleCurbedtext
 
             Catch ex As Exception
                 Beep() : frmMain.ToolStripStatusLabelError.Text = "E118"
-                ' Reports E118 and decrements the item count.
-                mCount -= 1 : frmcurb.Hide()
+                ' Reports E118 and takes back the slot of a new item (added above, or the
+                ' placeholder of Form1.insertcurvedtext); an edited item keeps its slot.
+                If (locx = 0 And locy = 0) Or Not mvalidate(mCount) Then mCount -= 1
+                frmcurb.Hide()
             End Try
         End If
     End Sub

@@ -99,6 +99,13 @@ Public Class MarkupTests
                f.savemarkup()
                Assert.Equal(ColorHighlight.ToArgb(), temp.GetPixel(100, 30).ToArgb())
                Assert.Equal(Color.Black.ToArgb(), temp.GetPixel(55, 30).ToArgb())
+               ' a flat drag gives a highlight with no height, which cannot be burnt in: E131
+               OpenPage(f)
+               frmMarkup.RadioButtonOptions2.Checked = True
+               Drag(f, 10, 60, 90, 60)
+               f.ToolStripStatusLabelError.Text = ""
+               f.savemarkup()
+               Assert.Equal("E131", f.ToolStripStatusLabelError.Text)
                ClosePage(f)
            End Sub)
     End Sub
@@ -142,6 +149,15 @@ Public Class MarkupTests
                Assert.Equal("freehand", mOptions(2))
                Assert.Equal(Colorlines, mColors(2))
                Assert.Equal(New RectangleF(200, 200, 40, 20), mPaths(2).GetBounds())
+               ' a negative bulge bows a line into an arc on the other side, drawn and burnt in
+               frmMarkup.RadioButtonOptions4.Checked = True
+               Drag(f, 20, 50, 40, 50)
+               mArray(3, 13) = -20
+               f.ToolStripStatusLabelError.Text = ""
+               f.PictureBox2.Refresh()
+               f.savemarkup()
+               Assert.Equal("", f.ToolStripStatusLabelError.Text)
+               Assert.True(temp.GetPixel(60, 60).ToArgb() <> Color.White.ToArgb() Xor temp.GetPixel(60, 140).ToArgb() <> Color.White.ToArgb())
                ClosePage(f)
            End Sub)
     End Sub
@@ -234,8 +250,17 @@ Public Class MarkupTests
                mArray(1, 6) = 3
                frmMarkup.RadioButtonOptions1.Checked = True
                Drag(f, 100, 100, 150, 140)
+               ' diagonal hatch lines reach a shape in the lower right of the page too
+               frmMarkup.RadioButtonOptions3.Checked = True
+               Drag(f, 160, 55, 195, 95)
+               mArray(3, 6) = 6
                f.savemarkup()
                Assert.Equal(ColorRedact.ToArgb(), temp.GetPixel(250, 250).ToArgb())
+               Dim hatched As Integer = 0
+               For x As Integer = 330 To 380
+                   If temp.GetPixel(x, 150).ToArgb() <> Color.White.ToArgb() Then hatched += 1
+               Next
+               Assert.True(hatched > 5, "hatched " & hatched)
                ClosePage(f)
            End Sub)
     End Sub

@@ -121,6 +121,13 @@ Public Class TextItemTests
                completecurvedtext(300, 500, 30, New Point(0, 0))
                Assert.Equal(30.0F, mArray(1, 9))
                Assert.Equal(0.0F, mArray(1, 4))
+               ' an edit with an empty diameter box fails with E118 and keeps the item
+               Dim diameter As String = frmcurb.TextBoxDiameter.Text
+               frmcurb.TextBoxDiameter.Text = ""
+               completecurvedtext(300, 500, 30, New Point(0, 0))
+               frmcurb.TextBoxDiameter.Text = diameter
+               Assert.Equal("E118", f.ToolStripStatusLabelError.Text)
+               Assert.Equal(1, mCount)
                Dim r As RectangleF = mPaths(1).GetBounds
                Dim b As Bitmap = burnin(f)
                Dim reddest As Integer = 765
