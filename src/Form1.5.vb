@@ -46,8 +46,6 @@ Partial Public Class Form1
                     ' Text, rotated outlines and arcs add transforms. Resetting before and after
                     ' each item keeps them from adding up.
                     gt.ResetTransform()
-                    ' The hatch fills below set a clip; cleared here so it does not cut later items.
-                    gt.ResetClip()
                     mRegions(lp) = Nothing
                     If mOptions(lp) = "redact" Then
                         Paint_brush.Color = mColors(lp)
@@ -257,6 +255,7 @@ Partial Public Class Form1
                                         Next i
                                 End Select
                                 cPen.Dispose()
+                                gt.ResetClip()
 
 
                                 If mArray(lp, 4) > 0 Then
@@ -389,6 +388,7 @@ Partial Public Class Form1
                                     Next i
                             End Select
                             cPen.Dispose()
+                            gt.ResetClip()
 
                             Paint_Pen2.Width = 1 * ratiox
 
@@ -609,6 +609,7 @@ Partial Public Class Form1
                                     Next i
                             End Select
                             cPen.Dispose()
+                            gt.ResetClip()
 
                             Paint_Pen2.Width = 1 * ratiox
 
