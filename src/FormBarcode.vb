@@ -29,7 +29,7 @@ Public Class FormBarcode  ' V. 8.12.05.0006
 
     Private Sub FormBarcode_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Me.Hide()
-        e.Cancel = True
+        e.Cancel = (e.CloseReason = CloseReason.UserClosing)
     End Sub
 
     Private Sub ButtonStamp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStamp.Click

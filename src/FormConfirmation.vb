@@ -143,8 +143,9 @@ Handles ButtonConfirmCancel.Click
         ' Hide the form so that it is not removed from memory.
         abort()
         Me.Hide()
-        ' Cancelling keeps this instance alive so it can be shown again.
-        e.Cancel = True
+        ' Cancelling a user's close keeps this instance alive so it can be shown again; an
+        ' application exit or shutdown is not cancelled.
+        e.Cancel = (e.CloseReason = CloseReason.UserClosing)
     End Sub
 
     Private Sub FormConfirmation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -48,7 +48,7 @@ Public Class FormInput
     Private Sub FormInput_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not Me.Modal Then
             Me.Hide()
-            e.Cancel = True
+            e.Cancel = (e.CloseReason = CloseReason.UserClosing)
         End If
     End Sub
 

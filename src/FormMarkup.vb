@@ -7,7 +7,7 @@ Public Class FormMarkup
 
     Private Sub FormMarkup_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Me.Hide()
-        e.Cancel = True
+        e.Cancel = (e.CloseReason = CloseReason.UserClosing)
     End Sub
 
     ''' <summary>

@@ -23,14 +23,14 @@ Public Class FormMarkupOptions
     Dim pn1 As New Drawing.Pen(Color.FromArgb(255, 12, 95, 161), 3)
 
     ''' <summary>
-    ''' Closing only hides the window. Setting Cancel keeps the form from being disposed, so later
-    ''' Show calls still find the same buttons and state.
+    ''' A user's close only hides the window. Setting Cancel keeps the form from being disposed, so
+    ''' later Show calls still find the same buttons and state; an application exit goes through.
     ''' </summary>
     Private Sub FormMarkupOptions_FormClosing(ByVal sender As System.Object,
                                               ByVal e As System.Windows.Forms.FormClosingEventArgs
                                               ) Handles Me.FormClosing
         Me.Hide()
-        e.Cancel = True
+        e.Cancel = (e.CloseReason = CloseReason.UserClosing)
     End Sub
 
     ''' <summary>

@@ -198,15 +198,16 @@ Public Class FormResize
     End Sub
 
     ''' <summary>
-    ''' Closing is cancelled and the window hidden, so the same instance and its fields survive for
-    ''' the next selection. The cursor and PanelResize are reset as if it had closed.
+    ''' A user's close is cancelled and the window hidden, so the same instance and its fields
+    ''' survive for the next selection; an application exit or shutdown goes through. The cursor
+    ''' and PanelResize are reset as if it had closed.
     ''' </summary>
     Private Sub FormResize_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         frmMain.PictureBox2.Cursor = Cursors.Default
         frmMain.PanelResize.Visible = False
         Me.Hide()
         frmMain.PictureBox2.Refresh()
-        e.Cancel = True
+        e.Cancel = (e.CloseReason = CloseReason.UserClosing)
     End Sub
 
     Private Sub FormResize_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -36,7 +36,7 @@ Public Class FormSetup
         ' Cancelling the close keeps the form and its loaded values alive, so every Me.Close() in
         ' this class only hides it.
         Me.Hide()
-        e.Cancel = True
+        e.Cancel = (e.CloseReason = CloseReason.UserClosing)
     End Sub
     Private Sub FormSetup_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         xml = ModuleGlobal.xmlfolder & "\setup1.xml"
