@@ -6,6 +6,7 @@ Public Class FormCurbedText
         If Textbox1.Text.Trim = "" Then
             Beep()
             Textbox1.Focus()
+            Exit Sub
         End If
 
         Dim rec As System.Drawing.RectangleF
