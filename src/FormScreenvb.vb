@@ -33,14 +33,13 @@ Public Class FormScreenvb
 	End Sub
 
 	Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
+		Dim oldmainleft As Integer = frmMain.Left
+		Dim g As Graphics = Nothing
 		Try
 			' Both windows are moved off-screen so neither appears in the capture; the main
-			' window's position is restored after copying.
+			' window's position is restored after copying, or on a failure.
 			Me.Left = -1000
-			Dim oldmainleft As Integer = frmMain.Left
 			frmMain.Left = -2000
-
-			Dim g As Graphics
 
 			' Lets the windows repaint at their new positions before the screen is read.
 			Application.DoEvents()
@@ -77,6 +76,8 @@ Public Class FormScreenvb
 			g.CopyFromScreen(New Point(0, 0), New Point(0, 0), sc, CopyPixelOperation.SourceCopy)
 			' True keeps the image on the clipboard after the application exits.
 			Clipboard.SetDataObject(screenshot, True)
+			g.Dispose()
+			g = Nothing
 
 			frmMain.Left = oldmainleft
 
@@ -93,9 +94,8 @@ Public Class FormScreenvb
 				Beep()
 				MessageBox.Show("Error occurred in capturing screen*.", "Screen capture", MessageBoxButtons.OK, MessageBoxIcon.Error)
 				Me.Close()
+				Exit Sub
 			End Try
-			g.Dispose()
-			g = Nothing
 
 			frmScreen.Close()
 
@@ -103,6 +103,8 @@ Public Class FormScreenvb
 			operationtype = "crop"
 
 		Catch ex As Exception
+			If g IsNot Nothing Then g.Dispose()
+			frmMain.Left = oldmainleft
 			MessageBox.Show("Error occurred in capturing screen.**", "Screen capture", MessageBoxButtons.OK, MessageBoxIcon.Error)
 			Me.Close()
 		End Try
@@ -122,6 +124,7 @@ Public Class FormScreenvb
 			frmScreen.Close()
 		Catch ex As Exception
 			Beep()
+			frmMain.ToolStripStatusLabelError.Text = "E121"
 			frmScreen.Close()
 		End Try
 
