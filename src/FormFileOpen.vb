@@ -168,9 +168,14 @@ Public Class FormFileOpen
     End Sub
 
     Private Sub LinkLabelCopyFileName_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelCopyFileName.LinkClicked
-        ' Clipboard.SetText throws on Nothing or an empty string, so this needs a current file
-        ' name.
-        Clipboard.SetText(currentfile)
+        ' Clipboard.SetText throws on Nothing or an empty string: with no current file name it
+        ' beeps instead.
+        Try
+            Clipboard.SetText(currentfile)
+        Catch ex As Exception
+            Beep()
+            frmMain.ToolStripStatusLabelError.Text = "E120"
+        End Try
         Me.Close()
     End Sub
 
@@ -234,7 +239,7 @@ Public Class FormFileOpen
     End Sub
 
     Private Sub Buttonopenprevious_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonOpenPrevious.Paint
-        If ButtonOpen.Enabled = False Then
+        If ButtonOpenPrevious.Enabled = False Then
             Exit Sub
         End If
 
@@ -408,5 +413,11 @@ Public Class FormFileOpen
         End Try
 
 
+    End Sub
+
+    Private Sub FormFileOpen_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' Each opening makes a new window with its own pens.
+        pn1.Dispose()
+        pn2.Dispose()
     End Sub
 End Class

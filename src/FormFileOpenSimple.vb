@@ -171,4 +171,10 @@ Public Class FormFileOpenSimple
         ' This window stays open; only the open and recent-file handlers close it.
         frmMain.createblanksheet()
     End Sub
+
+    Private Sub FormFileOpenSimple_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' Each opening makes a new window with its own pens.
+        pn1.Dispose()
+        pn2.Dispose()
+    End Sub
 End Class

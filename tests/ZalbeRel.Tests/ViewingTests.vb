@@ -234,6 +234,14 @@ Public Class ViewingTests
                           f.ButtonMenuFile.PerformClick()
                           Assert.True(frmFileOpen.Visible)
                           frmFileOpen.Close()
+                          'a file closed while the File window shows leaves no name to copy: a beep
+                          f.ButtonMenuFile.PerformClick()
+                          f.closefile()
+                          CallPrivate(frmFileOpen, "LinkLabelCopyFileName_LinkClicked", frmFileOpen.LinkLabelCopyFileName, New LinkLabelLinkClickedEventArgs(Nothing))
+                          Assert.Equal("E120", f.ToolStripStatusLabelError.Text)
+                          Assert.False(frmFileOpen.Visible)
+                          f.ToolStripStatusLabelError.Text = ""
+                          Assert.True(f.loadfile(a))
                           f.CopyFileNameToClipboardToolStripMenuItem.PerformClick()
                           Assert.Equal(a, Clipboard.GetText())
                           f.createblanksheet()
