@@ -148,6 +148,12 @@ Public Class FormResize
         If mOptions(currentitem) = "text" Then
             font = mFonts(currentitem).Name
             emSize = mFonts(currentitem).Size - 1
+            ' A font needs a size above 0: the last point is not taken away.
+            If emSize <= 0 Then
+                Beep()
+                frmMain.ToolStripStatusLabelError.Text = "E119"
+                Exit Sub
+            End If
             style = CInt(mFonts(currentitem).Style)
             mFonts(currentitem) = New Font(font, emSize, style, GraphicsUnit.Point)
             frmMain.PictureBox2.Refresh()
@@ -350,6 +356,7 @@ Public Class FormResize
             ' becomes a width of 81.
             If mOptions(currentitem) = "image" Or mOptions(currentitem) = "barcode" Then
                 mImage(currentitem).RotateFlip(RotateFlipType.Rotate90FlipNone)
+                If mImagebackup(currentitem) IsNot Nothing Then mImagebackup(currentitem).RotateFlip(RotateFlipType.Rotate90FlipNone)
                 myRect = mPaths(currentitem).GetBounds()
                 tx = myRect.Height
                 myRect.Height = myRect.Width
@@ -437,7 +444,8 @@ Public Class FormResize
         Try
             op = "white"
             ' MakeTransparent alters the bitmap in place, so a clone is kept in mImagebackup the
-            ' first time only, and later toggles restore from that untouched copy.
+            ' first time only, and later toggles restore from that copy (turned and flipped with
+            ' the image, but never made transparent).
             If mArray(currentitem, 8) = 0 Then
                 If mImagebackup(currentitem) Is Nothing Then
                     mImagebackup(currentitem) = mImage(currentitem).Clone()
@@ -996,6 +1004,7 @@ Public Class FormResize
                     mArray(currentitem, 18) = 0
                 End If
                 mImage(currentitem).RotateFlip(RotateFlipType.RotateNoneFlipX)
+                If mImagebackup(currentitem) IsNot Nothing Then mImagebackup(currentitem).RotateFlip(RotateFlipType.RotateNoneFlipX)
                 frmMain.PictureBox2.Refresh()
             Else
                 ' For bubble boxes the tail offset is reset to a fifth of the width, then the kind
@@ -1074,7 +1083,7 @@ Public Class FormResize
         Try
             op = ""
             bdr = True
-            Button12.Refresh()
+            Button0.Refresh()
             Dim txt As String = ""
             Dim imgwidth As Single = 0
             frmMain.PanelResize.Visible = False
@@ -1125,9 +1134,9 @@ Public Class FormResize
             lastangle = 0
             frmrotation.Location = frmresize.Location
             frmrotation.TopMost = True
-            frmrotation.ShowDialog()
             frmrotation.TextBox1.Text = mArray(currentitem, 2)
             frmrotation.TextBox1.Focus()
+            frmrotation.ShowDialog()
         Catch ex As Exception
             Beep()
             frmMain.ToolStripStatusLabelError.Text = "E109"

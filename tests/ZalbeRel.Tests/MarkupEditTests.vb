@@ -233,4 +233,60 @@ Public Class MarkupEditTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ShrinkingATextOfOnePointBeepsAndKeepsIt()
+        Dim f As Form1 = MainForm()
+        Ui(Sub()
+               openpage(f)
+               Dim n As Integer = additem("text", rectpath(100, 100, 80, 20))
+               mText(n) = "A"
+               mFonts(n) = New Font("Arial", 2)
+               f.openResizeForm()
+               Try
+                   'the text branch of the shrink button (its group is hidden for text today)
+                   CallPrivate(frmresize, "Button6_Click", frmresize.Button6, EventArgs.Empty)
+                   Assert.Equal(1.0F, mFonts(n).Size)
+                   CallPrivate(frmresize, "Button6_Click", frmresize.Button6, EventArgs.Empty)
+                   Assert.Equal(1.0F, mFonts(n).Size)
+                   Assert.Equal("E119", f.ToolStripStatusLabelError.Text)
+               Finally
+                   f.ToolStripStatusLabelError.Text = ""
+                   closepage(f)
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WhiteTransparencyRestoresTheImageAsTurnedAndFlipped()
+        Dim f As Form1 = MainForm()
+        Ui(Sub()
+               openpage(f)
+               Dim n As Integer = additem("image", rectpath(100, 100, 40, 20))
+               mImage(n) = New Bitmap(40, 20)   '32 bpp, as image items are made
+               Using g As Graphics = Graphics.FromImage(mImage(n))
+                   g.Clear(Color.White)
+               End Using
+               mImage(n).SetPixel(0, 0, Color.Blue)
+               mImagebackup(n) = Nothing
+               f.openResizeForm()
+               Try
+                   frmresize.ButtonWhite.PerformClick()
+                   frmresize.ButtonWhite.PerformClick()
+                   frmresize.ButtonRotate_Dash.PerformClick()
+                   frmresize.ButtonWhite.PerformClick()
+                   frmresize.ButtonWhite.PerformClick()
+                   Assert.Equal(New Size(20, 40), mImage(n).Size)
+                   Assert.Equal(Color.Blue.ToArgb, mImage(n).GetPixel(19, 0).ToArgb)
+                   'a flip while transparent is kept too
+                   frmresize.ButtonWhite.PerformClick()
+                   frmresize.ButtonFlip.PerformClick()
+                   frmresize.ButtonWhite.PerformClick()
+                   Assert.Equal(Color.Blue.ToArgb, mImage(n).GetPixel(0, 0).ToArgb)
+               Finally
+                   mImagebackup(n) = Nothing
+                   closepage(f)
+               End Try
+           End Sub)
+    End Sub
+
 End Class
