@@ -170,10 +170,13 @@ Handles ButtonConfirmCancel.Click
                 pt2.Y = linepath.PathPoints(count + 1).Y
                 grpath.AddLine(pt1.X, pt1.Y, pt2.X, pt2.Y)
             Next
-            linepath = New Drawing2D.GraphicsPath
+            linepath.Dispose()
             linepath = CType(grpath.Clone(), Drawing2D.GraphicsPath)
+            grpath.Dispose()
             frmMain.PictureBox2.Refresh()
-            gpb.DrawPath(New Pen(Color.DarkRed, 3), linepath)
+            Using pn As New Pen(Color.DarkRed, 3)
+                gpb.DrawPath(pn, linepath)
+            End Using
         Catch ex As Exception
             Beep()
         End Try

@@ -145,7 +145,8 @@ Public Class FormMarkupOptions
             Me.Hide()
 
         Catch ex As Exception
-
+            Beep()
+            frmMain.ToolStripStatusLabelError.Text = "E122"
         End Try
 
     End Sub
@@ -530,11 +531,13 @@ Handles ButtonMarkupBorder.MouseLeave
 
         If bdr Then
             ' Utilities uses its own orange pens, created on each paint, instead of pn1 and pn2.
-            Dim pnx As New System.Drawing.Pen(Color.FromArgb(255, 203, 127, 84), 3)
-            e.Graphics.DrawRectangle(pnx, New Rectangle(1, 1, Me.ButtonMarkupUtils.Width - 3, Me.ButtonMarkupUtils.Height - 3))
+            Using pnx As New System.Drawing.Pen(Color.FromArgb(255, 203, 127, 84), 3)
+                e.Graphics.DrawRectangle(pnx, New Rectangle(1, 1, Me.ButtonMarkupUtils.Width - 3, Me.ButtonMarkupUtils.Height - 3))
+            End Using
         Else
-            Dim pn1x As New System.Drawing.Pen(Color.FromArgb(255, 156, 97, 65), 3)
-            e.Graphics.DrawRectangle(pn1x, New Rectangle(1, 1, Me.ButtonMarkupUtils.Width - 3, Me.ButtonMarkupUtils.Height - 3))
+            Using pn1x As New System.Drawing.Pen(Color.FromArgb(255, 156, 97, 65), 3)
+                e.Graphics.DrawRectangle(pn1x, New Rectangle(1, 1, Me.ButtonMarkupUtils.Width - 3, Me.ButtonMarkupUtils.Height - 3))
+            End Using
         End If
 
     End Sub

@@ -30,7 +30,7 @@ Public Class FormRotation
             mArray(currentitem, 2) = 0
         ElseIf Val(s) > 0 And Val(s) < 360 Then
             mArray(currentitem, 2) = Val(s)
-        ElseIf Val(s) < 0 And Val(s) >= -180 Then
+        ElseIf Val(s) < 0 And Val(s) > -360 Then
             mArray(currentitem, 2) = 360 + Val(s)
         Else
             mArray(currentitem, 2) = 0

@@ -321,7 +321,7 @@ Public Class FormSetup
         ButtonPanning.Refresh()
     End Sub
     Private Sub ButtonPanning_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ButtonPanning.Paint
-        If ButtonLockScrollbar.Enabled = True Then
+        If ButtonPanning.Enabled = True Then
             If bdr = True Then
                 bdr = False
                 e.Graphics.DrawRectangle(pn1, New Rectangle(0, 0, ButtonPanning.Width - 1, ButtonPanning.Height - 1))
@@ -394,9 +394,9 @@ Public Class FormSetup
         If ButtonSizeActual.Enabled = True Then
             If bdr = True Then
                 bdr = False
-                e.Graphics.DrawRectangle(pn1, New Rectangle(0, 0, ButtonSizeActual.Width - 0, ButtonSizeActual.Height - 0))
+                e.Graphics.DrawRectangle(pn1, New Rectangle(0, 0, ButtonSizeActual.Width - 1, ButtonSizeActual.Height - 1))
             Else
-                e.Graphics.DrawRectangle(pn2, New Rectangle(0, 0, ButtonSizeActual.Width - 0, ButtonSizeActual.Height - 0))
+                e.Graphics.DrawRectangle(pn2, New Rectangle(0, 0, ButtonSizeActual.Width - 1, ButtonSizeActual.Height - 1))
             End If
         End If
     End Sub
@@ -404,9 +404,9 @@ Public Class FormSetup
         If ButtonThumbs.Enabled = True Then
             If bdr = True Then
                 bdr = False
-                e.Graphics.DrawRectangle(pn1, New Rectangle(0, 0, ButtonThumbs.Width - 0, ButtonThumbs.Height - 0))
+                e.Graphics.DrawRectangle(pn1, New Rectangle(0, 0, ButtonThumbs.Width - 1, ButtonThumbs.Height - 1))
             Else
-                e.Graphics.DrawRectangle(pn2, New Rectangle(0, 0, ButtonThumbs.Width - 0, ButtonThumbs.Height - 0))
+                e.Graphics.DrawRectangle(pn2, New Rectangle(0, 0, ButtonThumbs.Width - 1, ButtonThumbs.Height - 1))
             End If
         End If
     End Sub

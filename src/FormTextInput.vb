@@ -38,6 +38,8 @@ Public Class FormTextInput
     End Sub
     Private Sub MyInputboxSmall_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
+            ' The form sees the Insert key (recall) before the text box does.
+            Me.KeyPreview = True
             ' Recall is disabled until some text has been accepted.
             If textrecall1 <> "" Then
                 ButtonTextRecall.Enabled = True
@@ -53,6 +55,8 @@ Public Class FormTextInput
                 TextBox1.Multiline = False
                 TextBox1.WordWrap = True
                 TextBox1.Height = 30
+                ' In single-line mode Enter presses OK.
+                Me.AcceptButton = ButtonOK
                 multilinetext = False
             End If
             If HighlightText = True Then
@@ -158,7 +162,7 @@ Public Class FormTextInput
             Dim oldrectf As RectangleF = mPaths(currentitem).GetBounds
             Dim newsize As SizeF = gpb.MeasureString(mText(currentitem), newfont)
 
-            mPaths(currentitem) = New GraphicsPath
+            mPaths(currentitem).Dispose()
             ' Pixels per 100 dpi, used to scale both the box and the font. At 300 dpi the ratio is
             ' 3, so text measured at 50 x 20 gives a 150 x 60 box and a 12 pt font becomes 36.
             Dim ratio As Single = img.HorizontalResolution / 100
@@ -166,6 +170,7 @@ Public Class FormTextInput
             mPaths(currentitem) = New GraphicsPath
             mPaths(currentitem).AddRectangle(myRectangle)
             ' Uses the same ratio as the rectangle so the stored font fills the resized box.
+            mFonts(currentitem).Dispose()
             mFonts(currentitem) = New System.Drawing.Font(newfont.Name, newfont.Size * img.HorizontalResolution / 100, newfont.Style)
             ' The colour comes from the shared ColorText, not from the text box.
             mColors(currentitem) = ColorText
