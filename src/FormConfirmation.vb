@@ -143,8 +143,9 @@ Handles ButtonConfirmCancel.Click
         ' Hide the form so that it is not removed from memory.
         abort()
         Me.Hide()
-        ' Cancelling keeps this instance alive so it can be shown again.
-        e.Cancel = True
+        ' Cancelling a user's close keeps this instance alive so it can be shown again; an
+        ' application exit or shutdown is not cancelled.
+        e.Cancel = (e.CloseReason = CloseReason.UserClosing)
     End Sub
 
     Private Sub FormConfirmation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -169,10 +170,13 @@ Handles ButtonConfirmCancel.Click
                 pt2.Y = linepath.PathPoints(count + 1).Y
                 grpath.AddLine(pt1.X, pt1.Y, pt2.X, pt2.Y)
             Next
-            linepath = New Drawing2D.GraphicsPath
+            linepath.Dispose()
             linepath = CType(grpath.Clone(), Drawing2D.GraphicsPath)
+            grpath.Dispose()
             frmMain.PictureBox2.Refresh()
-            gpb.DrawPath(New Pen(Color.DarkRed, 3), linepath)
+            Using pn As New Pen(Color.DarkRed, 3)
+                gpb.DrawPath(pn, linepath)
+            End Using
         Catch ex As Exception
             Beep()
         End Try
