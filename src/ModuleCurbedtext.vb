@@ -352,7 +352,7 @@ Module ModuleCurbedtext
             frmMain.PictureBox2.Cursor = Cursors.Default
 
             Dim result1 As Boolean = create_curbedtext()   'use the text and create curbed text on new small bitmap
-            If Not result1 Then Beep() : frmMain.ToolStripStatusLabelError.Text = "E119" : Exit Sub
+            If Not result1 Then Beep() : frmMain.ToolStripStatusLabelError.Text = "E123" : Exit Sub
 
             ' A new slot is added only when both coordinates are 0. Otherwise the slot at mCount
             ' is overwritten and placed at locx, locy.
