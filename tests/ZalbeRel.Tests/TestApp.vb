@@ -76,9 +76,10 @@ Module TestApp
     End Sub
 
     ''' <summary>
-    ''' Answers the next MessageBox that the UI thread shows with result.
+    ''' Answers the next MessageBox that the UI thread shows with result; the timer stays enabled
+    ''' until one is answered.
     ''' </summary>
-    Sub AnswerNextMessage(ByVal result As DialogResult)
+    Function AnswerNextMessage(ByVal result As DialogResult) As Timer
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each box As Form In Application.OpenForms
@@ -90,7 +91,8 @@ Module TestApp
                                Next
                            End Sub
         t.Start()
-    End Sub
+        Return t
+    End Function
 
     ''' <summary>
     ''' A 24 bpp bitmap of the given size, white, with the given dpi.

@@ -109,6 +109,14 @@ Public Class TextItemTests
                frmMarkup.RadioButtonOptions12.Checked = True
                Assert.True(frmcurb.Visible)
                Assert.True(frmcurb.ButtonTextOK.Visible)
+               ' OK with blank text only beeps and waits: no warning box follows, no item is made
+               frmcurb.Textbox1.Text = "   "
+               Dim answer As Timer = AnswerNextMessage(DialogResult.OK)
+               frmcurb.ButtonTextOK.PerformClick()
+               Assert.True(answer.Enabled)
+               answer.Dispose()
+               Assert.True(frmcurb.Visible)
+               Assert.False(mvalidate(1))
                frmcurb.Textbox1.Text = "CURVED"
                frmcurb.ButtonTextOK.PerformClick()
                Assert.Equal(1, mCount)
@@ -138,31 +146,6 @@ Public Class TextItemTests
                    Next
                Next
                Assert.True(reddest < 60, "reddest " & reddest)
-               closepage(f)
-           End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub ACurvedTextOKWithBlankTextOnlyBeepsAndWaits()
-        Dim f As Form1 = MainForm()
-        Ui(Sub()
-               openpage(f, 1200, 1200, 100)
-               f.insertcurvedtext(New Point(300, 500), New Point(700, 500))
-               frmcurb.Textbox1.Text = "   "
-               'the beep is the answer: no warning box follows it
-               Dim boxes As Integer = 0
-               Dim t As New Timer With {.Interval = 100}
-               AddHandler t.Tick, Sub()
-                                      For Each box As Form In Application.OpenForms
-                                          If box.GetType().Name.Contains("MessageBox") Then boxes += 1 : box.DialogResult = DialogResult.OK : Exit For
-                                      Next
-                                  End Sub
-               t.Start()
-               frmcurb.ButtonTextOK.PerformClick()
-               t.Dispose()
-               Assert.Equal(0, boxes)
-               Assert.True(frmcurb.Visible)
-               Assert.False(mvalidate(mCount))
                closepage(f)
            End Sub)
     End Sub
