@@ -1,5 +1,5 @@
 ''' <summary>
-''' Setup, linked applications, the Help menu, registration and the OCR button (issue 9).
+''' Setup, linked applications, the Help menu, registration and the OCR button.
 ''' </summary>
 Public Class SetupHelpTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Text, curved text, image, barcode and stamp items (issue 7), made through the hooks the mouse
+''' Text, curved text, image, barcode and stamp items, made through the hooks the mouse
 ''' calls and burnt in through savemarkup.
 ''' </summary>
 Public Class TextItemTests

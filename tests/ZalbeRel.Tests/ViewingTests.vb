@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 3: open, view and page through images.
+''' Opening, viewing and paging through images.
 ''' </summary>
 Public Class ViewingTests
 
