@@ -147,11 +147,11 @@ Public Class FormFileOpen
 
     Private Sub ButtonOpenPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOpenPrevious.Click
         ' -1 steps to the previous file and 1 to the next.
-        Dim Q As Integer = CInt(frmMain.NextPrior(-1))
+        frmMain.NextPrior(-1)
         Me.Close()
     End Sub
     Private Sub ButtonOpenNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOpenNext.Click
-        Dim Q As Integer = CInt(frmMain.NextPrior(1))
+        frmMain.NextPrior(1)
         Me.Close()
     End Sub
 
