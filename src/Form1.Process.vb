@@ -449,7 +449,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Other panel: clears small specks (the existing despeckle) and commits the page.
+    ''' Other panel: clears small specks (despeckle) and commits the page.
     ''' </summary>
     Public Sub despecklepage()
 
