@@ -5,21 +5,21 @@ Partial Public Class Form1
     ''' Shows the Setup window (frmsetup, which hides instead of closing) below its button.
     ''' </summary>
     Private Sub ButtonMenuSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonMenuSetup.Click
-        showbeside(frmsetup, ButtonMenuSetup)
+        showbelow(frmsetup, ButtonMenuSetup)
     End Sub
 
     Private Sub ButtonMenuSetup_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonMenuSetup.MouseDown
-        If e.Button = Windows.Forms.MouseButtons.Right Then showbeside(frmsetup, ButtonMenuSetup)
+        If e.Button = Windows.Forms.MouseButtons.Right Then showbelow(frmsetup, ButtonMenuSetup)
     End Sub
 
     Private Sub ButtonMenuApps_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonMenuApps.Click
-        showbeside(frmapps, ButtonMenuApps)
+        showbelow(frmapps, ButtonMenuApps)
     End Sub
 
     ''' <summary>
     ''' Shows a tool window below the button, kept on the screen, and brings it forward.
     ''' </summary>
-    Public Sub showbeside(ByVal f As Form, ByVal button As Control)
+    Public Sub showbelow(ByVal f As Form, ByVal button As Control)
         Try
             'Placed after Show: the first Show scales the window to the font
             Dim p As Point = button.PointToScreen(New Point(0, button.Height))
@@ -98,7 +98,7 @@ Partial Public Class Form1
     ''' key or code exists, so it stays the trial.
     ''' </summary>
     Public Sub regmenu()
-        showbeside(New FormDemo, ButtonDemo)
+        showbelow(New FormDemo, ButtonDemo)
     End Sub
 
     Private Sub ButtonMenuOCR_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonMenuOCR.Click

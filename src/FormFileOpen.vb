@@ -131,7 +131,7 @@ Public Class FormFileOpen
 
     Private Sub ButtonApps_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonApps.Click
         frmFileOpen.Hide()
-        frmMain.showbeside(frmapps, frmMain.ButtonMenuApps)
+        frmMain.showbelow(frmapps, frmMain.ButtonMenuApps)
         Me.Close()
     End Sub
 
@@ -325,7 +325,7 @@ Public Class FormFileOpen
         End If
     End Sub
 
-    Private Sub Button_closefile(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonCloseFile.MouseEnter
+    Private Sub ButtonCloseFile_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonCloseFile.MouseEnter
         bdr = False
         ButtonOpen.Refresh()
         ButtonOpenNext.Refresh()

@@ -108,7 +108,7 @@ Public Class FormFileOpenSimple
         Me.Close()
     End Sub
 
-    Private Sub ButtonOpen_Mouseclosefile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOpen.MouseEnter
+    Private Sub ButtonOpen_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOpen.MouseEnter
         bdr = True
         ' Refresh repaints at once so the border follows the pointer without waiting for another
         ' invalidation.
