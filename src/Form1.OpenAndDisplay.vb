@@ -279,13 +279,13 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Shows page (clamped to 1..nrpages): the edited copy in the multipage temp folder when there
-    ''' is one, else the page of the source file. flag: burn the current markups first.
+    ''' is one, else the page of the source file. burnmarkups: burn the current markups first.
     ''' </summary>
-    Public Sub openpage(ByVal page As Integer, ByVal flag As Boolean)
+    Public Sub openpage(ByVal page As Integer, ByVal burnmarkups As Boolean)
         Try
             If img Is Nothing Or nrpages < 1 Then Exit Sub
             page = Math.Max(1, Math.Min(nrpages, page))
-            If flag And mCount > 0 Then savemarkup()
+            If burnmarkups And mCount > 0 Then savemarkup()
 
             Dim edited As String = Path.Combine(tempfoldermultipage, "page" & page & ".png")
             Dim b As Bitmap
