@@ -504,8 +504,7 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub scrolllock(ByVal mode As Integer)
         Try
-            Dim lockit As Boolean = If(mode = -1, Not Buttonscrolllock.Visible, mode = 1)
-            Buttonscrolllock.Visible = lockit
+            Buttonscrolllock.Visible = If(mode = -1, Not Buttonscrolllock.Visible, mode = 1)
             Pointscrolllock = New Point(-Panel1.AutoScrollPosition.X, -Panel1.AutoScrollPosition.Y)
         Catch ex As Exception
             Beep()
