@@ -40,9 +40,9 @@ Module ModuleCurbedtext
             Dim r As Integer = CInt(img.HorizontalResolution)
             ' Diameter in pixels. The default 3 at 96 dpi gives 288, and the work bitmap is 1.2
             ' times that, 345 square.
-            thickness = thickness * CInt(r)
+            thickness = thickness * r
 
-            Dim fname As String = CType(frmcurb.Textbox1.Font.Name, String)
+            Dim fname As String = frmcurb.Textbox1.Font.Name
             Dim fstyle As FontStyle
             ' Only plain Bold is kept. Bold Italic and every other style compare unequal and
             ' become Regular.
@@ -53,12 +53,12 @@ Module ModuleCurbedtext
             End If
             Dim fsize As Single = frmcurb.Textbox1.Font.Size
             ' Font scaled with resolution and doubled; size 12 at 96 dpi gives 23.04.
-            fsize = ((fsize * CInt(r)) / 100) * CSng(2)
+            fsize = ((fsize * r) / 100) * CSng(2)
 
             Dim font As New Font(fname, fsize, fstyle)
 
             ' Sampling step and padding for the bounds scans; 5 pixels at 96 dpi.
-            Dim marginpixels As Integer = CInt(5 * CInt(r) / 100)
+            Dim marginpixels As Integer = CInt(5 * r / 100)
 
             ''create a temporary image to place text and measure bounds
 
@@ -82,7 +82,7 @@ Module ModuleCurbedtext
             Dim szchar As SizeF
             szchar = gr1.MeasureString("5", font)
 
-            averagewidth = CSng((CSng(szchar.Width)))
+            averagewidth = szchar.Width
 
             For i = 0 To alen - 1
                 ch = rightpart.Substring(i, 1)
@@ -92,7 +92,7 @@ Module ModuleCurbedtext
 
             ' Ratio of the real text width to the width of as many "5" glyphs. The text must not
             ' be empty, which completecurvedtext checks before calling.
-            Dim scalewidth As Single = totwidth / CSng((alen * averagewidth))
+            Dim scalewidth As Single = totwidth / (alen * averagewidth)
             Dim increasefont As Single = 0
 
             Dim xfactor As Single
@@ -128,7 +128,7 @@ Module ModuleCurbedtext
                 szchar = gr1.MeasureString(ch, font)
 
                 gr1.DrawString(ch, font, brush_font, point_font)
-                gr1.TranslateTransform(CSng(szchar.Width / xfactor), 0.0)
+                gr1.TranslateTransform(szchar.Width / xfactor, 0.0)
 
                 ' Turn for this letter in proportion to its width, so wide letters move further
                 ' along the arc than narrow ones.
@@ -238,9 +238,9 @@ Module ModuleCurbedtext
                 ' Moves the start back by half the arc so the text is centred on the chosen
                 ' location. Location 90 with a 60-degree arc gives 60 clockwise or 120
                 ' counterclockwise.
-                theta = theta - CSng(angle_total / 2)
+                theta = theta - angle_total / 2
             Else
-                theta = theta + CSng(angle_total / 2)
+                theta = theta + angle_total / 2
             End If
 
             If theta <> 0 Then
@@ -257,7 +257,7 @@ Module ModuleCurbedtext
 
             bmpcurbedtext.MakeTransparent(placeholderclr)
 
-            bmpcurbedtext.SetResolution(CInt(r * 2), CInt(r * 2))
+            bmpcurbedtext.SetResolution(r * 2, r * 2)
 
             Return True
 
@@ -367,8 +367,8 @@ Module ModuleCurbedtext
                 mPaths(mCount) = New System.Drawing.Drawing2D.GraphicsPath
                 ' Converts from the item's resolution to the page's, using the doubled resolution
                 ' set in create_curbedtext.
-                Dim targetwidth As Integer = CInt(mImage(mCount).Width / CSng(mImage(mCount).HorizontalResolution) * img.HorizontalResolution)
-                Dim targetheight As Integer = CInt(mImage(mCount).Height / CSng(mImage(mCount).VerticalResolution) * img.VerticalResolution)
+                Dim targetwidth As Integer = CInt(mImage(mCount).Width / mImage(mCount).HorizontalResolution * img.HorizontalResolution)
+                Dim targetheight As Integer = CInt(mImage(mCount).Height / mImage(mCount).VerticalResolution * img.VerticalResolution)
 
                 ratiox = CSng(img.Width / frmMain.PictureBox2.Image.Width)
                 ratioy = CSng(img.Height / frmMain.PictureBox2.Image.Height)
