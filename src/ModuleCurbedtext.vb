@@ -246,8 +246,7 @@ Module ModuleCurbedtext
             If theta <> 0 Then
                 Dim degrees As Single = 360 - theta
 
-                Dim result2a As Boolean = rotate_curbedtext(degrees, bmclip)
-                If Not result2a Then Return False
+                If Not rotate_curbedtext(degrees, bmclip) Then Return False
 
             Else
                 bmpcurbedtext.Dispose()
