@@ -4,10 +4,10 @@ Module ModuleCurbedtext
 
     Public Function create_curbedtext() As Boolean
         Try
-            Dim thickness As Single
+            Dim diameter As Single
 
-            thickness = CSng(Val(frmcurb.TextBoxDiameter.Text))
-            thickness /= cm  'convert cm to inches
+            diameter = CSng(Val(frmcurb.TextBoxDiameter.Text))
+            diameter /= cm  'convert cm to inches
 
             ''get curvature flag
             Dim curvedcounterclock As Boolean = frmcurb.CheckBoxCounterclock.Checked
@@ -17,7 +17,7 @@ Module ModuleCurbedtext
             ' MakeTransparent removes it, so text in this colour is neither found nor kept.
             Dim placeholderclr As Color = Color.FromArgb(255, 128, 128, 127) '128 likewise
 
-            If thickness <= 0 Then thickness = 3
+            If diameter <= 0 Then diameter = 3
 
             Dim theta As Single = CSng(Val(frmcurb.TextBoxLocation.Text))
             ' A negative location counts back from 360, so -90 becomes 270. A result of 0 then
@@ -34,13 +34,13 @@ Module ModuleCurbedtext
             If theta >= 360 Then theta = 0
             If theta < 0 Then theta = 0
 
-            Dim rightpart As String
-            rightpart = frmcurb.Textbox1.Text
+            Dim curvetext As String
+            curvetext = frmcurb.Textbox1.Text
 
             Dim r As Integer = CInt(img.HorizontalResolution)
             ' Diameter in pixels. The default 3 at 96 dpi gives 288, and the work bitmap is 1.2
             ' times that, 345 square.
-            thickness = thickness * r
+            diameter = diameter * r
 
             Dim fname As String = frmcurb.Textbox1.Font.Name
             Dim fstyle As FontStyle
@@ -62,7 +62,7 @@ Module ModuleCurbedtext
 
             ''create a temporary image to place text and measure bounds
 
-            bmpcurbedtext = New Bitmap(CInt(thickness * 1.2), CInt(thickness * 1.2), Imaging.PixelFormat.Format24bppRgb)
+            bmpcurbedtext = New Bitmap(CInt(diameter * 1.2), CInt(diameter * 1.2), Imaging.PixelFormat.Format24bppRgb)
             Dim gr1 As Graphics = Graphics.FromImage(bmpcurbedtext)
 
             gr1.Clear(placeholderclr)
@@ -71,9 +71,9 @@ Module ModuleCurbedtext
 
             ''calc font width and adjust font size -----------------------------------
 
-            Dim sz As SizeF = gr1.MeasureString(rightpart, font)
+            Dim sz As SizeF = gr1.MeasureString(curvetext, font)
 
-            Dim alen As Integer = rightpart.Length
+            Dim alen As Integer = curvetext.Length
             Dim ch As String
 
             Dim totwidth As Single = 0
@@ -85,7 +85,7 @@ Module ModuleCurbedtext
             averagewidth = szchar.Width
 
             For i = 0 To alen - 1
-                ch = rightpart.Substring(i, 1)
+                ch = curvetext.Substring(i, 1)
                 szchar = gr1.MeasureString(ch, font)
                 totwidth += szchar.Width
             Next i
@@ -93,18 +93,18 @@ Module ModuleCurbedtext
             ' Ratio of the real text width to the width of as many "5" glyphs. The text must not
             ' be empty, which completecurvedtext checks before calling.
             Dim scalewidth As Single = totwidth / (alen * averagewidth)
-            Dim increasefont As Single = 0
+            Dim anglestep As Single = 0
 
             Dim xfactor As Single
             If Not curvedcounterclock Then
                 xfactor = CSng(1.4)
                 ' Degrees of turn per average-width letter, falling as the diameter grows. With
-                ' fsize 23.04, thickness 288 and scalewidth 1 this is 23.04 / (288 / 168) * 0.65,
+                ' fsize 23.04, diameter 288 and scalewidth 1 this is 23.04 / (288 / 168) * 0.65,
                 ' about 8.7.
-                increasefont = CSng(fsize / (thickness / CSng(12 * 14)) * scalewidth * 0.65)
+                anglestep = CSng(fsize / (diameter / CSng(12 * 14)) * scalewidth * 0.65)
             Else
                 xfactor = CSng(1.55)
-                increasefont = CSng(fsize / (thickness / CSng(12 * 14)) * scalewidth * 0.71)
+                anglestep = CSng(fsize / (diameter / CSng(12 * 14)) * scalewidth * 0.71)
             End If
 
             Dim averagewidth_letter As Single = totwidth / alen
@@ -112,18 +112,18 @@ Module ModuleCurbedtext
             ''start to draw
 
             Dim angle_total As Single = 0
-            Dim middlex As Single = 0
+            Dim letterangle As Single = 0
 
             If Not curvedcounterclock Then
-                gr1.TranslateTransform(CSng(thickness * 0.6), 0)
+                gr1.TranslateTransform(CSng(diameter * 0.6), 0)
             Else
-                gr1.TranslateTransform(CSng(thickness * 0.6), CSng(thickness * 1.05))
+                gr1.TranslateTransform(CSng(diameter * 0.6), CSng(diameter * 1.05))
             End If
 
             Dim brush_font As New SolidBrush(forclr)
 
             For i = 0 To alen - 1
-                ch = rightpart.Substring(i, 1)
+                ch = curvetext.Substring(i, 1)
 
                 szchar = gr1.MeasureString(ch, font)
 
@@ -132,18 +132,18 @@ Module ModuleCurbedtext
 
                 ' Turn for this letter in proportion to its width, so wide letters move further
                 ' along the arc than narrow ones.
-                middlex = (increasefont * szchar.Width) / averagewidth_letter
+                letterangle = (anglestep * szchar.Width) / averagewidth_letter
 
-                angle_total += middlex
+                angle_total += letterangle
 
                 ' Stops before the letters would close a full circle; any remaining characters are
                 ' not drawn.
-                If Math.Abs(angle_total) >= 360 - middlex Then Exit For
+                If Math.Abs(angle_total) >= 360 - letterangle Then Exit For
 
                 If Not curvedcounterclock Then
-                    gr1.RotateTransform(middlex)
+                    gr1.RotateTransform(letterangle)
                 Else
-                    gr1.RotateTransform(-middlex)
+                    gr1.RotateTransform(-letterangle)
                 End If
 
             Next
