@@ -41,8 +41,8 @@ Module ModuleDeskew
     ''' </summary>
     Public Function deskew_auto() As Double
 
-        Dim tempwidth As Integer
-        Dim tempheight As Integer
+        Dim tempresx As Integer
+        Dim tempresy As Integer
 
         Try
             If mCount > 0 Then frmMain.savemarkup()
@@ -50,8 +50,8 @@ Module ModuleDeskew
             Application.DoEvents()
 
             'Record the original resolution
-            tempwidth = CInt(temp.HorizontalResolution)
-            tempheight = CInt(temp.VerticalResolution)
+            tempresx = CInt(temp.HorizontalResolution)
+            tempresy = CInt(temp.VerticalResolution)
 
             'Create new Object
             Dim toDeskew As New gmseDeskew(temp)
@@ -77,7 +77,7 @@ Module ModuleDeskew
             temp = Nothing
             temp = DirectCast(bmpout.Clone, Bitmap)
             ' Restores the resolution recorded before rotating, rounded to whole dpi.
-            temp.SetResolution(tempwidth, tempheight)
+            temp.SetResolution(tempresx, tempresy)
 
             bmpout.Dispose()
             bmpout = Nothing
