@@ -12,7 +12,7 @@ Module ModuleFlooding
     Public Function RenderTransparent(ByVal origcolor As Color, ByVal op As Byte) As Integer
 
         Dim b As Byte, g As Byte, r As Byte, a As Byte
-        Dim h As Integer, g1 As Integer, y As Integer
+        Dim origr As Integer, origg As Integer, origb As Integer
         Dim oBmpData As System.Drawing.Imaging.BitmapData
         Dim i2 As Integer, j2 As Integer
         Dim scan0 As IntPtr
@@ -40,9 +40,9 @@ Module ModuleFlooding
             Return 2
         End Try
 
-        h = origcolor.R
-        g1 = origcolor.G
-        y = origcolor.B
+        origr = origcolor.R
+        origg = origcolor.G
+        origb = origcolor.B
 
         Try
             oRect = New Rectangle(0, 0, temp.Width, temp.Height)
@@ -59,7 +59,7 @@ Module ModuleFlooding
 
                     'do the processing here
                     If (op = 0) Then
-                        If (r = h) And (g = g1) And (b = y) Then
+                        If (r = origr) And (g = origg) And (b = origb) Then
                             Marshal.WriteByte(scan0, g2 + 3, op)
                         End If
                     Else
