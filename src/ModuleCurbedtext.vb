@@ -4,10 +4,10 @@ Module ModuleCurbedtext
 
     Public Function create_curbedtext() As Boolean
         Try
-            Dim thickness As Single
+            Dim diameter As Single
 
-            thickness = CSng(Val(frmcurb.TextBoxDiameter.Text))
-            thickness /= cm  'convert cm to inches
+            diameter = CSng(Val(frmcurb.TextBoxDiameter.Text))
+            diameter /= cm  'convert cm to inches
 
             ''get curvature flag
             Dim curvedcounterclock As Boolean = frmcurb.CheckBoxCounterclock.Checked
@@ -17,7 +17,7 @@ Module ModuleCurbedtext
             ' MakeTransparent removes it, so text in this colour is neither found nor kept.
             Dim placeholderclr As Color = Color.FromArgb(255, 128, 128, 127) '128 likewise
 
-            If thickness <= 0 Then thickness = 3
+            If diameter <= 0 Then diameter = 3
 
             Dim theta As Single = CSng(Val(frmcurb.TextBoxLocation.Text))
             ' A negative location counts back from 360, so -90 becomes 270. A result of 0 then
@@ -34,15 +34,15 @@ Module ModuleCurbedtext
             If theta >= 360 Then theta = 0
             If theta < 0 Then theta = 0
 
-            Dim rightpart As String
-            rightpart = frmcurb.Textbox1.Text
+            Dim curvetext As String
+            curvetext = frmcurb.Textbox1.Text
 
             Dim r As Integer = CInt(img.HorizontalResolution)
             ' Diameter in pixels. The default 3 at 96 dpi gives 288, and the work bitmap is 1.2
             ' times that, 345 square.
-            thickness = thickness * CInt(r)
+            diameter = diameter * r
 
-            Dim fname As String = CType(frmcurb.Textbox1.Font.Name, String)
+            Dim fname As String = frmcurb.Textbox1.Font.Name
             Dim fstyle As FontStyle
             ' Only plain Bold is kept. Bold Italic and every other style compare unequal and
             ' become Regular.
@@ -53,16 +53,16 @@ Module ModuleCurbedtext
             End If
             Dim fsize As Single = frmcurb.Textbox1.Font.Size
             ' Font scaled with resolution and doubled; size 12 at 96 dpi gives 23.04.
-            fsize = ((fsize * CInt(r)) / 100) * CSng(2)
+            fsize = ((fsize * r) / 100) * CSng(2)
 
             Dim font As New Font(fname, fsize, fstyle)
 
             ' Sampling step and padding for the bounds scans; 5 pixels at 96 dpi.
-            Dim marginpixels As Integer = CInt(5 * CInt(r) / 100)
+            Dim marginpixels As Integer = CInt(5 * r / 100)
 
             ''create a temporary image to place text and measure bounds
 
-            bmpcurbedtext = New Bitmap(CInt(thickness * 1.2), CInt(thickness * 1.2), Imaging.PixelFormat.Format24bppRgb)
+            bmpcurbedtext = New Bitmap(CInt(diameter * 1.2), CInt(diameter * 1.2), Imaging.PixelFormat.Format24bppRgb)
             Dim gr1 As Graphics = Graphics.FromImage(bmpcurbedtext)
 
             gr1.Clear(placeholderclr)
@@ -71,9 +71,9 @@ Module ModuleCurbedtext
 
             ''calc font width and adjust font size -----------------------------------
 
-            Dim sz As SizeF = gr1.MeasureString(rightpart, font)
+            Dim sz As SizeF = gr1.MeasureString(curvetext, font)
 
-            Dim alen As Integer = rightpart.Length
+            Dim alen As Integer = curvetext.Length
             Dim ch As String
 
             Dim totwidth As Single = 0
@@ -82,29 +82,29 @@ Module ModuleCurbedtext
             Dim szchar As SizeF
             szchar = gr1.MeasureString("5", font)
 
-            averagewidth = CSng((CSng(szchar.Width)))
+            averagewidth = szchar.Width
 
             For i = 0 To alen - 1
-                ch = rightpart.Substring(i, 1)
+                ch = curvetext.Substring(i, 1)
                 szchar = gr1.MeasureString(ch, font)
                 totwidth += szchar.Width
             Next i
 
             ' Ratio of the real text width to the width of as many "5" glyphs. The text must not
             ' be empty, which completecurvedtext checks before calling.
-            Dim scalewidth As Single = totwidth / CSng((alen * averagewidth))
-            Dim increasefont As Single = 0
+            Dim scalewidth As Single = totwidth / (alen * averagewidth)
+            Dim anglestep As Single = 0
 
             Dim xfactor As Single
             If Not curvedcounterclock Then
                 xfactor = CSng(1.4)
                 ' Degrees of turn per average-width letter, falling as the diameter grows. With
-                ' fsize 23.04, thickness 288 and scalewidth 1 this is 23.04 / (288 / 168) * 0.65,
+                ' fsize 23.04, diameter 288 and scalewidth 1 this is 23.04 / (288 / 168) * 0.65,
                 ' about 8.7.
-                increasefont = CSng(fsize / (thickness / CSng(12 * 14)) * scalewidth * 0.65)
+                anglestep = CSng(fsize / (diameter / CSng(12 * 14)) * scalewidth * 0.65)
             Else
                 xfactor = CSng(1.55)
-                increasefont = CSng(fsize / (thickness / CSng(12 * 14)) * scalewidth * 0.71)
+                anglestep = CSng(fsize / (diameter / CSng(12 * 14)) * scalewidth * 0.71)
             End If
 
             Dim averagewidth_letter As Single = totwidth / alen
@@ -112,38 +112,38 @@ Module ModuleCurbedtext
             ''start to draw
 
             Dim angle_total As Single = 0
-            Dim middlex As Single = 0
+            Dim letterangle As Single = 0
 
             If Not curvedcounterclock Then
-                gr1.TranslateTransform(CSng(thickness * 0.6), 0)
+                gr1.TranslateTransform(CSng(diameter * 0.6), 0)
             Else
-                gr1.TranslateTransform(CSng(thickness * 0.6), CSng(thickness * 1.05))
+                gr1.TranslateTransform(CSng(diameter * 0.6), CSng(diameter * 1.05))
             End If
 
             Dim brush_font As New SolidBrush(forclr)
 
             For i = 0 To alen - 1
-                ch = rightpart.Substring(i, 1)
+                ch = curvetext.Substring(i, 1)
 
                 szchar = gr1.MeasureString(ch, font)
 
                 gr1.DrawString(ch, font, brush_font, point_font)
-                gr1.TranslateTransform(CSng(szchar.Width / xfactor), 0.0)
+                gr1.TranslateTransform(szchar.Width / xfactor, 0.0)
 
                 ' Turn for this letter in proportion to its width, so wide letters move further
                 ' along the arc than narrow ones.
-                middlex = (increasefont * szchar.Width) / averagewidth_letter
+                letterangle = (anglestep * szchar.Width) / averagewidth_letter
 
-                angle_total += middlex
+                angle_total += letterangle
 
                 ' Stops before the letters would close a full circle; any remaining characters are
                 ' not drawn.
-                If Math.Abs(angle_total) >= 360 - middlex Then Exit For
+                If Math.Abs(angle_total) >= 360 - letterangle Then Exit For
 
                 If Not curvedcounterclock Then
-                    gr1.RotateTransform(middlex)
+                    gr1.RotateTransform(letterangle)
                 Else
-                    gr1.RotateTransform(-middlex)
+                    gr1.RotateTransform(-letterangle)
                 End If
 
             Next
@@ -238,16 +238,15 @@ Module ModuleCurbedtext
                 ' Moves the start back by half the arc so the text is centred on the chosen
                 ' location. Location 90 with a 60-degree arc gives 60 clockwise or 120
                 ' counterclockwise.
-                theta = theta - CSng(angle_total / 2)
+                theta = theta - angle_total / 2
             Else
-                theta = theta + CSng(angle_total / 2)
+                theta = theta + angle_total / 2
             End If
 
             If theta <> 0 Then
                 Dim degrees As Single = 360 - theta
 
-                Dim result2a As Boolean = rotate_curbedtext(degrees, bmclip)
-                If Not result2a Then Return False
+                If Not rotate_curbedtext(degrees, bmclip) Then Return False
 
             Else
                 bmpcurbedtext.Dispose()
@@ -257,7 +256,7 @@ Module ModuleCurbedtext
 
             bmpcurbedtext.MakeTransparent(placeholderclr)
 
-            bmpcurbedtext.SetResolution(CInt(r * 2), CInt(r * 2))
+            bmpcurbedtext.SetResolution(r * 2, r * 2)
 
             Return True
 
@@ -367,8 +366,8 @@ Module ModuleCurbedtext
                 mPaths(mCount) = New System.Drawing.Drawing2D.GraphicsPath
                 ' Converts from the item's resolution to the page's, using the doubled resolution
                 ' set in create_curbedtext.
-                Dim targetwidth As Integer = CInt(mImage(mCount).Width / CSng(mImage(mCount).HorizontalResolution) * img.HorizontalResolution)
-                Dim targetheight As Integer = CInt(mImage(mCount).Height / CSng(mImage(mCount).VerticalResolution) * img.VerticalResolution)
+                Dim targetwidth As Integer = CInt(mImage(mCount).Width / mImage(mCount).HorizontalResolution * img.HorizontalResolution)
+                Dim targetheight As Integer = CInt(mImage(mCount).Height / mImage(mCount).VerticalResolution * img.VerticalResolution)
 
                 ratiox = CSng(img.Width / frmMain.PictureBox2.Image.Width)
                 ratioy = CSng(img.Height / frmMain.PictureBox2.Image.Height)
