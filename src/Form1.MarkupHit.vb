@@ -56,8 +56,6 @@ Partial Public Class Form1
 
             Dim count As Integer = 1
 
-            Dim counter As Integer = 1
-
             ' Slots 1 to 9 hold hit indexes in ascending item order. ReDim clears them each call,
             ' so the first zero slot ends the list.
             ReDim markuphits(9)

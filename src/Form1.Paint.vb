@@ -19,7 +19,6 @@ Partial Public Class Form1
                 ' ratios from the previous paint stay in use.
                 ratiox = img.Width / PictureBox2.Image.Width
                 ratioy = img.Height / PictureBox2.Image.Height
-                Dim ist As Point = PictureBox2.PointToScreen(New Point(0, 0))
             End If
         Catch ex As Exception
         End Try

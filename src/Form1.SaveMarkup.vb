@@ -21,7 +21,6 @@ Partial Public Class Form1
     Public Sub savemarkup()
         Dim po As Rectangle
 
-        Dim bn As Boolean
         Try
             ' The ratios turn screen-sized values into full-resolution pixels. For example, a 2480
             ' wide page shown at 620 gives ratiox 4, so the default pen of 4 becomes 16 pixels. If
@@ -32,7 +31,6 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
         End Try
-        bn = False
         Try
             create_temp()
             For lp As Integer = 1 To mCount
