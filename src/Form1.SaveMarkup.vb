@@ -471,7 +471,7 @@ Partial Public Class Form1
                             Dim aml As Integer = Math.Sqrt((pt2.X - pt1.X) * (pt2.X - pt1.X) + (pt2.Y - pt1.Y) * (pt2.Y - pt1.Y))
                             ' The chord direction is in degrees from the x axis. Acos only returns
                             ' 0 to 180, and the sign of dy below extends it to the full circle.
-                            Dim bet As Single = Math.Acos((pt2.X - pt1.X) / aml) * 180 / 3.141592653589793
+                            Dim bet As Single = Math.Acos((pt2.X - pt1.X) / aml) * 180 / Math.PI
                             ' A zero-length line gives 0/0 here, and NaN fails this test too. Both
                             ' that case and angles under 0.1 end up at 0.1.
                             If bet >= 0.1 Then
@@ -490,7 +490,7 @@ Partial Public Class Form1
                             ' The sweep is twice the half angle the chord subtends at the centre.
                             ' With s 50 and bulge 20 this is 2 * acos(30/50), about 2 * 53 = 106
                             ' degrees.
-                            Dim swep As Integer = (Math.Acos(((s - rad) / s)) * 180 / 3.141592653589793) * 2
+                            Dim swep As Integer = (Math.Acos(((s - rad) / s)) * 180 / Math.PI) * 2
                             ' The sweep is centred on the chord direction plus 270 degrees, so the
                             ' arc bows to one side of the line from pt1 to pt2.
                             Dim stang As Single = bet + 270 - swep / 2
