@@ -452,15 +452,15 @@ Partial Public Class Form1
                         ' A non-zero mArray(lp, 13) replaces the straight segment with an arc
                         ' between its two end points.
                         If mArray(lp, 13) <> 0 Then
-                            Dim rad As Integer = mArray(lp, 13)
-                            Dim nobend As Boolean = False
+                            Dim bulge As Integer = mArray(lp, 13)
+                            Dim swapends As Boolean = False
                             ' A negative bulge swaps the two end points. The same arc maths then
                             ' bows the curve to the other side of the line.
-                            If rad < 0 Then nobend = True
-                            rad = Math.Abs(rad) * ratiox
+                            If bulge < 0 Then swapends = True
+                            bulge = Math.Abs(bulge) * ratiox
                             Dim pt1 As New PointF()
                             Dim pt2 As New PointF()
-                            If Not nobend Then
+                            If Not swapends Then
                                 pt1 = mPaths(lp).PathPoints(0)
                                 pt2 = mPaths(lp).GetLastPoint()
                             Else
@@ -468,34 +468,34 @@ Partial Public Class Form1
                                 pt1 = mPaths(lp).GetLastPoint()
                             End If
 
-                            Dim aml As Integer = Math.Sqrt((pt2.X - pt1.X) * (pt2.X - pt1.X) + (pt2.Y - pt1.Y) * (pt2.Y - pt1.Y))
+                            Dim chord As Integer = Math.Sqrt((pt2.X - pt1.X) * (pt2.X - pt1.X) + (pt2.Y - pt1.Y) * (pt2.Y - pt1.Y))
                             ' The chord direction is in degrees from the x axis. Acos only returns
                             ' 0 to 180, and the sign of dy below extends it to the full circle.
-                            Dim bet As Single = Math.Acos((pt2.X - pt1.X) / aml) * 180 / Math.PI
+                            Dim angle As Single = Math.Acos((pt2.X - pt1.X) / chord) * 180 / Math.PI
                             ' A zero-length line gives 0/0 here, and NaN fails this test too. Both
                             ' that case and angles under 0.1 end up at 0.1.
-                            If bet >= 0.1 Then
+                            If angle >= 0.1 Then
                             Else
-                                bet = 0.1
+                                angle = 0.1
                             End If
                             If (pt2.Y - pt1.Y) < 0 Then
-                                bet = 360 - bet
+                                angle = 360 - angle
                             End If
                             ' The arc radius comes from the chord and the bulge. For example, with
                             ' ratiox 1, a chord of 80 and a bulge of 20 give s = (40*40 + 20*20) /
                             ' 40 = 50. The arc therefore sits in a 100 by 100 square.
-                            Dim s As Integer = ((aml / 2 * (aml / 2) + rad * rad) / (rad * 2))
+                            Dim s As Integer = ((chord / 2 * (chord / 2) + bulge * bulge) / (bulge * 2))
 
                             Dim width As Single = s * 2
                             ' The sweep is twice the half angle the chord subtends at the centre.
                             ' With s 50 and bulge 20 this is 2 * acos(30/50), about 2 * 53 = 106
                             ' degrees.
-                            Dim swep As Integer = (Math.Acos(((s - rad) / s)) * 180 / Math.PI) * 2
+                            Dim sweep As Integer = (Math.Acos(((s - bulge) / s)) * 180 / Math.PI) * 2
                             ' The sweep is centred on the chord direction plus 270 degrees, so the
                             ' arc bows to one side of the line from pt1 to pt2.
-                            Dim stang As Single = bet + 270 - swep / 2
+                            Dim stang As Single = angle + 270 - sweep / 2
                             Dim gpath As New GraphicsPath()
-                            gpath.AddArc(New Rectangle(pt1.X, pt1.Y, width, width), stang, swep)
+                            gpath.AddArc(New Rectangle(pt1.X, pt1.Y, width, width), stang, sweep)
                             Dim xo, yo As Integer
 
                             ' AddArc places the arc in a square anchored at pt1, not on the line.
@@ -731,11 +731,11 @@ Partial Public Class Form1
                         If mArray(lp, 4) > 0 Then
                             ' The item alpha scales only the image's alpha channel. For example,
                             ' 128 gives a factor of 128/255, about 0.5.
-                            Dim drk As Single = mArray(lp, 4) / 255
+                            Dim alpha As Single = mArray(lp, 4) / 255
                             Dim cmx As ColorMatrix = New ColorMatrix(New Single()() {New Single() {1, 0, 0, 0, 0},
                                           New Single() {0, 1, 0, 0, 0},
                                           New Single() {0, 0, 1, 0, 0},
-                                          New Single() {0, 0, 0, drk, 0},
+                                          New Single() {0, 0, 0, alpha, 0},
                                           New Single() {0, 0, 0, 0, 1}})
 
                             Dim ia As ImageAttributes = New ImageAttributes
