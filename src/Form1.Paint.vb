@@ -393,23 +393,23 @@ Partial Public Class Form1
                         ' last points; the absolute value sets the bulge and a negative sign swaps
                         ' the endpoints so the arc bows to the other side.
                         If mArray(i, 13) <> 0 Then
-                            Dim pie As Integer = mArray(i, 13)
-                            Dim pitrace As Boolean = False
-                            If pie < 0 Then pitrace = True
-                            pie = Math.Abs(pie) * ratiox
+                            Dim bulge As Integer = mArray(i, 13)
+                            Dim swapends As Boolean = False
+                            If bulge < 0 Then swapends = True
+                            bulge = Math.Abs(bulge) * ratiox
                             Dim pt1, pt2 As PointF
-                            If pitrace = False Then
+                            If swapends = False Then
                                 pt1 = mPaths(i).PathPoints(0)
                                 pt2 = mPaths(i).GetLastPoint
                             Else
                                 pt2 = mPaths(i).PathPoints(0)
                                 pt1 = mPaths(i).GetLastPoint
                             End If
-                            Dim fault As Integer = Math.Sqrt((pt2.X - pt1.X) * (pt2.X - pt1.X) + (pt2.Y - pt1.Y) * (pt2.Y - pt1.Y))
+                            Dim chord As Integer = Math.Sqrt((pt2.X - pt1.X) * (pt2.X - pt1.X) + (pt2.Y - pt1.Y) * (pt2.Y - pt1.Y))
                             ' Angle of the chord from the x axis, 0 to 180 from Acos. Values under
                             ' 0.1 are raised to 0.1; a zero-length chord gives NaN here, which
                             ' also fails the test and becomes 0.1.
-                            Dim angle As Single = Math.Acos((pt2.X - pt1.X) / fault) * 180 / Math.PI
+                            Dim angle As Single = Math.Acos((pt2.X - pt1.X) / chord) * 180 / Math.PI
                             If angle >= 0.1 Then
                             Else
                                 angle = 0.1
@@ -420,9 +420,9 @@ Partial Public Class Form1
                             ' Radius from chord and bulge. With ratiox 1, a 100-pixel chord and a
                             ' bulge of 20 give (50 · 50 + 20 · 20) / 40, about 72, and the sweep
                             ' computed below comes to about 88 degrees.
-                            Dim radius As Integer = (((fault / 2) * (fault / 2)) + (pie * pie)) / (pie * 2)
+                            Dim radius As Integer = (((chord / 2) * (chord / 2)) + (bulge * bulge)) / (bulge * 2)
                             Dim diam As Single = radius * 2
-                            Dim arc As Integer = Math.Acos((radius - pie) / radius) * 180 / Math.PI * 2
+                            Dim arc As Integer = Math.Acos((radius - bulge) / radius) * 180 / Math.PI * 2
                             ' Starts half a sweep before the direction perpendicular to the chord,
                             ' so the arc is centered on that perpendicular.
                             Dim angstart As Single = angle + 270 - arc / 2
