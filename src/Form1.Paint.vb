@@ -63,7 +63,7 @@ Partial Public Class Form1
                         ' up with rr1 when drawn back in image coordinates.
                         g1.DrawImage(img, New Rectangle(0, 0, rr1.Width, rr1.Height), rr1, GraphicsUnit.Pixel)
                         bmp1.SetResolution(img.HorizontalResolution, img.VerticalResolution)
-                        Dim nowhite As Boolean = False
+                        Dim whitegaps As Boolean = False
                         Dim count As Integer = 0
                         Dim xx As Integer = 0
                         Dim yy As Integer = rr1.Y + rr1.Height / 2
@@ -78,7 +78,7 @@ Partial Public Class Form1
                                 If col.R = 255 And col.G = 255 And col.B = 255 Then
                                     count += 1
                                     If count > 10 Then
-                                        nowhite = True
+                                        whitegaps = True
                                         Exit For
                                     End If
                                 Else
@@ -92,7 +92,7 @@ Partial Public Class Form1
                         ' white made transparent, is drawn back on top so the ink stays readable
                         ' above the color. Without them a half-transparent fill, alpha 128, is
                         ' used.
-                        If nowhite = True Then
+                        If whitegaps = True Then
                             Paint_brush.Color = mColors(i)
                             ' A black highlight drawn opaque would hide the ink, so it is shown
                             ' yellow.
