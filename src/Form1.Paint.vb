@@ -647,18 +647,18 @@ Partial Public Class Form1
 
                         Else
                             Paint_brush.Color = mColors(i)
-                            Dim path1 As Rectangle = New Rectangle(rr1.X, rr1.Y, rr1.Width, rr1.Height)
+                            Dim rect As Rectangle = New Rectangle(rr1.X, rr1.Y, rr1.Width, rr1.Height)
                             Dim m As New Matrix
                             m.Rotate(mArray(i, 2), MatrixOrder.Prepend)
                             Dim p As New System.Drawing.Drawing2D.GraphicsPath
-                            p.AddRectangle(path1)
+                            p.AddRectangle(rect)
                             p.Transform(m)
                             Dim rr2 As RectangleF = p.GetBounds
                             ' Same bounding-box shift as rotated outline rectangles, so the text
                             ' and its hit region, built below in the same rotate-then-shift order,
                             ' line up.
-                            Dim extleft As Integer = path1.X - rr2.X
-                            Dim exttop As Integer = path1.Y - rr2.Y
+                            Dim extleft As Integer = rect.X - rr2.X
+                            Dim exttop As Integer = rect.Y - rr2.Y
                             p.Dispose()
                             e.Graphics.TranslateTransform(extleft, exttop)
                             e.Graphics.RotateTransform(mArray(i, 2), MatrixOrder.Prepend)
@@ -670,7 +670,7 @@ Partial Public Class Form1
                             e.Graphics.ResetTransform()
                             ' calculate the path inside a rectangle and rotate it and find the exact borders for a region
                             Dim pathcr As New Drawing2D.GraphicsPath
-                            pathcr.AddRectangle(path1)
+                            pathcr.AddRectangle(rect)
                             Dim m1 As New Matrix
                             m1.Rotate(mArray(i, 2), MatrixOrder.Prepend)
                             pathcr.Transform(m1) 'the rotated path
