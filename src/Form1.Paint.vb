@@ -531,7 +531,7 @@ Partial Public Class Form1
                         e.Graphics.ScaleTransform(1 / ratiox, 1 / ratioy)
                         Dim rr1 As RectangleF = mPaths(i).GetBounds
                         Dim rr3 As Rectangle
-                        Dim vertical As Boolean = False
+                        Dim rightangle As Boolean = False
                         ' Angles 0, 90, 180, 270 and 360 take this path, which also honors the
                         ' mArray(i, 16) alignment: 0 near, 1 center, 2 far. Any other angle uses
                         ' the general rotation below and is always left-aligned.
@@ -558,7 +558,7 @@ Partial Public Class Form1
                                 End If
                                 rr3.Width = rr1.Height
                                 rr3.Height = rr1.Width
-                                vertical = True
+                                rightangle = True
                             Case 270
                                 e.Graphics.RotateTransform(270)
                                 e.Graphics.TranslateTransform(-rr1.Y - rr1.X, rr1.X - rr1.Y)
@@ -572,7 +572,7 @@ Partial Public Class Form1
                                 End If
                                 rr3.Width = rr1.Height
                                 rr3.Height = rr1.Width
-                                vertical = True
+                                rightangle = True
                             Case 180
                                 e.Graphics.RotateTransform(180)
                                 e.Graphics.TranslateTransform(-rr1.X - rr1.X, -rr1.Y - rr1.Y)
@@ -586,7 +586,7 @@ Partial Public Class Form1
                                 rr3.Y = rr1.Y - rr1.Height
                                 rr3.Width = rr1.Width
                                 rr3.Height = rr1.Height
-                                vertical = True
+                                rightangle = True
                             Case 360
                                 If mArray(i, 16) = 0 Then
                                     rr3.X = rr1.X
@@ -598,7 +598,7 @@ Partial Public Class Form1
                                 rr3.Y = rr1.Y
                                 rr3.Width = rr1.Width
                                 rr3.Height = rr1.Height
-                                vertical = True
+                                rightangle = True
                             Case 0
                                 If mArray(i, 16) = 0 Then
                                     rr3.X = rr1.X - rr1.Width
@@ -610,9 +610,9 @@ Partial Public Class Form1
                                 rr3.Y = rr1.Y
                                 rr3.Width = rr1.Width
                                 rr3.Height = rr1.Height
-                                vertical = True
+                                rightangle = True
                         End Select
-                        If vertical = True Then
+                        If rightangle = True Then
                             Paint_brush.Color = mColors(i)
                             ' With HighlightText, left-aligned text gets yellow behind rr1;
                             ' centered and far text get it behind rr3 only at angle 0.

@@ -633,7 +633,7 @@ Partial Public Class Form1
                     ElseIf mOptions(lp) = "text" Then
                         Dim bounds As RectangleF = mPaths(lp).GetBounds()
 
-                        Dim va As Boolean = False
+                        Dim rightangle As Boolean = False
                         Select Case mArray(lp, 2)
                             Case 90
                                 gt.RotateTransform(90)
@@ -649,7 +649,7 @@ Partial Public Class Form1
 
                                 po.Width = bounds.Height
                                 po.Height = bounds.Width
-                                va = True
+                                rightangle = True
 
                             Case 270
                                 gt.RotateTransform(270)
@@ -663,7 +663,7 @@ Partial Public Class Form1
 
                                 po.Width = bounds.Height
                                 po.Height = bounds.Width
-                                va = True
+                                rightangle = True
 
                             Case 180
                                 gt.RotateTransform(180)
@@ -677,17 +677,17 @@ Partial Public Class Form1
 
                                 po.Width = bounds.Width
                                 po.Height = bounds.Height
-                                va = True
+                                rightangle = True
 
                             Case 360
-                                va = True
+                                rightangle = True
                             Case 0
-                                va = True
+                                rightangle = True
                             Case Else
 
 
                         End Select
-                        If va Then
+                        If rightangle Then
                             Paint_brush.Color = mColors(lp)
                             Dim sf As New StringFormat()
 
