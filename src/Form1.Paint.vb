@@ -145,8 +145,8 @@ Partial Public Class Form1
                                 e.Graphics.FillPath(Paint_brush, mPaths(i))
                             ElseIf mArray(i, 6) = 2 Then
                                 'shadow
-                                Dim def As Color = Color.FromArgb(mColors(i).R * 0.67, mColors(i).G * 0.67, mColors(i).B * 0.67)
-                                If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), def) Else Paint_Pen2.Color = def
+                                Dim dark As Color = Color.FromArgb(mColors(i).R * 0.67, mColors(i).G * 0.67, mColors(i).B * 0.67)
+                                If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), dark) Else Paint_Pen2.Color = dark
                                 e.Graphics.DrawPath(Paint_Pen2, mPaths(i))
                                 If mArray(i, 4) > 0 Then Paint_brush.Color = Color.FromArgb(mArray(i, 4), mColors(i)) Else Paint_brush.Color = mColors(i)
                                 e.Graphics.FillPath(Paint_brush, mPaths(i))
@@ -201,12 +201,12 @@ Partial Public Class Form1
                                 e.Graphics.FillPath(Paint_brush, mPaths(i))
                             ElseIf mArray(i, 6) = 2 Then
                                 'shadow
-                                Dim def As Color = Color.FromArgb(255, mColors(i).R / 2, mColors(i).G / 2, mColors(i).B / 2)
+                                Dim dark As Color = Color.FromArgb(255, mColors(i).R / 2, mColors(i).G / 2, mColors(i).B / 2)
                                 If mArray(i, 4) > 0 Then
-                                    Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), def)
+                                    Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), dark)
                                     Paint_Pen2.Width = 2 * ratiox
                                 Else
-                                    Paint_Pen2.Color = def
+                                    Paint_Pen2.Color = dark
                                     Paint_Pen2.Width = 2 * ratiox
                                 End If
                                 e.Graphics.DrawPath(Paint_Pen2, mPaths(i))
@@ -319,8 +319,8 @@ Partial Public Class Form1
                         ElseIf mArray(i, 6) = 2 Then
                             'shadow
                             mPaths(i).CloseFigure()
-                            Dim def As Color = Color.FromArgb(mColors(i).R * 0.5, mColors(i).G * 0.5, mColors(i).B * 0.5)
-                            If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), def) Else Paint_Pen2.Color = def
+                            Dim dark As Color = Color.FromArgb(mColors(i).R * 0.5, mColors(i).G * 0.5, mColors(i).B * 0.5)
+                            If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), dark) Else Paint_Pen2.Color = dark
                             e.Graphics.DrawPath(Paint_Pen2, mPaths(i))
                             If mArray(i, 4) > 0 Then Paint_brush.Color = Color.FromArgb(mArray(i, 4), mColors(i)) Else Paint_brush.Color = mColors(i)
                             e.Graphics.FillPath(Paint_brush, mPaths(i))
@@ -487,8 +487,8 @@ Partial Public Class Form1
                         ElseIf mArray(i, 6) = 2 Then
                             'shadow
                             mPaths(i).CloseFigure()
-                            Dim def As Color = Color.FromArgb(mColors(i).R * 0.5, mColors(i).G * 0.5, mColors(i).B * 0.5)
-                            If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), def) Else Paint_Pen2.Color = def
+                            Dim dark As Color = Color.FromArgb(mColors(i).R * 0.5, mColors(i).G * 0.5, mColors(i).B * 0.5)
+                            If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), dark) Else Paint_Pen2.Color = dark
                             e.Graphics.DrawPath(Paint_Pen2, mPaths(i))
                             If mArray(i, 4) > 0 Then Paint_brush.Color = Color.FromArgb(mArray(i, 4), mColors(i)) Else Paint_brush.Color = mColors(i)
                             e.Graphics.FillPath(Paint_brush, mPaths(i))
