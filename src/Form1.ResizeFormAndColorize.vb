@@ -15,7 +15,7 @@ Partial Public Class Form1
 
     Public Sub openResizeForm()
 
-        Dim GP As RectangleF
+        Dim bounds As RectangleF
         Dim screenpoint As Integer
         Dim screenloc As Point
 
@@ -421,15 +421,15 @@ Partial Public Class Form1
         ratiox = CType(img.Width / PictureBox2.Image.Width, Single)
         ratioy = CType(img.Height / PictureBox2.Image.Height, Single)
 
-        GP = mPaths(currentitem).GetBounds
+        bounds = mPaths(currentitem).GetBounds
 
         ' Places the panel 50 px right of the item's right edge on screen. For example, a page
         ' 2550 wide shown at 850 gives ratiox 3. A right edge at 1500 then becomes 500, and with
         ' the picture box at screen x 100 Left is 650.
-        frmresize.Left = CType(screenloc.X + (GP.X + GP.Width) / ratiox + 50, Integer)
-        ' Aims 100 px above the item's top on screen. For example, GP.Y 900 with ratioy 3 and the
+        frmresize.Left = CType(screenloc.X + (bounds.X + bounds.Width) / ratiox + 50, Integer)
+        ' Aims 100 px above the item's top on screen. For example, bounds.Y 900 with ratioy 3 and the
         ' picture box at screen y 100 gives 300.
-        screenpoint = CType(screenloc.Y + GP.Y / ratioy - 100, Integer)
+        screenpoint = CType(screenloc.Y + bounds.Y / ratioy - 100, Integer)
 
         ' Keeps the panel's bottom within screenheight.
         If screenpoint + frmresize.Height > screenheight Then
