@@ -461,7 +461,7 @@ Partial Public Class Form1
     Public Sub colorize()
 
         Dim r, g, b, tolerance As Single
-        Dim bordercolor() As Single
+        Dim tint() As Single
         Dim gr As Graphics
         Try
 
@@ -480,7 +480,7 @@ Partial Public Class Form1
 
                 ' This becomes the translation row of the matrix. The picked colour is added to
                 ' every pixel, and 0.05 is added to alpha.
-                bordercolor = {r, g, b, tolerance, 1}
+                tint = {r, g, b, tolerance, 1}
 
                 Dim cmpts As Single()()
                 Dim cm As ColorMatrix
@@ -496,7 +496,7 @@ Partial Public Class Form1
                 New Single() {0.587, 0.587, 0.587, 0, 0},
                 New Single() {0.114, 0.114, 0.114, 0, 0},
                 New Single() {0, 0, 0, 1, 0},
-                bordercolor}
+                tint}
 
                 cm = New ColorMatrix(cmpts)
 
