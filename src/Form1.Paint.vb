@@ -19,7 +19,6 @@ Partial Public Class Form1
                 ' ratios from the previous paint stay in use.
                 ratiox = img.Width / PictureBox2.Image.Width
                 ratioy = img.Height / PictureBox2.Image.Height
-                Dim ist As Point = PictureBox2.PointToScreen(New Point(0, 0))
             End If
         Catch ex As Exception
         End Try
@@ -64,7 +63,7 @@ Partial Public Class Form1
                         ' up with rr1 when drawn back in image coordinates.
                         g1.DrawImage(img, New Rectangle(0, 0, rr1.Width, rr1.Height), rr1, GraphicsUnit.Pixel)
                         bmp1.SetResolution(img.HorizontalResolution, img.VerticalResolution)
-                        Dim nowhite As Boolean = False
+                        Dim whitegaps As Boolean = False
                         Dim count As Integer = 0
                         Dim xx As Integer = 0
                         Dim yy As Integer = rr1.Y + rr1.Height / 2
@@ -79,7 +78,7 @@ Partial Public Class Form1
                                 If col.R = 255 And col.G = 255 And col.B = 255 Then
                                     count += 1
                                     If count > 10 Then
-                                        nowhite = True
+                                        whitegaps = True
                                         Exit For
                                     End If
                                 Else
@@ -93,7 +92,7 @@ Partial Public Class Form1
                         ' white made transparent, is drawn back on top so the ink stays readable
                         ' above the color. Without them a half-transparent fill, alpha 128, is
                         ' used.
-                        If nowhite = True Then
+                        If whitegaps = True Then
                             Paint_brush.Color = mColors(i)
                             ' A black highlight drawn opaque would hide the ink, so it is shown
                             ' yellow.
@@ -146,8 +145,8 @@ Partial Public Class Form1
                                 e.Graphics.FillPath(Paint_brush, mPaths(i))
                             ElseIf mArray(i, 6) = 2 Then
                                 'shadow
-                                Dim def As Color = Color.FromArgb(mColors(i).R * 0.67, mColors(i).G * 0.67, mColors(i).B * 0.67)
-                                If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), def) Else Paint_Pen2.Color = def
+                                Dim dark As Color = Color.FromArgb(mColors(i).R * 0.67, mColors(i).G * 0.67, mColors(i).B * 0.67)
+                                If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), dark) Else Paint_Pen2.Color = dark
                                 e.Graphics.DrawPath(Paint_Pen2, mPaths(i))
                                 If mArray(i, 4) > 0 Then Paint_brush.Color = Color.FromArgb(mArray(i, 4), mColors(i)) Else Paint_brush.Color = mColors(i)
                                 e.Graphics.FillPath(Paint_brush, mPaths(i))
@@ -202,12 +201,12 @@ Partial Public Class Form1
                                 e.Graphics.FillPath(Paint_brush, mPaths(i))
                             ElseIf mArray(i, 6) = 2 Then
                                 'shadow
-                                Dim def As Color = Color.FromArgb(255, mColors(i).R / 2, mColors(i).G / 2, mColors(i).B / 2)
+                                Dim dark As Color = Color.FromArgb(255, mColors(i).R / 2, mColors(i).G / 2, mColors(i).B / 2)
                                 If mArray(i, 4) > 0 Then
-                                    Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), def)
+                                    Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), dark)
                                     Paint_Pen2.Width = 2 * ratiox
                                 Else
-                                    Paint_Pen2.Color = def
+                                    Paint_Pen2.Color = dark
                                     Paint_Pen2.Width = 2 * ratiox
                                 End If
                                 e.Graphics.DrawPath(Paint_Pen2, mPaths(i))
@@ -320,8 +319,8 @@ Partial Public Class Form1
                         ElseIf mArray(i, 6) = 2 Then
                             'shadow
                             mPaths(i).CloseFigure()
-                            Dim def As Color = Color.FromArgb(mColors(i).R * 0.5, mColors(i).G * 0.5, mColors(i).B * 0.5)
-                            If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), def) Else Paint_Pen2.Color = def
+                            Dim dark As Color = Color.FromArgb(mColors(i).R * 0.5, mColors(i).G * 0.5, mColors(i).B * 0.5)
+                            If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), dark) Else Paint_Pen2.Color = dark
                             e.Graphics.DrawPath(Paint_Pen2, mPaths(i))
                             If mArray(i, 4) > 0 Then Paint_brush.Color = Color.FromArgb(mArray(i, 4), mColors(i)) Else Paint_brush.Color = mColors(i)
                             e.Graphics.FillPath(Paint_brush, mPaths(i))
@@ -394,23 +393,23 @@ Partial Public Class Form1
                         ' last points; the absolute value sets the bulge and a negative sign swaps
                         ' the endpoints so the arc bows to the other side.
                         If mArray(i, 13) <> 0 Then
-                            Dim pie As Integer = mArray(i, 13)
-                            Dim pitrace As Boolean = False
-                            If pie < 0 Then pitrace = True
-                            pie = Math.Abs(pie) * ratiox
+                            Dim bulge As Integer = mArray(i, 13)
+                            Dim swapends As Boolean = False
+                            If bulge < 0 Then swapends = True
+                            bulge = Math.Abs(bulge) * ratiox
                             Dim pt1, pt2 As PointF
-                            If pitrace = False Then
+                            If swapends = False Then
                                 pt1 = mPaths(i).PathPoints(0)
                                 pt2 = mPaths(i).GetLastPoint
                             Else
                                 pt2 = mPaths(i).PathPoints(0)
                                 pt1 = mPaths(i).GetLastPoint
                             End If
-                            Dim fault As Integer = Math.Sqrt((pt2.X - pt1.X) * (pt2.X - pt1.X) + (pt2.Y - pt1.Y) * (pt2.Y - pt1.Y))
+                            Dim chord As Integer = Math.Sqrt((pt2.X - pt1.X) * (pt2.X - pt1.X) + (pt2.Y - pt1.Y) * (pt2.Y - pt1.Y))
                             ' Angle of the chord from the x axis, 0 to 180 from Acos. Values under
                             ' 0.1 are raised to 0.1; a zero-length chord gives NaN here, which
                             ' also fails the test and becomes 0.1.
-                            Dim angle As Single = Math.Acos((pt2.X - pt1.X) / fault) * 180 / Math.PI
+                            Dim angle As Single = Math.Acos((pt2.X - pt1.X) / chord) * 180 / Math.PI
                             If angle >= 0.1 Then
                             Else
                                 angle = 0.1
@@ -421,9 +420,9 @@ Partial Public Class Form1
                             ' Radius from chord and bulge. With ratiox 1, a 100-pixel chord and a
                             ' bulge of 20 give (50 · 50 + 20 · 20) / 40, about 72, and the sweep
                             ' computed below comes to about 88 degrees.
-                            Dim radius As Integer = (((fault / 2) * (fault / 2)) + (pie * pie)) / (pie * 2)
+                            Dim radius As Integer = (((chord / 2) * (chord / 2)) + (bulge * bulge)) / (bulge * 2)
                             Dim diam As Single = radius * 2
-                            Dim arc As Integer = Math.Acos((radius - pie) / radius) * 180 / Math.PI * 2
+                            Dim arc As Integer = Math.Acos((radius - bulge) / radius) * 180 / Math.PI * 2
                             ' Starts half a sweep before the direction perpendicular to the chord,
                             ' so the arc is centered on that perpendicular.
                             Dim angstart As Single = angle + 270 - arc / 2
@@ -488,8 +487,8 @@ Partial Public Class Form1
                         ElseIf mArray(i, 6) = 2 Then
                             'shadow
                             mPaths(i).CloseFigure()
-                            Dim def As Color = Color.FromArgb(mColors(i).R * 0.5, mColors(i).G * 0.5, mColors(i).B * 0.5)
-                            If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), def) Else Paint_Pen2.Color = def
+                            Dim dark As Color = Color.FromArgb(mColors(i).R * 0.5, mColors(i).G * 0.5, mColors(i).B * 0.5)
+                            If mArray(i, 4) > 0 Then Paint_Pen2.Color = Color.FromArgb(mArray(i, 4), dark) Else Paint_Pen2.Color = dark
                             e.Graphics.DrawPath(Paint_Pen2, mPaths(i))
                             If mArray(i, 4) > 0 Then Paint_brush.Color = Color.FromArgb(mArray(i, 4), mColors(i)) Else Paint_brush.Color = mColors(i)
                             e.Graphics.FillPath(Paint_brush, mPaths(i))
@@ -532,7 +531,7 @@ Partial Public Class Form1
                         e.Graphics.ScaleTransform(1 / ratiox, 1 / ratioy)
                         Dim rr1 As RectangleF = mPaths(i).GetBounds
                         Dim rr3 As Rectangle
-                        Dim vertical As Boolean = False
+                        Dim rightangle As Boolean = False
                         ' Angles 0, 90, 180, 270 and 360 take this path, which also honors the
                         ' mArray(i, 16) alignment: 0 near, 1 center, 2 far. Any other angle uses
                         ' the general rotation below and is always left-aligned.
@@ -559,7 +558,7 @@ Partial Public Class Form1
                                 End If
                                 rr3.Width = rr1.Height
                                 rr3.Height = rr1.Width
-                                vertical = True
+                                rightangle = True
                             Case 270
                                 e.Graphics.RotateTransform(270)
                                 e.Graphics.TranslateTransform(-rr1.Y - rr1.X, rr1.X - rr1.Y)
@@ -573,7 +572,7 @@ Partial Public Class Form1
                                 End If
                                 rr3.Width = rr1.Height
                                 rr3.Height = rr1.Width
-                                vertical = True
+                                rightangle = True
                             Case 180
                                 e.Graphics.RotateTransform(180)
                                 e.Graphics.TranslateTransform(-rr1.X - rr1.X, -rr1.Y - rr1.Y)
@@ -587,7 +586,7 @@ Partial Public Class Form1
                                 rr3.Y = rr1.Y - rr1.Height
                                 rr3.Width = rr1.Width
                                 rr3.Height = rr1.Height
-                                vertical = True
+                                rightangle = True
                             Case 360
                                 If mArray(i, 16) = 0 Then
                                     rr3.X = rr1.X
@@ -599,7 +598,7 @@ Partial Public Class Form1
                                 rr3.Y = rr1.Y
                                 rr3.Width = rr1.Width
                                 rr3.Height = rr1.Height
-                                vertical = True
+                                rightangle = True
                             Case 0
                                 If mArray(i, 16) = 0 Then
                                     rr3.X = rr1.X - rr1.Width
@@ -611,9 +610,9 @@ Partial Public Class Form1
                                 rr3.Y = rr1.Y
                                 rr3.Width = rr1.Width
                                 rr3.Height = rr1.Height
-                                vertical = True
+                                rightangle = True
                         End Select
-                        If vertical = True Then
+                        If rightangle = True Then
                             Paint_brush.Color = mColors(i)
                             ' With HighlightText, left-aligned text gets yellow behind rr1;
                             ' centered and far text get it behind rr3 only at angle 0.
@@ -648,18 +647,18 @@ Partial Public Class Form1
 
                         Else
                             Paint_brush.Color = mColors(i)
-                            Dim path1 As Rectangle = New Rectangle(rr1.X, rr1.Y, rr1.Width, rr1.Height)
+                            Dim rect As Rectangle = New Rectangle(rr1.X, rr1.Y, rr1.Width, rr1.Height)
                             Dim m As New Matrix
                             m.Rotate(mArray(i, 2), MatrixOrder.Prepend)
                             Dim p As New System.Drawing.Drawing2D.GraphicsPath
-                            p.AddRectangle(path1)
+                            p.AddRectangle(rect)
                             p.Transform(m)
                             Dim rr2 As RectangleF = p.GetBounds
                             ' Same bounding-box shift as rotated outline rectangles, so the text
                             ' and its hit region, built below in the same rotate-then-shift order,
                             ' line up.
-                            Dim extleft As Integer = path1.X - rr2.X
-                            Dim exttop As Integer = path1.Y - rr2.Y
+                            Dim extleft As Integer = rect.X - rr2.X
+                            Dim exttop As Integer = rect.Y - rr2.Y
                             p.Dispose()
                             e.Graphics.TranslateTransform(extleft, exttop)
                             e.Graphics.RotateTransform(mArray(i, 2), MatrixOrder.Prepend)
@@ -671,7 +670,7 @@ Partial Public Class Form1
                             e.Graphics.ResetTransform()
                             ' calculate the path inside a rectangle and rotate it and find the exact borders for a region
                             Dim pathcr As New Drawing2D.GraphicsPath
-                            pathcr.AddRectangle(path1)
+                            pathcr.AddRectangle(rect)
                             Dim m1 As New Matrix
                             m1.Rotate(mArray(i, 2), MatrixOrder.Prepend)
                             pathcr.Transform(m1) 'the rotated path

@@ -21,7 +21,6 @@ Partial Public Class Form1
     Public Sub savemarkup()
         Dim po As Rectangle
 
-        Dim bn As Boolean
         Try
             ' The ratios turn screen-sized values into full-resolution pixels. For example, a 2480
             ' wide page shown at 620 gives ratiox 4, so the default pen of 4 becomes 16 pixels. If
@@ -32,7 +31,6 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
         End Try
-        bn = False
         Try
             create_temp()
             For lp As Integer = 1 To mCount
@@ -454,15 +452,15 @@ Partial Public Class Form1
                         ' A non-zero mArray(lp, 13) replaces the straight segment with an arc
                         ' between its two end points.
                         If mArray(lp, 13) <> 0 Then
-                            Dim rad As Integer = mArray(lp, 13)
-                            Dim nobend As Boolean = False
+                            Dim bulge As Integer = mArray(lp, 13)
+                            Dim swapends As Boolean = False
                             ' A negative bulge swaps the two end points. The same arc maths then
                             ' bows the curve to the other side of the line.
-                            If rad < 0 Then nobend = True
-                            rad = Math.Abs(rad) * ratiox
+                            If bulge < 0 Then swapends = True
+                            bulge = Math.Abs(bulge) * ratiox
                             Dim pt1 As New PointF()
                             Dim pt2 As New PointF()
-                            If Not nobend Then
+                            If Not swapends Then
                                 pt1 = mPaths(lp).PathPoints(0)
                                 pt2 = mPaths(lp).GetLastPoint()
                             Else
@@ -470,34 +468,34 @@ Partial Public Class Form1
                                 pt1 = mPaths(lp).GetLastPoint()
                             End If
 
-                            Dim aml As Integer = Math.Sqrt((pt2.X - pt1.X) * (pt2.X - pt1.X) + (pt2.Y - pt1.Y) * (pt2.Y - pt1.Y))
+                            Dim chord As Integer = Math.Sqrt((pt2.X - pt1.X) * (pt2.X - pt1.X) + (pt2.Y - pt1.Y) * (pt2.Y - pt1.Y))
                             ' The chord direction is in degrees from the x axis. Acos only returns
                             ' 0 to 180, and the sign of dy below extends it to the full circle.
-                            Dim bet As Single = Math.Acos((pt2.X - pt1.X) / aml) * 180 / 3.141592653589793
+                            Dim angle As Single = Math.Acos((pt2.X - pt1.X) / chord) * 180 / Math.PI
                             ' A zero-length line gives 0/0 here, and NaN fails this test too. Both
                             ' that case and angles under 0.1 end up at 0.1.
-                            If bet >= 0.1 Then
+                            If angle >= 0.1 Then
                             Else
-                                bet = 0.1
+                                angle = 0.1
                             End If
                             If (pt2.Y - pt1.Y) < 0 Then
-                                bet = 360 - bet
+                                angle = 360 - angle
                             End If
                             ' The arc radius comes from the chord and the bulge. For example, with
                             ' ratiox 1, a chord of 80 and a bulge of 20 give s = (40*40 + 20*20) /
                             ' 40 = 50. The arc therefore sits in a 100 by 100 square.
-                            Dim s As Integer = ((aml / 2 * (aml / 2) + rad * rad) / (rad * 2))
+                            Dim s As Integer = ((chord / 2 * (chord / 2) + bulge * bulge) / (bulge * 2))
 
                             Dim width As Single = s * 2
                             ' The sweep is twice the half angle the chord subtends at the centre.
                             ' With s 50 and bulge 20 this is 2 * acos(30/50), about 2 * 53 = 106
                             ' degrees.
-                            Dim swep As Integer = (Math.Acos(((s - rad) / s)) * 180 / 3.141592653589793) * 2
+                            Dim sweep As Integer = (Math.Acos(((s - bulge) / s)) * 180 / Math.PI) * 2
                             ' The sweep is centred on the chord direction plus 270 degrees, so the
                             ' arc bows to one side of the line from pt1 to pt2.
-                            Dim stang As Single = bet + 270 - swep / 2
+                            Dim stang As Single = angle + 270 - sweep / 2
                             Dim gpath As New GraphicsPath()
-                            gpath.AddArc(New Rectangle(pt1.X, pt1.Y, width, width), stang, swep)
+                            gpath.AddArc(New Rectangle(pt1.X, pt1.Y, width, width), stang, sweep)
                             Dim xo, yo As Integer
 
                             ' AddArc places the arc in a square anchored at pt1, not on the line.
@@ -635,7 +633,7 @@ Partial Public Class Form1
                     ElseIf mOptions(lp) = "text" Then
                         Dim bounds As RectangleF = mPaths(lp).GetBounds()
 
-                        Dim va As Boolean = False
+                        Dim rightangle As Boolean = False
                         Select Case mArray(lp, 2)
                             Case 90
                                 gt.RotateTransform(90)
@@ -651,7 +649,7 @@ Partial Public Class Form1
 
                                 po.Width = bounds.Height
                                 po.Height = bounds.Width
-                                va = True
+                                rightangle = True
 
                             Case 270
                                 gt.RotateTransform(270)
@@ -665,7 +663,7 @@ Partial Public Class Form1
 
                                 po.Width = bounds.Height
                                 po.Height = bounds.Width
-                                va = True
+                                rightangle = True
 
                             Case 180
                                 gt.RotateTransform(180)
@@ -679,17 +677,17 @@ Partial Public Class Form1
 
                                 po.Width = bounds.Width
                                 po.Height = bounds.Height
-                                va = True
+                                rightangle = True
 
                             Case 360
-                                va = True
+                                rightangle = True
                             Case 0
-                                va = True
+                                rightangle = True
                             Case Else
 
 
                         End Select
-                        If va Then
+                        If rightangle Then
                             Paint_brush.Color = mColors(lp)
                             Dim sf As New StringFormat()
 
@@ -733,11 +731,11 @@ Partial Public Class Form1
                         If mArray(lp, 4) > 0 Then
                             ' The item alpha scales only the image's alpha channel. For example,
                             ' 128 gives a factor of 128/255, about 0.5.
-                            Dim drk As Single = mArray(lp, 4) / 255
+                            Dim alpha As Single = mArray(lp, 4) / 255
                             Dim cmx As ColorMatrix = New ColorMatrix(New Single()() {New Single() {1, 0, 0, 0, 0},
                                           New Single() {0, 1, 0, 0, 0},
                                           New Single() {0, 0, 1, 0, 0},
-                                          New Single() {0, 0, 0, drk, 0},
+                                          New Single() {0, 0, 0, alpha, 0},
                                           New Single() {0, 0, 0, 0, 1}})
 
                             Dim ia As ImageAttributes = New ImageAttributes
