@@ -982,7 +982,6 @@ Public Class FormResize
     End Sub
 
     Private Sub ButtonFlip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFlip.Click
-        Dim actual_col_width As Single
         Try
             ' For curved text, flip toggles the direction checkbox in frmcurb and rebuilds the
             ' path.
@@ -1012,8 +1011,7 @@ Public Class FormResize
                 ' still rebuilt.
                 mBubble(currentitem).X = mRects(currentitem).Width / 5
                 mBubble(currentitem).Y = mRects(currentitem).Width / 5
-                actual_col_width = mArray(currentitem, 3)
-                Select Case actual_col_width
+                Select Case mArray(currentitem, 3)
                     Case 5
                         mArray(currentitem, 3) = 6
                     Case 6
