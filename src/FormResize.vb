@@ -224,7 +224,7 @@ Public Class FormResize
     End Sub
 
     Private Sub ButtonText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonText.Click
-        Dim intlteft As Integer
+        Dim intleft As Integer
         Dim intltop As Integer
         Try
             op = "text"
@@ -265,9 +265,9 @@ Public Class FormResize
                 ' 12 pt in the editor.
                 frmtextinput.TextBox1.Font = New Font(mFonts(currentitem).Name, mFonts(currentitem).Size / img.HorizontalResolution * 100, mFonts(currentitem).Style)
                 ' The editor opens 16 px right of frmMarkup and 100 px below its top.
-                intlteft = frmMarkup.Left + frmMarkup.Width + 16
+                intleft = frmMarkup.Left + frmMarkup.Width + 16
                 intltop = frmMarkup.Top + 100
-                frmtextinput.Location = New Point(intlteft, intltop)
+                frmtextinput.Location = New Point(intleft, intltop)
                 frmtextinput.TopMost = True
                 frmtextinput.ShowDialog()
             Else
@@ -283,9 +283,9 @@ Public Class FormResize
                     frmcurb.Text = "Curved Text (EDIT)"
                     frmcurb.LabelInstructions.Visible = False
                     frmcurb.ButtonTextOK.Visible = True
-                    intlteft = frmMarkup.Left + frmMarkup.Width + 16
+                    intleft = frmMarkup.Left + frmMarkup.Width + 16
                     intltop = frmMarkup.Top + 100
-                    frmcurb.Location = New Point(intlteft, intltop)
+                    frmcurb.Location = New Point(intleft, intltop)
                     frmcurb.TopMost = True
                     frmcurb.TopMost = True
                     frmcurb.ShowDialog()
