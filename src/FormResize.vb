@@ -863,7 +863,7 @@ Public Class FormResize
     Public Sub rendershapes()
         Dim radius As Integer
         Dim rct As Rectangle
-        Dim mybeizeradius As Integer
+        Dim cornersize As Integer
         Dim arrowsize As Integer
         Dim myx As Integer
         Dim myy As Integer
@@ -877,7 +877,7 @@ Public Class FormResize
             rct = mRects(currentitem)
             ' Bubble corners are cut by one forty-eighth of the width and tails are one fifth of
             ' it: for a 480-wide box, 10 and 96. Both are Integers, so they round.
-            mybeizeradius = rct.Width / 48
+            cornersize = rct.Width / 48
             arrowsize = rct.Width / 5
             Select Case mArray(currentitem, 3)
                 Case 1
@@ -924,45 +924,45 @@ Public Class FormResize
                 ' Kinds 5 to 8 differ only in where the tail sits: top edge near the left, top
                 ' edge near the right, bottom edge near the right, bottom edge near the left.
                 Case 5
-                    mPaths(currentitem).AddLine(rct.X, rct.Y + mybeizeradius, rct.X + mybeizeradius, rct.Y)
+                    mPaths(currentitem).AddLine(rct.X, rct.Y + cornersize, rct.X + cornersize, rct.Y)
                     mPaths(currentitem).AddLine(rct.X + arrowsize, rct.Y, rct.X + arrowsize, rct.Y - arrowsize)
                     mPaths(currentitem).AddLine(rct.X + arrowsize, rct.Y - arrowsize, rct.X + arrowsize + arrowsize, rct.Y)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width - mybeizeradius, rct.Y, rct.X + rct.Width, rct.Y + mybeizeradius)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - mybeizeradius, rct.X + rct.Width - mybeizeradius, rct.Y + rct.Height)
-                    mPaths(currentitem).AddLine(rct.X + mybeizeradius, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - mybeizeradius)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width - cornersize, rct.Y, rct.X + rct.Width, rct.Y + cornersize)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - cornersize, rct.X + rct.Width - cornersize, rct.Y + rct.Height)
+                    mPaths(currentitem).AddLine(rct.X + cornersize, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - cornersize)
                     mPaths(currentitem).CloseFigure()
                     mArray(currentitem, 3) = 5
                     mArray(currentitem, 15) = 1
                     Application.DoEvents()
                 Case 6
-                    mPaths(currentitem).AddLine(rct.X, rct.Y + mybeizeradius, rct.X + mybeizeradius, rct.Y)
+                    mPaths(currentitem).AddLine(rct.X, rct.Y + cornersize, rct.X + cornersize, rct.Y)
                     mPaths(currentitem).AddLine(rct.X + rct.Width - (arrowsize + arrowsize), rct.Y, rct.X + rct.Width - arrowsize, rct.Y - arrowsize)
                     mPaths(currentitem).AddLine(rct.X + rct.Width - arrowsize, rct.Y - arrowsize, rct.X + rct.Width - arrowsize, rct.Y)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width - mybeizeradius, rct.Y, rct.X + rct.Width, rct.Y + mybeizeradius)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - mybeizeradius, rct.X + rct.Width - mybeizeradius, rct.Y + rct.Height)
-                    mPaths(currentitem).AddLine(rct.X + mybeizeradius, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - mybeizeradius)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width - cornersize, rct.Y, rct.X + rct.Width, rct.Y + cornersize)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - cornersize, rct.X + rct.Width - cornersize, rct.Y + rct.Height)
+                    mPaths(currentitem).AddLine(rct.X + cornersize, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - cornersize)
                     mPaths(currentitem).CloseFigure()
                     mArray(currentitem, 3) = 6
                     mArray(currentitem, 15) = 1
                     Application.DoEvents()
                 Case 7
-                    mPaths(currentitem).AddLine(rct.X, rct.Y + mybeizeradius, rct.X + mybeizeradius, rct.Y)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width - mybeizeradius, rct.Y, rct.X + rct.Width, rct.Y + mybeizeradius)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - mybeizeradius, rct.X + rct.Width - mybeizeradius, rct.Y + rct.Height)
+                    mPaths(currentitem).AddLine(rct.X, rct.Y + cornersize, rct.X + cornersize, rct.Y)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width - cornersize, rct.Y, rct.X + rct.Width, rct.Y + cornersize)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - cornersize, rct.X + rct.Width - cornersize, rct.Y + rct.Height)
                     mPaths(currentitem).AddLine(rct.X + rct.Width - arrowsize, rct.Y + rct.Height, rct.X + rct.Width - arrowsize, rct.Y + rct.Height + arrowsize)
                     mPaths(currentitem).AddLine(rct.X + rct.Width - arrowsize, rct.Y + rct.Height + arrowsize, rct.X + rct.Width - arrowsize - arrowsize, rct.Y + rct.Height)
-                    mPaths(currentitem).AddLine(rct.X + mybeizeradius, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - mybeizeradius)
+                    mPaths(currentitem).AddLine(rct.X + cornersize, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - cornersize)
                     mPaths(currentitem).CloseFigure()
                     mArray(currentitem, 3) = 7
                     mArray(currentitem, 15) = 1
                     Application.DoEvents()
                 Case 8
-                    mPaths(currentitem).AddLine(rct.X, rct.Y + mybeizeradius, rct.X + mybeizeradius, rct.Y)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width - mybeizeradius, rct.Y, rct.X + rct.Width, rct.Y + mybeizeradius)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - mybeizeradius, rct.X + rct.Width - mybeizeradius, rct.Y + rct.Height)
+                    mPaths(currentitem).AddLine(rct.X, rct.Y + cornersize, rct.X + cornersize, rct.Y)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width - cornersize, rct.Y, rct.X + rct.Width, rct.Y + cornersize)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - cornersize, rct.X + rct.Width - cornersize, rct.Y + rct.Height)
                     mPaths(currentitem).AddLine(rct.X + arrowsize + arrowsize, rct.Y + rct.Height, rct.X + arrowsize, rct.Y + rct.Height + arrowsize)
                     mPaths(currentitem).AddLine(rct.X + arrowsize, rct.Y + rct.Height + arrowsize, rct.X + arrowsize, rct.Y + rct.Height)
-                    mPaths(currentitem).AddLine(rct.X + mybeizeradius, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - mybeizeradius)
+                    mPaths(currentitem).AddLine(rct.X + cornersize, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - cornersize)
                     mPaths(currentitem).CloseFigure()
                     mArray(currentitem, 3) = 8
                     mArray(currentitem, 15) = 1
