@@ -869,7 +869,7 @@ Public Class FormResize
         Dim myy As Integer
         Dim pnt1 As Point
         Dim pnt2 As Point
-        Dim myHt As Integer
+        Dim arrowlength As Integer
         Try
             mPaths(currentitem).Dispose()
             mPaths(currentitem) = Nothing
@@ -904,18 +904,18 @@ Public Class FormResize
                     ' The arrow points right. It has a fixed 80-unit head and a shaft band from 20
                     ' to 60 units below the top. Its length is the larger side of rct, so rct's
                     ' height does not set the arrow's height.
-                    myHt = Math.Max(rct.Width, rct.Height)
+                    arrowlength = Math.Max(rct.Width, rct.Height)
                     Dim depth As Integer = 40
                     pnt1 = New Point(rct.X, rct.Y + depth * 0.5)
-                    pnt2 = New Point(rct.X + myHt - depth, rct.Y + depth / 2)
+                    pnt2 = New Point(rct.X + arrowlength - depth, rct.Y + depth / 2)
                     mPaths(currentitem).AddLine(pnt1, pnt2)
-                    pnt1.X = rct.X + myHt - depth : pnt1.Y = rct.Y
+                    pnt1.X = rct.X + arrowlength - depth : pnt1.Y = rct.Y
                     mPaths(currentitem).AddLine(pnt2, pnt1)
-                    pnt2.X = rct.X + myHt : pnt2.Y = rct.Y + depth
+                    pnt2.X = rct.X + arrowlength : pnt2.Y = rct.Y + depth
                     mPaths(currentitem).AddLine(pnt1, pnt2)
-                    pnt1.X = rct.X + myHt - depth : pnt1.Y = rct.Y + depth + depth
+                    pnt1.X = rct.X + arrowlength - depth : pnt1.Y = rct.Y + depth + depth
                     mPaths(currentitem).AddLine(pnt2, pnt1)
-                    pnt2.X = rct.X + myHt - depth : pnt2.Y = rct.Y + depth * 1.5
+                    pnt2.X = rct.X + arrowlength - depth : pnt2.Y = rct.Y + depth * 1.5
                     mPaths(currentitem).AddLine(pnt1, pnt2)
                     pnt1.X = rct.X : pnt1.Y = rct.Y + depth * 1.5
                     mPaths(currentitem).AddLine(pnt2, pnt1)
