@@ -53,9 +53,8 @@ Public Class FormResize
         op = ""
         bdr = True
         Button12.Refresh()
-        Dim modifiers As Keys = Control.ModifierKeys
 
-        If modifiers = Keys.Control Then
+        If Control.ModifierKeys = Keys.Control Then
             ' Step in image units: one hundredth of the horizontal resolution with Ctrl held, one
             ' twenty-fifth otherwise. That gives 3 or 12 at 300 dpi; at 96 dpi it rounds to 1 or
             ' 4, because stp is an Integer.
@@ -114,8 +113,7 @@ Public Class FormResize
         op = ""
         bdr = True
         Button9.Refresh()
-        Dim modifiers As Keys = Control.ModifierKeys
-        If modifiers = Keys.Control Then
+        If Control.ModifierKeys = Keys.Control Then
             stp = img.HorizontalResolution / 100
         Else
             stp = img.HorizontalResolution / 25
@@ -138,9 +136,8 @@ Public Class FormResize
         op = ""
         bdr = True
         Button6.Refresh()
-        Dim modifiers As Keys = Control.ModifierKeys
 
-        If modifiers = Keys.Control Then
+        If Control.ModifierKeys = Keys.Control Then
             stp = img.HorizontalResolution / 100
         Else
             stp = img.HorizontalResolution / 25
@@ -181,8 +178,7 @@ Public Class FormResize
         op = ""
         bdr = True
         Button3.Refresh()
-        Dim modifiers As Keys = Control.ModifierKeys
-        If modifiers = Keys.Control Then
+        If Control.ModifierKeys = Keys.Control Then
             stp = img.HorizontalResolution / 100
         Else
             stp = img.HorizontalResolution / 25
