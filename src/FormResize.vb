@@ -53,9 +53,8 @@ Public Class FormResize
         op = ""
         bdr = True
         Button12.Refresh()
-        Dim modifiers As Keys = Control.ModifierKeys
 
-        If modifiers = Keys.Control Then
+        If Control.ModifierKeys = Keys.Control Then
             ' Step in image units: one hundredth of the horizontal resolution with Ctrl held, one
             ' twenty-fifth otherwise. That gives 3 or 12 at 300 dpi; at 96 dpi it rounds to 1 or
             ' 4, because stp is an Integer.
@@ -114,8 +113,7 @@ Public Class FormResize
         op = ""
         bdr = True
         Button9.Refresh()
-        Dim modifiers As Keys = Control.ModifierKeys
-        If modifiers = Keys.Control Then
+        If Control.ModifierKeys = Keys.Control Then
             stp = img.HorizontalResolution / 100
         Else
             stp = img.HorizontalResolution / 25
@@ -138,9 +136,8 @@ Public Class FormResize
         op = ""
         bdr = True
         Button6.Refresh()
-        Dim modifiers As Keys = Control.ModifierKeys
 
-        If modifiers = Keys.Control Then
+        If Control.ModifierKeys = Keys.Control Then
             stp = img.HorizontalResolution / 100
         Else
             stp = img.HorizontalResolution / 25
@@ -181,8 +178,7 @@ Public Class FormResize
         op = ""
         bdr = True
         Button3.Refresh()
-        Dim modifiers As Keys = Control.ModifierKeys
-        If modifiers = Keys.Control Then
+        If Control.ModifierKeys = Keys.Control Then
             stp = img.HorizontalResolution / 100
         Else
             stp = img.HorizontalResolution / 25
@@ -224,7 +220,7 @@ Public Class FormResize
     End Sub
 
     Private Sub ButtonText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonText.Click
-        Dim intlteft As Integer
+        Dim intleft As Integer
         Dim intltop As Integer
         Try
             op = "text"
@@ -265,9 +261,9 @@ Public Class FormResize
                 ' 12 pt in the editor.
                 frmtextinput.TextBox1.Font = New Font(mFonts(currentitem).Name, mFonts(currentitem).Size / img.HorizontalResolution * 100, mFonts(currentitem).Style)
                 ' The editor opens 16 px right of frmMarkup and 100 px below its top.
-                intlteft = frmMarkup.Left + frmMarkup.Width + 16
+                intleft = frmMarkup.Left + frmMarkup.Width + 16
                 intltop = frmMarkup.Top + 100
-                frmtextinput.Location = New Point(intlteft, intltop)
+                frmtextinput.Location = New Point(intleft, intltop)
                 frmtextinput.TopMost = True
                 frmtextinput.ShowDialog()
             Else
@@ -283,9 +279,9 @@ Public Class FormResize
                     frmcurb.Text = "Curved Text (EDIT)"
                     frmcurb.LabelInstructions.Visible = False
                     frmcurb.ButtonTextOK.Visible = True
-                    intlteft = frmMarkup.Left + frmMarkup.Width + 16
+                    intleft = frmMarkup.Left + frmMarkup.Width + 16
                     intltop = frmMarkup.Top + 100
-                    frmcurb.Location = New Point(intlteft, intltop)
+                    frmcurb.Location = New Point(intleft, intltop)
                     frmcurb.TopMost = True
                     frmcurb.TopMost = True
                     frmcurb.ShowDialog()
@@ -863,13 +859,13 @@ Public Class FormResize
     Public Sub rendershapes()
         Dim radius As Integer
         Dim rct As Rectangle
-        Dim mybeizeradius As Integer
+        Dim cornersize As Integer
         Dim arrowsize As Integer
         Dim myx As Integer
         Dim myy As Integer
         Dim pnt1 As Point
         Dim pnt2 As Point
-        Dim myHt As Integer
+        Dim arrowlength As Integer
         Try
             mPaths(currentitem).Dispose()
             mPaths(currentitem) = Nothing
@@ -877,7 +873,7 @@ Public Class FormResize
             rct = mRects(currentitem)
             ' Bubble corners are cut by one forty-eighth of the width and tails are one fifth of
             ' it: for a 480-wide box, 10 and 96. Both are Integers, so they round.
-            mybeizeradius = rct.Width / 48
+            cornersize = rct.Width / 48
             arrowsize = rct.Width / 5
             Select Case mArray(currentitem, 3)
                 Case 1
@@ -904,18 +900,18 @@ Public Class FormResize
                     ' The arrow points right. It has a fixed 80-unit head and a shaft band from 20
                     ' to 60 units below the top. Its length is the larger side of rct, so rct's
                     ' height does not set the arrow's height.
-                    myHt = Math.Max(rct.Width, rct.Height)
+                    arrowlength = Math.Max(rct.Width, rct.Height)
                     Dim depth As Integer = 40
                     pnt1 = New Point(rct.X, rct.Y + depth * 0.5)
-                    pnt2 = New Point(rct.X + myHt - depth, rct.Y + depth / 2)
+                    pnt2 = New Point(rct.X + arrowlength - depth, rct.Y + depth / 2)
                     mPaths(currentitem).AddLine(pnt1, pnt2)
-                    pnt1.X = rct.X + myHt - depth : pnt1.Y = rct.Y
+                    pnt1.X = rct.X + arrowlength - depth : pnt1.Y = rct.Y
                     mPaths(currentitem).AddLine(pnt2, pnt1)
-                    pnt2.X = rct.X + myHt : pnt2.Y = rct.Y + depth
+                    pnt2.X = rct.X + arrowlength : pnt2.Y = rct.Y + depth
                     mPaths(currentitem).AddLine(pnt1, pnt2)
-                    pnt1.X = rct.X + myHt - depth : pnt1.Y = rct.Y + depth + depth
+                    pnt1.X = rct.X + arrowlength - depth : pnt1.Y = rct.Y + depth + depth
                     mPaths(currentitem).AddLine(pnt2, pnt1)
-                    pnt2.X = rct.X + myHt - depth : pnt2.Y = rct.Y + depth * 1.5
+                    pnt2.X = rct.X + arrowlength - depth : pnt2.Y = rct.Y + depth * 1.5
                     mPaths(currentitem).AddLine(pnt1, pnt2)
                     pnt1.X = rct.X : pnt1.Y = rct.Y + depth * 1.5
                     mPaths(currentitem).AddLine(pnt2, pnt1)
@@ -924,45 +920,45 @@ Public Class FormResize
                 ' Kinds 5 to 8 differ only in where the tail sits: top edge near the left, top
                 ' edge near the right, bottom edge near the right, bottom edge near the left.
                 Case 5
-                    mPaths(currentitem).AddLine(rct.X, rct.Y + mybeizeradius, rct.X + mybeizeradius, rct.Y)
+                    mPaths(currentitem).AddLine(rct.X, rct.Y + cornersize, rct.X + cornersize, rct.Y)
                     mPaths(currentitem).AddLine(rct.X + arrowsize, rct.Y, rct.X + arrowsize, rct.Y - arrowsize)
                     mPaths(currentitem).AddLine(rct.X + arrowsize, rct.Y - arrowsize, rct.X + arrowsize + arrowsize, rct.Y)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width - mybeizeradius, rct.Y, rct.X + rct.Width, rct.Y + mybeizeradius)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - mybeizeradius, rct.X + rct.Width - mybeizeradius, rct.Y + rct.Height)
-                    mPaths(currentitem).AddLine(rct.X + mybeizeradius, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - mybeizeradius)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width - cornersize, rct.Y, rct.X + rct.Width, rct.Y + cornersize)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - cornersize, rct.X + rct.Width - cornersize, rct.Y + rct.Height)
+                    mPaths(currentitem).AddLine(rct.X + cornersize, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - cornersize)
                     mPaths(currentitem).CloseFigure()
                     mArray(currentitem, 3) = 5
                     mArray(currentitem, 15) = 1
                     Application.DoEvents()
                 Case 6
-                    mPaths(currentitem).AddLine(rct.X, rct.Y + mybeizeradius, rct.X + mybeizeradius, rct.Y)
+                    mPaths(currentitem).AddLine(rct.X, rct.Y + cornersize, rct.X + cornersize, rct.Y)
                     mPaths(currentitem).AddLine(rct.X + rct.Width - (arrowsize + arrowsize), rct.Y, rct.X + rct.Width - arrowsize, rct.Y - arrowsize)
                     mPaths(currentitem).AddLine(rct.X + rct.Width - arrowsize, rct.Y - arrowsize, rct.X + rct.Width - arrowsize, rct.Y)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width - mybeizeradius, rct.Y, rct.X + rct.Width, rct.Y + mybeizeradius)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - mybeizeradius, rct.X + rct.Width - mybeizeradius, rct.Y + rct.Height)
-                    mPaths(currentitem).AddLine(rct.X + mybeizeradius, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - mybeizeradius)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width - cornersize, rct.Y, rct.X + rct.Width, rct.Y + cornersize)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - cornersize, rct.X + rct.Width - cornersize, rct.Y + rct.Height)
+                    mPaths(currentitem).AddLine(rct.X + cornersize, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - cornersize)
                     mPaths(currentitem).CloseFigure()
                     mArray(currentitem, 3) = 6
                     mArray(currentitem, 15) = 1
                     Application.DoEvents()
                 Case 7
-                    mPaths(currentitem).AddLine(rct.X, rct.Y + mybeizeradius, rct.X + mybeizeradius, rct.Y)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width - mybeizeradius, rct.Y, rct.X + rct.Width, rct.Y + mybeizeradius)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - mybeizeradius, rct.X + rct.Width - mybeizeradius, rct.Y + rct.Height)
+                    mPaths(currentitem).AddLine(rct.X, rct.Y + cornersize, rct.X + cornersize, rct.Y)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width - cornersize, rct.Y, rct.X + rct.Width, rct.Y + cornersize)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - cornersize, rct.X + rct.Width - cornersize, rct.Y + rct.Height)
                     mPaths(currentitem).AddLine(rct.X + rct.Width - arrowsize, rct.Y + rct.Height, rct.X + rct.Width - arrowsize, rct.Y + rct.Height + arrowsize)
                     mPaths(currentitem).AddLine(rct.X + rct.Width - arrowsize, rct.Y + rct.Height + arrowsize, rct.X + rct.Width - arrowsize - arrowsize, rct.Y + rct.Height)
-                    mPaths(currentitem).AddLine(rct.X + mybeizeradius, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - mybeizeradius)
+                    mPaths(currentitem).AddLine(rct.X + cornersize, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - cornersize)
                     mPaths(currentitem).CloseFigure()
                     mArray(currentitem, 3) = 7
                     mArray(currentitem, 15) = 1
                     Application.DoEvents()
                 Case 8
-                    mPaths(currentitem).AddLine(rct.X, rct.Y + mybeizeradius, rct.X + mybeizeradius, rct.Y)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width - mybeizeradius, rct.Y, rct.X + rct.Width, rct.Y + mybeizeradius)
-                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - mybeizeradius, rct.X + rct.Width - mybeizeradius, rct.Y + rct.Height)
+                    mPaths(currentitem).AddLine(rct.X, rct.Y + cornersize, rct.X + cornersize, rct.Y)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width - cornersize, rct.Y, rct.X + rct.Width, rct.Y + cornersize)
+                    mPaths(currentitem).AddLine(rct.X + rct.Width, rct.Y + rct.Height - cornersize, rct.X + rct.Width - cornersize, rct.Y + rct.Height)
                     mPaths(currentitem).AddLine(rct.X + arrowsize + arrowsize, rct.Y + rct.Height, rct.X + arrowsize, rct.Y + rct.Height + arrowsize)
                     mPaths(currentitem).AddLine(rct.X + arrowsize, rct.Y + rct.Height + arrowsize, rct.X + arrowsize, rct.Y + rct.Height)
-                    mPaths(currentitem).AddLine(rct.X + mybeizeradius, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - mybeizeradius)
+                    mPaths(currentitem).AddLine(rct.X + cornersize, rct.Y + rct.Height, rct.X, rct.Y + rct.Height - cornersize)
                     mPaths(currentitem).CloseFigure()
                     mArray(currentitem, 3) = 8
                     mArray(currentitem, 15) = 1
@@ -982,7 +978,6 @@ Public Class FormResize
     End Sub
 
     Private Sub ButtonFlip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFlip.Click
-        Dim actual_col_width As Single
         Try
             ' For curved text, flip toggles the direction checkbox in frmcurb and rebuilds the
             ' path.
@@ -1012,8 +1007,7 @@ Public Class FormResize
                 ' still rebuilt.
                 mBubble(currentitem).X = mRects(currentitem).Width / 5
                 mBubble(currentitem).Y = mRects(currentitem).Width / 5
-                actual_col_width = mArray(currentitem, 3)
-                Select Case actual_col_width
+                Select Case mArray(currentitem, 3)
                     Case 5
                         mArray(currentitem, 3) = 6
                     Case 6
