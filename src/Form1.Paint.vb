@@ -10,7 +10,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub PictureBox2_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles PictureBox2.Paint
         ' Draw inserts
-        pathadjustmentfranedrawn = False
+        pathadjustmentframedrawn = False
         Try
             If mCount > 0 Then
                 ' Paths and regions are kept in full-image pixels. ratiox and ratioy convert them

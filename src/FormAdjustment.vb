@@ -108,7 +108,7 @@ Public Class FormAdjustment
         Using g As Graphics = frmMain.PictureBox2.CreateGraphics()
             g.DrawEllipse(New Pen(Color.Red, 2), pts(pointindex).X / ratiox - 6, pts(pointindex).Y / ratioy - 6, 12, 12)
         End Using
-        pathadjustmentfranedrawn = True
+        pathadjustmentframedrawn = True
     End Sub
 
 End Class

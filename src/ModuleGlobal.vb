@@ -231,7 +231,7 @@ Module ModuleGlobal
     Public linepath As GraphicsPath
     Public freehandpath As GraphicsPath
     Public freehandpath2 As GraphicsPath
-    Public pathadjustmentfranedrawn As Boolean = False
+    Public pathadjustmentframedrawn As Boolean = False
     Public lastangle As Single = 0
     Public displaysize As String = "size_actual"
     Public ratiox As Single
