@@ -79,18 +79,18 @@ Partial Public Class Form1
             asciiCodeArr(Asc("W")) = 448
 
             txt = txt.ToUpper
-            Dim txtNoAsterix As String = txt
+            Dim txtNoAsterisk As String = txt
 
             ' Code 39 needs the asterisk start and stop characters. The printed caption uses the
             ' text without them.
             txt = "*" & txt & "*"
 
-            Dim narowLineWeight As Integer = cellHeight
+            Dim narrowLineWeight As Integer = cellHeight
             Dim twides As Integer = cellHeight * 2 * 1.2
             Dim cellFill As Integer = h
             Dim FontStrap1 As New Font("Arial", twides, FontStyle.Bold)
 
-            Dim txtHt As Integer = (twides + narowLineWeight) / 2
+            Dim txtHt As Integer = (twides + narrowLineWeight) / 2
 
             Dim padding As Integer = (cellHeight) * 8
 
@@ -100,7 +100,7 @@ Partial Public Class Form1
 
             Dim tdrawSpace1 As Rectangle = New Rectangle(xpos, ypos, twides, cellFill)
 
-            Dim sdrawSpace1 As Rectangle = New Rectangle(xpos, ypos, narowLineWeight, cellFill)
+            Dim sdrawSpace1 As Rectangle = New Rectangle(xpos, ypos, narrowLineWeight, cellFill)
 
             Dim txtHtPix As Integer = 0
             If ShowTextAtBottom = True Then txtHtPix = twides * 1.25
@@ -108,7 +108,7 @@ Partial Public Class Form1
             ' With h = 120: cellHeight 6, twides 14, txtHt 10, padding 48. Each character takes
             ' 3*14 + 6*6 + 10 = 88. For "*AB*" the width is 4*88 + 96 - 10 = 438, because the last
             ' gap is dropped.
-            Dim totalCharWidth As Integer = (txt.Length * ((3 * twides) + (6 * narowLineWeight) + txtHt)) + (2 * padding) - txtHt
+            Dim totalCharWidth As Integer = (txt.Length * ((3 * twides) + (6 * narrowLineWeight) + txtHt)) + (2 * padding) - txtHt
 
             ' With h = 120 this is 120 + 12 + 12 + 18 = 162 pixels.
             Dim totalCharHeight As Integer = cellFill + ypos + ypos + txtHtPix
@@ -135,13 +135,13 @@ Partial Public Class Form1
                 allcharval = asciiCodeArr(valAscCode)
 
 
-                Dim brgbSplitV As Integer = 256
+                Dim bitValue As Integer = 256
                 ' Each pattern is read as nine bits from 256 down to 1. A set bit draws a wide
                 ' element and an unset bit a narrow one. Even positions are bars and odd ones are
                 ' gaps, so every character is five bars and four spaces.
                 For gI As Integer = 0 To 8
-                    If allcharval >= brgbSplitV Then
-                        allcharval -= brgbSplitV
+                    If allcharval >= bitValue Then
+                        allcharval -= bitValue
                         If gI Mod 2 = 0 Then
                             tdrawSpace1.X = xpos
                             gii.FillRectangle(FillBrush1, tdrawSpace1)
@@ -152,11 +152,11 @@ Partial Public Class Form1
                             sdrawSpace1.X = xpos
                             gii.FillRectangle(FillBrush1, sdrawSpace1)
                         End If
-                        xpos = xpos + narowLineWeight
+                        xpos = xpos + narrowLineWeight
                     End If
                     ' Integer division with rounding halves 256 to 1 over the nine passes, then
                     ' the value rounds to 0 after the loop.
-                    brgbSplitV /= 2
+                    bitValue /= 2
                 Next
 
                 xpos = xpos + txtHt
@@ -167,7 +167,7 @@ Partial Public Class Form1
             If ShowTextAtBottom = True Then
                 Dim formatCenter As New StringFormat
                 formatCenter.Alignment = StringAlignment.Center
-                gii.DrawString(txtNoAsterix, FontStrap1, FillBrush1, insertimage.Width / 2, insertimage.Height - txtHtPix - ypos, formatCenter)
+                gii.DrawString(txtNoAsterisk, FontStrap1, FillBrush1, insertimage.Width / 2, insertimage.Height - txtHtPix - ypos, formatCenter)
                 formatCenter.Dispose()
             End If
             FontStrap1.Dispose()
@@ -360,10 +360,10 @@ Partial Public Class Form1
             eps = New EncoderParameters(1)
             eps.Param(0) = New EncoderParameter(Encoder.Compression, EncoderValue.CompressionCCITT4)
             Dim j As Integer
-            Dim ImageCodeczex() As ImageCodecInfo = ImageCodecInfo.GetImageEncoders()
+            Dim imageCodecs() As ImageCodecInfo = ImageCodecInfo.GetImageEncoders()
 
-            For j = 0 To ImageCodeczex.Length - 1
-                codex_info = ImageCodeczex(j)
+            For j = 0 To imageCodecs.Length - 1
+                codex_info = imageCodecs(j)
                 ' If several encoders report this MIME type, the last one found is kept.
                 If codex_info.MimeType = "image/tiff" Then
 
