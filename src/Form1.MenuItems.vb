@@ -299,7 +299,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Erases small dark clusters on a grid of stpsx by stpsy blocks that starts at (startx,
     ''' starty). A block is cleared only when three things hold. It must hold some dark pixels,
-    ''' fewer than threshhold of them. Each border pair around it (rows yy or yy + 1, rows yy +
+    ''' fewer than threshold of them. Each border pair around it (rows yy or yy + 1, rows yy +
     ''' stpsy or yy + stpsy + 1, and the matching columns) must have at least one white pixel. The
     ''' four outer corners must be white. Erased pixels become white in both bmpdespeck and arr, so
     ''' later passes see them as background.
@@ -309,7 +309,7 @@ Partial Public Class Form1
         Dim startindex As Integer = 0
         ' This is half the block area plus one, rounded half to even. A 3 by 3 block gives 9 / 2 +
         ' 1 = 5.5, stored as 6. An 18 by 18 block gives 163.
-        Dim threshhold As Integer = ((stpsx * stpsy) / 2) + 1
+        Dim threshold As Integer = ((stpsx * stpsy) / 2) + 1
 
 
         Try
@@ -402,7 +402,7 @@ Partial Public Class Form1
 
                                             ' Clusters covering about half the block or more are
                                             ' kept.
-                                            If count > 0 And count < threshhold Then
+                                            If count > 0 And count < threshold Then
 
                                                 For yy2 = 1 To stpsx
                                                     For xx2 = 1 To stpsy
