@@ -331,12 +331,12 @@ Partial Public Class Form1
 
                             erase1 = 0
 
-                            ' Here yy2 walks x offsets up to stpsx and xx2 walks y offsets up to
+                            ' Here xx2 walks x offsets up to stpsx and yy2 walks y offsets up to
                             ' stpsy. The block interior spans (xx + 1, yy + 1) to (xx + stpsx, yy
                             ' + stpsy).
-                            For yy2 = 1 To stpsx
-                                For xx2 = 1 To stpsy
-                                    erase1 = erase1 + arr((xx + yy2), (yy + xx2))
+                            For xx2 = 1 To stpsx
+                                For yy2 = 1 To stpsy
+                                    erase1 = erase1 + arr((xx + xx2), (yy + yy2))
                                 Next
                             Next
 
@@ -347,17 +347,17 @@ Partial Public Class Form1
 
                                 If arr(xx, yy) = 0 And arr((xx + (stpsx + 1)), yy) = 0 And arr(xx, (yy + (stpsy + 1))) = 0 And arr((xx + (stpsx + 1)), (yy + (stpsy + 1))) = 0 Then
 
-                                    For yy2 = 1 To stpsx
+                                    For xx2 = 1 To stpsx
 
 
-                                        If arr((xx + yy2), yy) = 0 Or arr((xx + yy2), (yy + 1)) = 0 Then
+                                        If arr((xx + xx2), yy) = 0 Or arr((xx + xx2), (yy + 1)) = 0 Then
 
                                         Else
                                             erase2 = False
                                             Exit For
                                         End If
 
-                                        If arr((xx + yy2), (yy + (stpsy + 1))) = 0 Or arr((xx + yy2), (yy + stpsy)) = 0 Then
+                                        If arr((xx + xx2), (yy + (stpsy + 1))) = 0 Or arr((xx + xx2), (yy + stpsy)) = 0 Then
 
                                         Else
                                             erase2 = False
@@ -369,9 +369,9 @@ Partial Public Class Form1
                                     If erase2 = True Then
 
 
-                                        For xx2 = 1 To stpsy
+                                        For yy2 = 1 To stpsy
 
-                                            If arr(xx, (yy + xx2)) = 0 Or arr((xx + 1), (yy + xx2)) = 0 Then
+                                            If arr(xx, (yy + yy2)) = 0 Or arr((xx + 1), (yy + yy2)) = 0 Then
 
                                             Else
                                                 erase2 = False
@@ -379,7 +379,7 @@ Partial Public Class Form1
                                             End If
 
 
-                                            If arr((xx + (stpsx + 1)), (yy + xx2)) = 0 Or arr((xx + (stpsx)), (yy + xx2)) = 0 Then
+                                            If arr((xx + (stpsx + 1)), (yy + yy2)) = 0 Or arr((xx + (stpsx)), (yy + yy2)) = 0 Then
 
                                             Else
                                                 erase2 = False
@@ -391,10 +391,10 @@ Partial Public Class Form1
                                         If erase2 = True Then
 
                                             count = 0
-                                            For yy2 = 1 To stpsx
-                                                For xx2 = 1 To stpsy
+                                            For xx2 = 1 To stpsx
+                                                For yy2 = 1 To stpsy
 
-                                                    If arr((xx + yy2), (yy + xx2)) = 1 Then count = count + 1
+                                                    If arr((xx + xx2), (yy + yy2)) = 1 Then count = count + 1
 
                                                 Next
                                             Next
@@ -404,10 +404,10 @@ Partial Public Class Form1
                                             ' kept.
                                             If count > 0 And count < threshold Then
 
-                                                For yy2 = 1 To stpsx
-                                                    For xx2 = 1 To stpsy
+                                                For xx2 = 1 To stpsx
+                                                    For yy2 = 1 To stpsy
 
-                                                        If arr((xx + yy2), (yy + xx2)) = 1 Then bmpdespeck.SetPixel((xx + yy2), (yy + xx2), Color.White) : arr((xx + yy2), (yy + xx2)) = 0
+                                                        If arr((xx + xx2), (yy + yy2)) = 1 Then bmpdespeck.SetPixel((xx + xx2), (yy + yy2), Color.White) : arr((xx + xx2), (yy + yy2)) = 0
 
                                                     Next
                                                 Next
