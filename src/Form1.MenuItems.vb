@@ -740,17 +740,13 @@ Partial Public Class Form1
     End Sub
 
     Private Sub NextFileToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles NextFileToolStripMenuItem.Click
-        Dim direction As Integer
-        direction = 1
-        If frmMain.NextPrior(direction) = True Then
+        If frmMain.NextPrior(1) = True Then
 
         End If
     End Sub
 
     Private Sub PriorFileToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PriorFileToolStripMenuItem.Click
-        Dim direction As Integer
-        direction = -1
-        If frmMain.NextPrior(direction) = True Then
+        If frmMain.NextPrior(-1) = True Then
 
         End If
     End Sub
@@ -809,7 +805,7 @@ Partial Public Class Form1
         msg = msg + vbCrLf
         msg = msg + "6. The file now opens and has already been saved as a Tiff.  The xps file is deleted.  The conversion is complete.  Optionally, do markups, or change the file to a format other than Tiff."
 
-        Dim aButtonPressedResult = MessageBox.Show(msg, "Image driver instructions", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(msg, "Image driver instructions", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
     End Sub
 
