@@ -299,7 +299,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Erases small dark clusters on a grid of stpsx by stpsy blocks that starts at (startx,
     ''' starty). A block is cleared only when three things hold. It must hold some dark pixels,
-    ''' fewer than threshhold of them. Each border pair around it (rows yy or yy + 1, rows yy +
+    ''' fewer than threshold of them. Each border pair around it (rows yy or yy + 1, rows yy +
     ''' stpsy or yy + stpsy + 1, and the matching columns) must have at least one white pixel. The
     ''' four outer corners must be white. Erased pixels become white in both bmpdespeck and arr, so
     ''' later passes see them as background.
@@ -309,7 +309,7 @@ Partial Public Class Form1
         Dim startindex As Integer = 0
         ' This is half the block area plus one, rounded half to even. A 3 by 3 block gives 9 / 2 +
         ' 1 = 5.5, stored as 6. An 18 by 18 block gives 163.
-        Dim threshhold As Integer = ((stpsx * stpsy) / 2) + 1
+        Dim threshold As Integer = ((stpsx * stpsy) / 2) + 1
 
 
         Try
@@ -331,12 +331,12 @@ Partial Public Class Form1
 
                             erase1 = 0
 
-                            ' Here yy2 walks x offsets up to stpsx and xx2 walks y offsets up to
+                            ' Here xx2 walks x offsets up to stpsx and yy2 walks y offsets up to
                             ' stpsy. The block interior spans (xx + 1, yy + 1) to (xx + stpsx, yy
                             ' + stpsy).
-                            For yy2 = 1 To stpsx
-                                For xx2 = 1 To stpsy
-                                    erase1 = erase1 + arr((xx + yy2), (yy + xx2))
+                            For xx2 = 1 To stpsx
+                                For yy2 = 1 To stpsy
+                                    erase1 = erase1 + arr((xx + xx2), (yy + yy2))
                                 Next
                             Next
 
@@ -347,17 +347,17 @@ Partial Public Class Form1
 
                                 If arr(xx, yy) = 0 And arr((xx + (stpsx + 1)), yy) = 0 And arr(xx, (yy + (stpsy + 1))) = 0 And arr((xx + (stpsx + 1)), (yy + (stpsy + 1))) = 0 Then
 
-                                    For yy2 = 1 To stpsx
+                                    For xx2 = 1 To stpsx
 
 
-                                        If arr((xx + yy2), yy) = 0 Or arr((xx + yy2), (yy + 1)) = 0 Then
+                                        If arr((xx + xx2), yy) = 0 Or arr((xx + xx2), (yy + 1)) = 0 Then
 
                                         Else
                                             erase2 = False
                                             Exit For
                                         End If
 
-                                        If arr((xx + yy2), (yy + (stpsy + 1))) = 0 Or arr((xx + yy2), (yy + stpsy)) = 0 Then
+                                        If arr((xx + xx2), (yy + (stpsy + 1))) = 0 Or arr((xx + xx2), (yy + stpsy)) = 0 Then
 
                                         Else
                                             erase2 = False
@@ -369,9 +369,9 @@ Partial Public Class Form1
                                     If erase2 = True Then
 
 
-                                        For xx2 = 1 To stpsy
+                                        For yy2 = 1 To stpsy
 
-                                            If arr(xx, (yy + xx2)) = 0 Or arr((xx + 1), (yy + xx2)) = 0 Then
+                                            If arr(xx, (yy + yy2)) = 0 Or arr((xx + 1), (yy + yy2)) = 0 Then
 
                                             Else
                                                 erase2 = False
@@ -379,7 +379,7 @@ Partial Public Class Form1
                                             End If
 
 
-                                            If arr((xx + (stpsx + 1)), (yy + xx2)) = 0 Or arr((xx + (stpsx)), (yy + xx2)) = 0 Then
+                                            If arr((xx + (stpsx + 1)), (yy + yy2)) = 0 Or arr((xx + (stpsx)), (yy + yy2)) = 0 Then
 
                                             Else
                                                 erase2 = False
@@ -391,10 +391,10 @@ Partial Public Class Form1
                                         If erase2 = True Then
 
                                             count = 0
-                                            For yy2 = 1 To stpsx
-                                                For xx2 = 1 To stpsy
+                                            For xx2 = 1 To stpsx
+                                                For yy2 = 1 To stpsy
 
-                                                    If arr((xx + yy2), (yy + xx2)) = 1 Then count = count + 1
+                                                    If arr((xx + xx2), (yy + yy2)) = 1 Then count = count + 1
 
                                                 Next
                                             Next
@@ -402,12 +402,12 @@ Partial Public Class Form1
 
                                             ' Clusters covering about half the block or more are
                                             ' kept.
-                                            If count > 0 And count < threshhold Then
+                                            If count > 0 And count < threshold Then
 
-                                                For yy2 = 1 To stpsx
-                                                    For xx2 = 1 To stpsy
+                                                For xx2 = 1 To stpsx
+                                                    For yy2 = 1 To stpsy
 
-                                                        If arr((xx + yy2), (yy + xx2)) = 1 Then bmpdespeck.SetPixel((xx + yy2), (yy + xx2), Color.White) : arr((xx + yy2), (yy + xx2)) = 0
+                                                        If arr((xx + xx2), (yy + yy2)) = 1 Then bmpdespeck.SetPixel((xx + xx2), (yy + yy2), Color.White) : arr((xx + xx2), (yy + yy2)) = 0
 
                                                     Next
                                                 Next
@@ -740,17 +740,13 @@ Partial Public Class Form1
     End Sub
 
     Private Sub NextFileToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles NextFileToolStripMenuItem.Click
-        Dim direction As Integer
-        direction = 1
-        If frmMain.NextPrior(direction) = True Then
+        If frmMain.NextPrior(1) = True Then
 
         End If
     End Sub
 
     Private Sub PriorFileToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PriorFileToolStripMenuItem.Click
-        Dim direction As Integer
-        direction = -1
-        If frmMain.NextPrior(direction) = True Then
+        If frmMain.NextPrior(-1) = True Then
 
         End If
     End Sub
@@ -809,7 +805,7 @@ Partial Public Class Form1
         msg = msg + vbCrLf
         msg = msg + "6. The file now opens and has already been saved as a Tiff.  The xps file is deleted.  The conversion is complete.  Optionally, do markups, or change the file to a format other than Tiff."
 
-        Dim aButtonPressedResult = MessageBox.Show(msg, "Image driver instructions", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(msg, "Image driver instructions", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
     End Sub
 
