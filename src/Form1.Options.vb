@@ -363,11 +363,11 @@ Partial Public Class Form1
             Dim imageCodecs() As ImageCodecInfo = ImageCodecInfo.GetImageEncoders()
 
             For j = 0 To imageCodecs.Length - 1
-                codex_info = imageCodecs(j)
+                codec_info = imageCodecs(j)
                 ' If several encoders report this MIME type, the last one found is kept.
-                If codex_info.MimeType = "image/tiff" Then
+                If codec_info.MimeType = "image/tiff" Then
 
-                    codexinfo = codex_info
+                    codecinfo = codec_info
                 End If
             Next
 
@@ -377,7 +377,7 @@ Partial Public Class Form1
             eps.Param(0) = New EncoderParameter(Encoder.Compression, EncoderValue.CompressionCCITT4)
             ' Any failure here, including no TIFF encoder being found, lands in the Catch and sets
             ' syscompatible to False.
-            bmp.Save(compatibilitytest, codexinfo, eps)
+            bmp.Save(compatibilitytest, codecinfo, eps)
 
             syscompatible = True
             Exit Sub

@@ -53,8 +53,8 @@ Module ModuleGlobal
     Public encParamsAddFrame As New System.Drawing.Imaging.EncoderParameters(2)
     Public encParamsCloseFrame As New System.Drawing.Imaging.EncoderParameters(1)
     Public oFDimension As System.Drawing.Imaging.FrameDimension
-    Public codex_info As ImageCodecInfo
-    Public codexinfo As ImageCodecInfo
+    Public codec_info As ImageCodecInfo
+    Public codecinfo As ImageCodecInfo
     Public encParamsMulti As EncoderParameters
     Public eps As EncoderParameters
 #End Region
