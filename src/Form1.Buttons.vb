@@ -274,7 +274,7 @@ Partial Public Class Form1
             End If
         End If
     End Sub
-    Private Sub ButtonZoomrotate90_MouseEnter(sender As Object, e As System.EventArgs) Handles ButtonRotate90.MouseEnter
+    Private Sub Buttonrotate90_MouseEnter(sender As Object, e As System.EventArgs) Handles ButtonRotate90.MouseEnter
         bdr2 = True
         ButtonRotate90.Refresh()
     End Sub
@@ -291,7 +291,7 @@ Partial Public Class Form1
             End If
         End If
     End Sub
-    Private Sub ButtonZoomrotate270_MouseEnter(sender As Object, e As System.EventArgs) Handles ButtonRotate270.MouseEnter
+    Private Sub Buttonrotate270_MouseEnter(sender As Object, e As System.EventArgs) Handles ButtonRotate270.MouseEnter
         bdr2 = True
         ButtonRotate270.Refresh()
     End Sub

@@ -37,7 +37,7 @@ Public Class FormMarkupOptions
     ''' Crop and border cleanup share the cross cursor and the save step. Only the operationtype
     ''' string ("borders1" here, "borders2" for border cleanup) tells them apart.
     ''' </summary>
-    Private Sub ButtonMarkupCropx(ByVal sender As System.Object, ByVal e As System.EventArgs
+    Private Sub ButtonMarkupCrop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs
                                   ) Handles ButtonMarkupCrop.Click
 
         frmMain.PictureBox2.Cursor = Cursors.Cross
@@ -158,7 +158,7 @@ Public Class FormMarkupOptions
     End Sub
 
     '======= MOUSE ENTER
-    Private Sub ButtonMarkupMarkup_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs
+    Private Sub ButtonMarkupCrop_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs
                                               ) Handles ButtonMarkupCrop.MouseEnter
 
         ' Set the flag before Refresh. Refresh repaints at once and reads bdr, so the reverse
@@ -295,7 +295,7 @@ Handles ButtonMarkupDeskew.MarginChanged
 
     End Sub
 
-    Private Sub ButtonMarkupMarkup_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs
+    Private Sub ButtonMarkupCrop_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs
                                               ) Handles ButtonMarkupCrop.MouseLeave
 
         ' Clear the flag before Refresh so the button repaints with pn1.
@@ -502,7 +502,7 @@ Handles ButtonMarkupBorder.MouseLeave
 
     End Sub
 
-    Private Sub ButtonMarkupMarkup_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs
+    Private Sub ButtonMarkupCrop_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs
                                          ) Handles ButtonMarkupCrop.Paint
 
         If Not Me.ButtonMarkupOther.Enabled Then Exit Sub
